@@ -1,0 +1,121 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class BuyListForBackBuy
+    Inherits System.Windows.Forms.Form
+
+    'Form 重写 Dispose，以清理组件列表。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Windows 窗体设计器所必需的
+    Private components As System.ComponentModel.IContainer
+
+    '注意:  以下过程是 Windows 窗体设计器所必需的
+    '可以使用 Windows 窗体设计器修改它。  
+    '不要使用代码编辑器修改它。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(BuyListForBackBuy))
+        Me.ColumnHeader3 = New System.Windows.Forms.ColumnHeader
+        Me.ColumnHeader2 = New System.Windows.Forms.ColumnHeader
+        Me.ColumnHeader1 = New System.Windows.Forms.ColumnHeader
+        Me.ListView1 = New System.Windows.Forms.ListView
+        Me.ColumnHeader5 = New System.Windows.Forms.ColumnHeader
+        Me.ColumnHeader4 = New System.Windows.Forms.ColumnHeader
+        Me.ColumnHeader6 = New System.Windows.Forms.ColumnHeader
+        Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
+        Me.ButSelect = New System.Windows.Forms.Button
+        Me.SuspendLayout()
+        '
+        'ColumnHeader3
+        '
+        Me.ColumnHeader3.Text = "供应商名称"
+        Me.ColumnHeader3.Width = 75
+        '
+        'ColumnHeader2
+        '
+        Me.ColumnHeader2.Text = "单号"
+        Me.ColumnHeader2.Width = 70
+        '
+        'ColumnHeader1
+        '
+        Me.ColumnHeader1.Text = "状态"
+        '
+        'ListView1
+        '
+        Me.ListView1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.ListView1.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader2, Me.ColumnHeader3, Me.ColumnHeader5, Me.ColumnHeader4, Me.ColumnHeader6, Me.ColumnHeader1})
+        Me.ListView1.Font = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
+        Me.ListView1.FullRowSelect = True
+        Me.ListView1.GridLines = True
+        Me.ListView1.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.Nonclickable
+        Me.ListView1.Location = New System.Drawing.Point(11, 14)
+        Me.ListView1.MultiSelect = False
+        Me.ListView1.Name = "ListView1"
+        Me.ListView1.Size = New System.Drawing.Size(410, 239)
+        Me.ListView1.TabIndex = 70
+        Me.ListView1.UseCompatibleStateImageBehavior = False
+        Me.ListView1.View = System.Windows.Forms.View.Details
+        '
+        'ColumnHeader5
+        '
+        Me.ColumnHeader5.Text = "导购员"
+        '
+        'ColumnHeader4
+        '
+        Me.ColumnHeader4.Text = "总额"
+        '
+        'ColumnHeader6
+        '
+        Me.ColumnHeader6.Text = "日期 "
+        Me.ColumnHeader6.Width = 65
+        '
+        'Timer1
+        '
+        Me.Timer1.Enabled = True
+        '
+        'ButSelect
+        '
+        Me.ButSelect.Enabled = False
+        Me.ButSelect.Image = CType(resources.GetObject("ButSelect.Image"), System.Drawing.Image)
+        Me.ButSelect.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.ButSelect.Location = New System.Drawing.Point(329, 267)
+        Me.ButSelect.Name = "ButSelect"
+        Me.ButSelect.Size = New System.Drawing.Size(72, 23)
+        Me.ButSelect.TabIndex = 71
+        Me.ButSelect.Text = "选择(&S)"
+        Me.ButSelect.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'BuyListForBackBuy
+        '
+        Me.AcceptButton = Me.ButSelect
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(434, 302)
+        Me.Controls.Add(Me.ListView1)
+        Me.Controls.Add(Me.ButSelect)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "BuyListForBackBuy"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "采购单选择"
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ListView1 As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader5 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader6 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents ButSelect As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,102 @@
+Imports System.Data.Oledb
+Public Class GuestListForSelect
+    Private OperatData As Wuming.Operation = New Wuming.Operation(Access.Connection.Connect)
+
+    Public Sub FillData()
+        Dim Sqlstr As String
+        ' Column order matters: column 0 becomes the row text and columns 1 to 3 become subitems,
+        ' so subitem 1 holds the name read on select.
+        Sqlstr = "select 客户编号,客户名称,客户类型,备注 from 客户信息"
+        Try
+            Dim oledataadapter As OleDbDataAdapter = New OleDbDataAdapter(Sqlstr, Access.Connection.Connect)
+            Dim Dset As DataSet = New DataSet
+            oledataadapter.Fill(Dset)
+            ' Clearing only after Fill means a failed query leaves the previous rows listed.
+            ListView1.Items.Clear()
+
+            Dim Sn As Int32
+            For Sn = 0 To Dset.Tables(0).Rows.Count - 1
+                Dim oldValue As String
+                oldValue = Trim(Dset.Tables(0).Rows(Sn).Item(0))
+                Dim ListinViewitem As New ListViewItem(oldValue, Sn)
+                Dim L As Int32
+                For L = 1 To Dset.Tables(0).Columns.Count - 1
+                    ' Appending "" turns DBNull into an empty string; text that reads as a number
+                    ' goes through CDbl, so a note of "007" is listed as "7".
+                    If (IsNumeric(Trim(Dset.Tables(0).Rows(Sn).Item(L) & ""))) Then
+                        ListinViewitem.SubItems.Add(CDbl(Dset.Tables(0).Rows(Sn).Item(L) & ""))
+                    Else
+                        ListinViewitem.SubItems.Add(Trim(Dset.Tables(0).Rows(Sn).Item(L) & ""))
+                    End If
+                Next
+                ListView1.Items.AddRange(New ListViewItem() {ListinViewitem})
+            Next
+
+        Catch ex As Exception
+            ' Any failure ends here, including one partway through the rows, and rows already
+            ' added stay listed.
+            MsgBox("无法打开数据库！", MsgBoxStyle.Information, " 连接数据库")
+        End Try
+    End Sub
+
+    Private Sub GuestListForSelect_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        Me.Left = Me.Left + 150
+        Me.Top = Me.Top - 50
+
+    End Sub
+
+    ''' <summary>
+    ''' The designer starts this timer enabled; the first tick loads the list and then switches the
+    ''' timer off.
+    ''' </summary>
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        Me.FillData()
+        Timer1.Enabled = False
+    End Sub
+
+    Private Sub ButSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButSelect.Click
+        ' The combo is rebuilt with the two fixed entries first, so the chosen number always sits
+        ' at index 2.
+        SaleTargetForm.CmbGuestID.Items.Clear()
+        SaleTargetForm.CmbGuestID.Items.Add("[临时客户]")
+        SaleTargetForm.CmbGuestID.Items.Add("[浏览....]")
+
+        ' FocusedItem is read, not SelectedItems; MouseUp enables the button once a row is
+        ' selected.
+        SaleTargetForm.CmbGuestID.Items.Add(ListView1.FocusedItem.SubItems(0).Text & "")
+        SaleTargetForm.CmbGuestID.Text = ListView1.FocusedItem.SubItems(0).Text & ""
+        SaleTargetForm.GuestName.Text = ListView1.FocusedItem.SubItems(1).Text & ""
+
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' The button state follows the selection each time the mouse is released over the list.
+    ''' </summary>
+    Private Sub ListView1_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseUp
+        If (ListView1.SelectedItems.Count > 0) Then
+            Me.ButSelect.Enabled = True
+        Else
+            Me.ButSelect.Enabled = False
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Every case with a selected row leaves the button as it is; only no selection with the button
+    ''' off reaches the Else.
+    ''' </summary>
+    Private Sub ListView1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView1.SelectedIndexChanged
+        If (ListView1.SelectedItems.Count > 0 And Me.ButSelect.Enabled = True) Then
+            Exit Sub
+        End If
+        If (ListView1.SelectedItems.Count > 0 And Me.ButSelect.Enabled = False) Then
+            Exit Sub
+        End If
+        If (ListView1.SelectedItems.Count <= 0 And Me.ButSelect.Enabled = True) Then
+            Exit Sub
+        Else
+            Me.ButSelect.Enabled = True
+        End If
+    End Sub
+End Class

@@ -1,0 +1,427 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class ProviderEdit
+    Inherits System.Windows.Forms.Form
+
+    'Form 重写 Dispose，以清理组件列表。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Windows 窗体设计器所必需的
+    Private components As System.ComponentModel.IContainer
+
+    '注意:  以下过程是 Windows 窗体设计器所必需的
+    '可以使用 Windows 窗体设计器修改它。
+    '不要使用代码编辑器修改它。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ProviderEdit))
+        Me.Label8 = New System.Windows.Forms.Label
+        Me.PostCode = New System.Windows.Forms.TextBox
+        Me.Label7 = New System.Windows.Forms.Label
+        Me.Fax = New System.Windows.Forms.TextBox
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.Phone = New System.Windows.Forms.TextBox
+        Me.Label6 = New System.Windows.Forms.Label
+        Me.CmbProviderType = New System.Windows.Forms.ComboBox
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.Label17 = New System.Windows.Forms.Label
+        Me.Label16 = New System.Windows.Forms.Label
+        Me.Email = New System.Windows.Forms.TextBox
+        Me.Label9 = New System.Windows.Forms.Label
+        Me.Explain = New System.Windows.Forms.TextBox
+        Me.Label15 = New System.Windows.Forms.Label
+        Me.Address = New System.Windows.Forms.TextBox
+        Me.Label14 = New System.Windows.Forms.Label
+        Me.BankID = New System.Windows.Forms.TextBox
+        Me.BelongTo = New System.Windows.Forms.TextBox
+        Me.Label13 = New System.Windows.Forms.Label
+        Me.OpenBank = New System.Windows.Forms.TextBox
+        Me.Label12 = New System.Windows.Forms.Label
+        Me.Label11 = New System.Windows.Forms.Label
+        Me.TaxLaw = New System.Windows.Forms.TextBox
+        Me.Label10 = New System.Windows.Forms.Label
+        Me.NetAddress = New System.Windows.Forms.TextBox
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.ConnectMan = New System.Windows.Forms.TextBox
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.ProviderName = New System.Windows.Forms.TextBox
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.ProviderID = New System.Windows.Forms.TextBox
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.Button2 = New System.Windows.Forms.Button
+        Me.GroupBox1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'Label8
+        '
+        Me.Label8.AutoSize = True
+        Me.Label8.Location = New System.Drawing.Point(210, 58)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(41, 12)
+        Me.Label8.TabIndex = 49
+        Me.Label8.Text = "网址："
+        '
+        'PostCode
+        '
+        Me.PostCode.Location = New System.Drawing.Point(88, 185)
+        Me.PostCode.Name = "PostCode"
+        Me.PostCode.Size = New System.Drawing.Size(106, 21)
+        Me.PostCode.TabIndex = 6
+        '
+        'Label7
+        '
+        Me.Label7.AutoSize = True
+        Me.Label7.Location = New System.Drawing.Point(17, 191)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(41, 12)
+        Me.Label7.TabIndex = 47
+        Me.Label7.Text = "邮编："
+        '
+        'Fax
+        '
+        Me.Fax.Location = New System.Drawing.Point(88, 158)
+        Me.Fax.Name = "Fax"
+        Me.Fax.Size = New System.Drawing.Size(106, 21)
+        Me.Fax.TabIndex = 5
+        '
+        'Label5
+        '
+        Me.Label5.AutoSize = True
+        Me.Label5.Location = New System.Drawing.Point(103, 227)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(41, 12)
+        Me.Label5.TabIndex = 45
+        Me.Label5.Text = "传真："
+        '
+        'Phone
+        '
+        Me.Phone.Location = New System.Drawing.Point(88, 131)
+        Me.Phone.Name = "Phone"
+        Me.Phone.Size = New System.Drawing.Size(106, 21)
+        Me.Phone.TabIndex = 4
+        '
+        'Label6
+        '
+        Me.Label6.AutoSize = True
+        Me.Label6.Location = New System.Drawing.Point(17, 133)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(41, 12)
+        Me.Label6.TabIndex = 43
+        Me.Label6.Text = "电话："
+        '
+        'CmbProviderType
+        '
+        Me.CmbProviderType.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.CmbProviderType.FormattingEnabled = True
+        Me.CmbProviderType.Location = New System.Drawing.Point(88, 78)
+        Me.CmbProviderType.Name = "CmbProviderType"
+        Me.CmbProviderType.Size = New System.Drawing.Size(106, 20)
+        Me.CmbProviderType.TabIndex = 2
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Controls.Add(Me.Label17)
+        Me.GroupBox1.Controls.Add(Me.Label16)
+        Me.GroupBox1.Controls.Add(Me.Email)
+        Me.GroupBox1.Controls.Add(Me.Label9)
+        Me.GroupBox1.Controls.Add(Me.Fax)
+        Me.GroupBox1.Controls.Add(Me.Explain)
+        Me.GroupBox1.Controls.Add(Me.Label15)
+        Me.GroupBox1.Controls.Add(Me.Address)
+        Me.GroupBox1.Controls.Add(Me.Label14)
+        Me.GroupBox1.Controls.Add(Me.BankID)
+        Me.GroupBox1.Controls.Add(Me.BelongTo)
+        Me.GroupBox1.Controls.Add(Me.Label13)
+        Me.GroupBox1.Controls.Add(Me.OpenBank)
+        Me.GroupBox1.Controls.Add(Me.Label12)
+        Me.GroupBox1.Controls.Add(Me.Label11)
+        Me.GroupBox1.Controls.Add(Me.TaxLaw)
+        Me.GroupBox1.Controls.Add(Me.Label10)
+        Me.GroupBox1.Controls.Add(Me.NetAddress)
+        Me.GroupBox1.Controls.Add(Me.Label8)
+        Me.GroupBox1.Controls.Add(Me.PostCode)
+        Me.GroupBox1.Controls.Add(Me.Label7)
+        Me.GroupBox1.Controls.Add(Me.Label5)
+        Me.GroupBox1.Controls.Add(Me.Phone)
+        Me.GroupBox1.Controls.Add(Me.Label6)
+        Me.GroupBox1.Controls.Add(Me.CmbProviderType)
+        Me.GroupBox1.Controls.Add(Me.Label4)
+        Me.GroupBox1.Controls.Add(Me.ConnectMan)
+        Me.GroupBox1.Controls.Add(Me.Label3)
+        Me.GroupBox1.Controls.Add(Me.ProviderName)
+        Me.GroupBox1.Controls.Add(Me.Label2)
+        Me.GroupBox1.Controls.Add(Me.ProviderID)
+        Me.GroupBox1.Controls.Add(Me.Label1)
+        Me.GroupBox1.Location = New System.Drawing.Point(14, 12)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(511, 217)
+        Me.GroupBox1.TabIndex = 2
+        Me.GroupBox1.TabStop = False
+        Me.GroupBox1.Text = "供应商信息"
+        '
+        'Label17
+        '
+        Me.Label17.AutoSize = True
+        Me.Label17.Location = New System.Drawing.Point(210, 191)
+        Me.Label17.Name = "Label17"
+        Me.Label17.Size = New System.Drawing.Size(41, 12)
+        Me.Label17.TabIndex = 77
+        Me.Label17.Text = "备注："
+        '
+        'Label16
+        '
+        Me.Label16.AutoSize = True
+        Me.Label16.Location = New System.Drawing.Point(17, 161)
+        Me.Label16.Name = "Label16"
+        Me.Label16.Size = New System.Drawing.Size(41, 12)
+        Me.Label16.TabIndex = 76
+        Me.Label16.Text = "传真："
+        '
+        'Email
+        '
+        Me.Email.Location = New System.Drawing.Point(276, 22)
+        Me.Email.Name = "Email"
+        Me.Email.Size = New System.Drawing.Size(218, 21)
+        Me.Email.TabIndex = 7
+        '
+        'Label9
+        '
+        Me.Label9.AutoSize = True
+        Me.Label9.Location = New System.Drawing.Point(210, 25)
+        Me.Label9.Name = "Label9"
+        Me.Label9.Size = New System.Drawing.Size(47, 12)
+        Me.Label9.TabIndex = 74
+        Me.Label9.Text = "Email："
+        '
+        'Explain
+        '
+        Me.Explain.Location = New System.Drawing.Point(276, 188)
+        Me.Explain.Name = "Explain"
+        Me.Explain.Size = New System.Drawing.Size(218, 21)
+        Me.Explain.TabIndex = 14
+        '
+        'Label15
+        '
+        Me.Label15.AutoSize = True
+        Me.Label15.Location = New System.Drawing.Point(296, 261)
+        Me.Label15.Name = "Label15"
+        Me.Label15.Size = New System.Drawing.Size(41, 12)
+        Me.Label15.TabIndex = 72
+        Me.Label15.Text = "备注："
+        '
+        'Address
+        '
+        Me.Address.Location = New System.Drawing.Point(276, 161)
+        Me.Address.Name = "Address"
+        Me.Address.Size = New System.Drawing.Size(218, 21)
+        Me.Address.TabIndex = 13
+        '
+        'Label14
+        '
+        Me.Label14.AutoSize = True
+        Me.Label14.Location = New System.Drawing.Point(210, 161)
+        Me.Label14.Name = "Label14"
+        Me.Label14.Size = New System.Drawing.Size(41, 12)
+        Me.Label14.TabIndex = 70
+        Me.Label14.Text = "地址："
+        '
+        'BankID
+        '
+        Me.BankID.Location = New System.Drawing.Point(276, 104)
+        Me.BankID.Name = "BankID"
+        Me.BankID.Size = New System.Drawing.Size(218, 21)
+        Me.BankID.TabIndex = 11
+        '
+        'BelongTo
+        '
+        Me.BelongTo.Location = New System.Drawing.Point(276, 131)
+        Me.BelongTo.Name = "BelongTo"
+        Me.BelongTo.Size = New System.Drawing.Size(218, 21)
+        Me.BelongTo.TabIndex = 12
+        '
+        'Label13
+        '
+        Me.Label13.AutoSize = True
+        Me.Label13.Location = New System.Drawing.Point(210, 140)
+        Me.Label13.Name = "Label13"
+        Me.Label13.Size = New System.Drawing.Size(65, 12)
+        Me.Label13.TabIndex = 67
+        Me.Label13.Text = "所属地区："
+        '
+        'OpenBank
+        '
+        Me.OpenBank.Location = New System.Drawing.Point(407, 78)
+        Me.OpenBank.Name = "OpenBank"
+        Me.OpenBank.Size = New System.Drawing.Size(87, 21)
+        Me.OpenBank.TabIndex = 10
+        '
+        'Label12
+        '
+        Me.Label12.AutoSize = True
+        Me.Label12.Location = New System.Drawing.Point(360, 86)
+        Me.Label12.Name = "Label12"
+        Me.Label12.Size = New System.Drawing.Size(53, 12)
+        Me.Label12.TabIndex = 65
+        Me.Label12.Text = "开户行："
+        '
+        'Label11
+        '
+        Me.Label11.AutoSize = True
+        Me.Label11.Location = New System.Drawing.Point(210, 116)
+        Me.Label11.Name = "Label11"
+        Me.Label11.Size = New System.Drawing.Size(65, 12)
+        Me.Label11.TabIndex = 64
+        Me.Label11.Text = "银行帐号："
+        '
+        'TaxLaw
+        '
+        Me.TaxLaw.Location = New System.Drawing.Point(276, 78)
+        Me.TaxLaw.Name = "TaxLaw"
+        Me.TaxLaw.Size = New System.Drawing.Size(78, 21)
+        Me.TaxLaw.TabIndex = 9
+        '
+        'Label10
+        '
+        Me.Label10.AutoSize = True
+        Me.Label10.Location = New System.Drawing.Point(210, 86)
+        Me.Label10.Name = "Label10"
+        Me.Label10.Size = New System.Drawing.Size(41, 12)
+        Me.Label10.TabIndex = 62
+        Me.Label10.Text = "税号："
+        '
+        'NetAddress
+        '
+        Me.NetAddress.Location = New System.Drawing.Point(276, 52)
+        Me.NetAddress.Name = "NetAddress"
+        Me.NetAddress.Size = New System.Drawing.Size(218, 21)
+        Me.NetAddress.TabIndex = 8
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.Location = New System.Drawing.Point(17, 108)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(53, 12)
+        Me.Label4.TabIndex = 41
+        Me.Label4.Text = "联系人："
+        '
+        'ConnectMan
+        '
+        Me.ConnectMan.Location = New System.Drawing.Point(88, 104)
+        Me.ConnectMan.Name = "ConnectMan"
+        Me.ConnectMan.Size = New System.Drawing.Size(106, 21)
+        Me.ConnectMan.TabIndex = 3
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.Location = New System.Drawing.Point(17, 81)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(77, 12)
+        Me.Label3.TabIndex = 40
+        Me.Label3.Text = "供应商类型："
+        '
+        'ProviderName
+        '
+        Me.ProviderName.Location = New System.Drawing.Point(88, 52)
+        Me.ProviderName.Name = "ProviderName"
+        Me.ProviderName.Size = New System.Drawing.Size(106, 21)
+        Me.ProviderName.TabIndex = 1
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Location = New System.Drawing.Point(17, 55)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(77, 12)
+        Me.Label2.TabIndex = 2
+        Me.Label2.Text = "供应商名称："
+        '
+        'ProviderID
+        '
+        Me.ProviderID.Location = New System.Drawing.Point(88, 22)
+        Me.ProviderID.Name = "ProviderID"
+        Me.ProviderID.Size = New System.Drawing.Size(106, 21)
+        Me.ProviderID.TabIndex = 0
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(17, 25)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(77, 12)
+        Me.Label1.TabIndex = 0
+        Me.Label1.Text = "供应商编号："
+        '
+        'Button2
+        '
+        Me.Button2.Image = CType(resources.GetObject("Button2.Image"), System.Drawing.Image)
+        Me.Button2.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Button2.Location = New System.Drawing.Point(436, 239)
+        Me.Button2.Name = "Button2"
+        Me.Button2.Size = New System.Drawing.Size(72, 23)
+        Me.Button2.TabIndex = 3
+        Me.Button2.Text = "保存(&S)"
+        Me.Button2.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'ProviderEdit
+        '
+        Me.AcceptButton = Me.Button2
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(537, 278)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.Button2)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "ProviderEdit"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "供应商添加／修改"
+        Me.TopMost = True
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox1.PerformLayout()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Public WithEvents Label8 As System.Windows.Forms.Label
+    Public WithEvents PostCode As System.Windows.Forms.TextBox
+    Public WithEvents Label7 As System.Windows.Forms.Label
+    Public WithEvents Fax As System.Windows.Forms.TextBox
+    Public WithEvents Label5 As System.Windows.Forms.Label
+    Public WithEvents Phone As System.Windows.Forms.TextBox
+    Public WithEvents Label6 As System.Windows.Forms.Label
+    Public WithEvents CmbProviderType As System.Windows.Forms.ComboBox
+    Public WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Public WithEvents Email As System.Windows.Forms.TextBox
+    Public WithEvents Label9 As System.Windows.Forms.Label
+    Public WithEvents Explain As System.Windows.Forms.TextBox
+    Public WithEvents Label15 As System.Windows.Forms.Label
+    Public WithEvents Address As System.Windows.Forms.TextBox
+    Public WithEvents Label14 As System.Windows.Forms.Label
+    Public WithEvents BankID As System.Windows.Forms.TextBox
+    Public WithEvents BelongTo As System.Windows.Forms.TextBox
+    Public WithEvents Label13 As System.Windows.Forms.Label
+    Public WithEvents OpenBank As System.Windows.Forms.TextBox
+    Public WithEvents Label12 As System.Windows.Forms.Label
+    Public WithEvents Label11 As System.Windows.Forms.Label
+    Public WithEvents TaxLaw As System.Windows.Forms.TextBox
+    Public WithEvents Label10 As System.Windows.Forms.Label
+    Public WithEvents NetAddress As System.Windows.Forms.TextBox
+    Public WithEvents Label4 As System.Windows.Forms.Label
+    Public WithEvents ConnectMan As System.Windows.Forms.TextBox
+    Public WithEvents Label3 As System.Windows.Forms.Label
+    Public WithEvents ProviderName As System.Windows.Forms.TextBox
+    Public WithEvents Label2 As System.Windows.Forms.Label
+    Public WithEvents ProviderID As System.Windows.Forms.TextBox
+    Public WithEvents Label1 As System.Windows.Forms.Label
+    Public WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+End Class
