@@ -3,7 +3,7 @@ Imports System.Data.OleDb
 
 Public Class Material
     '数据库操作对象,主要用于访问数据库
-    Private OperatData As New Almenex.Operation(Connection.Connect)
+    Private OperatData As New Wuming.Operation(Connection.Connect)
 
     Public Sub FillData()
         Dim Strsql As String, dataadapter As OleDb.OleDbDataAdapter, dataset As DataSet

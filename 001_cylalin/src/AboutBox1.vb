@@ -1,0 +1,12 @@
+Public NotInheritable Class AboutBox1
+
+    Private Sub AboutBox1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.Text = "关于 " & My.Application.Info.ProductName
+        Me.LabelProductName.Text = My.Application.Info.ProductName
+        Me.LabelVersion.Text = "版本 " & My.Application.Info.Version.ToString
+    End Sub
+
+    Private Sub OKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
+        Me.Close()
+    End Sub
+End Class
