@@ -1,0 +1,99 @@
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Drives the program's windows as a user does: steps run on a thread of their own with a message
+''' loop, and each modal window (a dialog or a message box) is answered as it shows.
+''' </summary>
+Public Module Ui
+    Public ReadOnly Database As String = IO.Path.Combine(Application.StartupPath, "Database.mdb")
+
+    ''' <summary>
+    ''' Runs Steps on a new STA thread, from a fresh copy of the empty database, and rethrows what
+    ''' they throw. The program keeps its database beside the running executable, which here is
+    ''' the test host.
+    ''' </summary>
+    Public Sub Run(ByVal Steps As Action)
+        Access.Connection.Close()
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Empty.mdb"), Database, True)
+        Dim Failure As Exception = Nothing
+        Dim Worker As New Thread(Sub()
+                                     Try
+                                         Steps()
+                                     Catch ex As Exception
+                                         Failure = ex
+                                     End Try
+                                 End Sub)
+        Worker.SetApartmentState(ApartmentState.STA)
+        Worker.IsBackground = True
+        Worker.Start()
+        If Not Worker.Join(120000) Then Throw New TimeoutException("the steps did not finish")
+        If Failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(Failure).Throw()
+    End Sub
+
+    ''' <summary>
+    ''' Does Act. Each modal window that shows meanwhile is handed to the next of Answers (one
+    ''' past the last is closed). Returns the message of each window: a message box's text, or a
+    ''' dialog's title.
+    ''' </summary>
+    Public Function Answer(ByVal Act As Action, ByVal ParamArray Answers() As Action(Of Form)) As List(Of String)
+        Dim Seen As New List(Of Form), Messages As New List(Of String)
+        Dim Watch As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler Watch.Tick, Sub()
+                                   For Each Shown As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If Shown.Modal AndAlso Shown.Visible AndAlso Not Seen.Contains(Shown) Then
+                                           Seen.Add(Shown)
+                                           Messages.Add(Message(Shown))
+                                           Dim Reply As Action(Of Form) = If(Seen.Count <= Answers.Length, Answers(Seen.Count - 1), AddressOf Ok)
+                                           ' Answered from the message queue, so that a window the answer opens is watched too.
+                                           Shown.BeginInvoke(Reply, Shown)
+                                       End If
+                                   Next
+                               End Sub
+        Watch.Start()
+        Try
+            Act()
+        Finally
+            Watch.Stop()
+        End Try
+        Return Messages
+    End Function
+
+    Private Function Message(ByVal Shown As Form) As String
+        Dim Text As Reflection.FieldInfo = Shown.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Return If(Text Is Nothing, Shown.Text, CStr(Text.GetValue(Shown)))
+    End Function
+
+    ''' <summary>
+    ''' Presses the window's button that gives Result.
+    ''' </summary>
+    Public Sub Press(ByVal Shown As Form, ByVal Result As DialogResult)
+        For Each Control As Control In Shown.Controls
+            If TypeOf Control Is Button AndAlso CType(Control, Button).DialogResult = Result Then
+                CType(Control, Button).PerformClick()
+                Exit Sub
+            End If
+        Next
+        Shown.DialogResult = Result
+    End Sub
+
+    Public Sub Ok(ByVal Shown As Form)
+        Press(Shown, DialogResult.OK)
+    End Sub
+
+    Public Sub Yes(ByVal Shown As Form)
+        Press(Shown, DialogResult.Yes)
+    End Sub
+
+    ''' <summary>
+    ''' Lets the message loop run for a while: timers tick and lists fill.
+    ''' </summary>
+    Public Sub Pump(Optional ByVal Milliseconds As Integer = 400)
+        Dim Until As Date = Now.AddMilliseconds(Milliseconds)
+        Do While Now < Until
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop
+    End Sub
+End Module
