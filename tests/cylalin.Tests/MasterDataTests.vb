@@ -19,6 +19,12 @@ Public Class MasterDataTests
                    Assert.Equal("添加配件材料信息成功！", Messages(1))
                    Assert.Equal("刹车片", Access.MaterialInfo.ListView1.Items(0).SubItems(1).Text)
                    Assert.Equal("12.5", Access.MaterialInfo.ListView1.Items(0).SubItems(4).Text)
+                   Ui.Pick(Access.MaterialInfo.ListView1, 0)
+                   Assert.Equal("刹车片", Access.MaterialInfo.MaterialName.Text)
+                   Messages = Ui.Answer(Sub() Access.MaterialInfo.删除DToolStripMenuItem.PerformClick(), AddressOf Ui.Yes)
+                   Ui.Pump()
+                   Assert.Equal(0, Access.MaterialInfo.ListView1.Items.Count)
+                   Assert.Equal("0", New Wuming.Operation(Access.Connection.Connect).GetUniqueValue("select count(*) from 配件材料"))
                End Sub)
     End Sub
 End Class

@@ -87,6 +87,18 @@ Public Module Ui
     End Sub
 
     ''' <summary>
+    ''' Picks a row of a list as a right click on it does: selects and focuses it, then raises the
+    ''' list's Click and MouseUp.
+    ''' </summary>
+    Public Sub Pick(ByVal List As ListView, ByVal Index As Integer)
+        List.Items(Index).Selected = True
+        List.Items(Index).Focused = True
+        Dim Flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        GetType(Control).GetMethod("OnClick", Flags).Invoke(List, {EventArgs.Empty})
+        GetType(Control).GetMethod("OnMouseUp", Flags).Invoke(List, {New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0)})
+    End Sub
+
+    ''' <summary>
     ''' Lets the message loop run for a while: timers tick and lists fill.
     ''' </summary>
     Public Sub Pump(Optional ByVal Milliseconds As Integer = 400)
