@@ -16,9 +16,9 @@ Public Class PrintSale
 
     Private Sub PrintMaterial_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim rpt As New RptSale
-        ' Reads every row of 销售记录 with no condition; columns must match the fields RptSale was
+        ' Reads the rows of 销售记录 matching KeyString; columns must match the fields RptSale was
         ' designed with.
-        rpt.SetDataSource(OperatData.GetDataTable("select 单号,客户编号,客户名称,业务员 ,总额,已收,日期,状态,说明 from 销售记录"))
+        rpt.SetDataSource(OperatData.GetDataTable("select 单号,客户编号,客户名称,业务员 ,总额,已收,日期,状态,说明 from 销售记录 Where " & KeyString))
         CrystalReportViewer1.ReportSource = rpt
     End Sub
 End Class
