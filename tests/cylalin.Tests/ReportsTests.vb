@@ -60,6 +60,32 @@ Public Class ReportsTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Purchased is the purchase lines less the purchase returns, sold the sale lines less the sale
+    ''' returns, in stock the one less the other: 0 for a part without lines, below 0 when more
+    ''' was sold than bought.
+    ''' </summary>
+    <Fact>
+    Public Sub StockIsPurchasesLessReturnsLessSales()
+        Ui.Run(Sub()
+                   Dim Db As Wuming.Operation = Data()
+                   For Each Part As String In {"P1", "P2", "P3"}
+                       Db.InsertRecords("insert into 配件材料 (编号,名称,品牌,型号) values ('" & Part & "','','','')")
+                   Next
+                   Db.InsertRecords("insert into 采购配件材料 (配件编号,数量) values ('P1',6)")
+                   Db.InsertRecords("insert into 采购配件材料 (配件编号,数量) values ('P1',4)")
+                   Db.InsertRecords("insert into 采购退货配件材料 (配件编号,数量) values ('P1',2)")
+                   Db.InsertRecords("insert into 销售记录材料 (材料编号,数量) values ('P1',4)")
+                   Db.InsertRecords("insert into 销售退货记录材料 (材料编号,数量) values ('P1',1)")
+                   Db.InsertRecords("insert into 销售记录材料 (材料编号,数量) values ('P3',2)")
+                   Access.InWaCount.Dispose()
+                   Access.InWaCount = New InWaMaterial
+                   Access.InWaCount.Show()
+                   Ui.Pump()
+                   Assert.Equal({"P1||||8|3|5", "P2||||0|0|0", "P3||||0|2|-2"}, Listed(Access.InWaCount.ListView1))
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub CountMoneyShowsTheSixTotalsWritesThemAndPrintsThem()
         Ui.Run(Sub()
@@ -131,6 +157,28 @@ Public Class ReportsTests
                    Assert.Equal({"B2"}, Report(Sub() Main.销售记录报表SToolStripMenuItem.PerformClick(), "OrderID", "B"))
                    Assert.Equal({"B2"}, Report(Sub() Main.销售订单报表OToolStripMenuItem.PerformClick(), "OrderID", "B"))
                    Assert.Equal({"B2"}, Report(Sub() Main.销售退货报表RToolStripMenuItem.PerformClick(), "OrderID", "B"))
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Each box filled in a condition dialog keeps the rows whose field holds its text, quotes
+    ''' included; all filled boxes must match. Opened here from the 配件采购 screen's 打印.
+    ''' </summary>
+    <Fact>
+    Public Sub ConditionKeepsTheRowsMatchingEveryFilledBox()
+        Ui.Run(Sub()
+                   Data().InsertRecords("insert into 采购记录 (单号,供应商编号,供应商名称,导购员) values ('A1','V1','O''Neil 汽配','王五')")
+                   Data().InsertRecords("insert into 采购记录 (单号,供应商编号,供应商名称,导购员) values ('B2','V2','李氏','赵六')")
+                   Access.BuyMessage.Dispose()
+                   Access.BuyMessage = New Buy
+                   Access.BuyMessage.Show()
+                   Ui.Pump()
+                   Dim Print As Action = Sub() Access.BuyMessage.打印PToolStripMenuItem.PerformClick()
+                   Assert.Equal({"A1", "B2"}, Report(Print))
+                   Assert.Equal({"A1"}, Report(Print, "ProviderName", "O'Neil"))
+                   Assert.Equal({"B2"}, Report(Print, "CmbBuyMan", "赵", "ProviderID", "2"))
+                   Assert.Empty(Report(Print, "CmbBuyMan", "王", "ProviderID", "V2"))
+                   Assert.Empty(Report(Print, "OrderID", "ZZ"))
                End Sub)
     End Sub
 End Class
