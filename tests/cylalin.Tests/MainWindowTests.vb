@@ -26,4 +26,74 @@ Public Class MainWindowTests
                    Assert.Equal(Now.Month > 6, Main.IsDisposed)
                End Sub)
     End Sub
+    ''' <summary>
+    ''' Opens the parts screen as its menu item does, behind the trial check.
+    ''' </summary>
+    Private Function OpenParts() As MainFrm
+        Dim Main As MainFrm = cylalin.My.MyProject.Forms.MainFrm
+        Access.MaterialInfo.Dispose()
+        Access.MaterialInfo = New Material
+        Access.MaterialInfo.Show()
+        Ui.Pump()
+        Return Main
+    End Function
+
+    Private Function Buttons(ByVal Main As MainFrm) As Boolean()
+        Return {Main.ToolAdd.Enabled, Main.ToolEdit.Enabled, Main.ToolDel.Enabled, Main.ToolFind.Enabled, Main.ToolPrint.Enabled}
+    End Function
+
+    ''' <summary>
+    ''' Answers a file dialog as a user does: types the file's name and presses Save or Open.
+    ''' </summary>
+    Private Function Choose(ByVal File As String) As Action(Of Form)
+        Return Sub(Shown)
+                   Shown.Controls.OfType(Of ComboBox).First(Function(Box) Box.GetType() Is GetType(ComboBox) AndAlso Box.DropDownStyle = ComboBoxStyle.DropDown).Text = File
+                   CType(Shown.AcceptButton, Button).PerformClick()
+               End Sub
+    End Function
+
+    <Fact>
+    Public Sub ToolbarActsOnTheOpenScreen()
+        Ui.Run(Sub()
+                   Dim Main As MainFrm = OpenParts()
+                   Dim Messages As List(Of String) = Ui.Answer(Sub() Main.ToolAdd.PerformClick(),
+                                                               Sub(Shown)
+                                                                   CType(Shown, MaterialEdit).MaterialName.Text = "刹车片"
+                                                                   CType(Shown, MaterialEdit).Button2.PerformClick()
+                                                               End Sub)
+                   Ui.Pump()
+                   Assert.Equal("添加配件材料信息成功！", Messages(1))
+                   Ui.Pick(Access.MaterialInfo.ListView1, 0)
+                   Assert.Equal({True, True, True, True, True}, Buttons(Main))
+                   Messages = Ui.Answer(Sub() Main.ToolEdit.PerformClick())
+                   Messages.AddRange(Ui.Answer(Sub() Main.ToolFind.PerformClick()))
+                   Assert.Equal({"配件添加/修改", New MaterialFind().Text}, Messages)
+                   Main.ToolPrint.PerformClick()
+                   Ui.Pump()
+                   Assert.Equal(1, Access.MaterialPrint.CrystalReportViewer1.Grid.Rows.Count)
+                   Ui.Answer(Sub() Main.ToolDel.PerformClick(), AddressOf Ui.Yes)
+                   Assert.Equal("0", New Wuming.Operation(Access.Connection.Connect).GetUniqueValue("select count(*) from 配件材料"))
+                   Main.ToolSurplus.PerformClick()
+                   Assert.Same(Main, Access.InWaCount.MdiParent)
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Each screen enables the buttons it serves; closing it clears them. Timer1 copies the
+    ''' buttons to the side-panel links.
+    ''' </summary>
+    <Fact>
+    Public Sub ScreensSetTheButtonsAndTimerCopiesThemToTheLinks()
+        Ui.Run(Sub()
+                   Dim Main As MainFrm = OpenParts()
+                   Dim Links As Func(Of Boolean()) = Function() {Main.Tools1.Link(1), Main.Tools1.Link(2), Main.Tools1.Link(3), Main.Tools1.Link(4), Main.Tools2.Link(4)}
+                   Assert.Equal({True, False, False, True, True}, Buttons(Main))
+                   Ui.Pump(700)
+                   Assert.Equal(Buttons(Main), Links())
+                   Access.MaterialInfo.Close()
+                   Assert.Null(Main.ToolMenuAdd)
+                   Ui.Pump(700)
+                   Assert.Equal({False, False, False, False, False}, Links())
+               End Sub)
+    End Sub
 End Class
