@@ -505,8 +505,9 @@ Public Class MainFrm
                 If Trim(backup.FileName) <> "" Then
                     ' The database is copied while the connection stays open. AllDialogs shows the
                     ' shell's progress and prompts, and DoNothing means cancelling there raises no
-                    ' exception.
-                    My.Computer.FileSystem.CopyFile(Application.StartupPath + "\Database.mdb", _
+                    ' exception. FileIO.FileSystem is called straight, as My.Computer's proxy with UI
+                    ' options copies a directory instead under Mono.
+                    Microsoft.VisualBasic.FileIO.FileSystem.CopyFile(Application.StartupPath + "\Database.mdb", _
                                                     backup.FileName, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, _
                                                     Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
                     MsgBox("备份成功！", MsgBoxStyle.Information, "提示")
@@ -524,7 +525,7 @@ Public Class MainFrm
                     ' The same restore sequence as the BackUp menu item: close the connection,
                     ' copy the file over Database.mdb, then close the window.
                     Connection.Close()
-                    My.Computer.FileSystem.CopyFile(NewFile.FileName, Application.StartupPath + "\Database.mdb", _
+                    Microsoft.VisualBasic.FileIO.FileSystem.CopyFile(NewFile.FileName, Application.StartupPath + "\Database.mdb", _
                                                     Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, _
                                                     Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
                     MsgBox("恢复成功，程序将自动关闭，请重新打开以自动刷新数据库！", MsgBoxStyle.Information, "提示")

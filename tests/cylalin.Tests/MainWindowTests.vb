@@ -96,4 +96,80 @@ Public Class MainWindowTests
                    Assert.Equal({False, False, False, False, False}, Links())
                End Sub)
     End Sub
+    <Fact>
+    Public Sub SidePanelLinksActLikeTheToolbarAndOpenTheirScreens()
+        Ui.Run(Sub()
+                   Dim Main As MainFrm = OpenParts()
+                   Dim Messages As List(Of String) = Ui.Answer(Sub()
+                                                                   LordaniaTests.Click(Main.Tools1, 1)
+                                                                   LordaniaTests.Click(Main.Tools1, 4)
+                                                                   LordaniaTests.Click(Main.Tools3, 2)
+                                                                   LordaniaTests.Click(Main.Tools3, 3)
+                                                                   LordaniaTests.Click(Main.Tools3, 4)
+                                                               End Sub)
+                   Assert.Equal({"配件添加/修改", "配件  查找", "使用流程", "由于您还没有注册正版软件，所以现在不提供技术支持！", "请与智达软件公司联系！"}, Messages)
+                   LordaniaTests.Click(Main.Tools2, 4)
+                   Ui.Pump()
+                   Assert.True(Access.MaterialPrint.Visible)
+                   Dim Before As SaleOrder = Access.SaleOrderMessage
+                   LordaniaTests.Click(Main.Tools2, 3)
+                   Assert.True(Before.IsDisposed)
+                   Assert.Same(Main, Access.SaleOrderMessage.MdiParent)
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Tools4 link 1 copies the database to the chosen file; link 2 copies a chosen file over it
+    ''' and closes the window.
+    ''' </summary>
+    <Fact>
+    Public Sub BackupAndRestoreCopyTheDatabase()
+        Ui.Run(Sub()
+                   Dim Main As MainFrm = cylalin.My.MyProject.Forms.MainFrm
+                   Dim Data As New Wuming.Operation(Access.Connection.Connect)
+                   Dim Backup As String = IO.Path.Combine(IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName, "backup.wzj")
+                   Data.InsertRecords("insert into 员工档案 (姓名) values ('王五')")
+                   Dim Messages As List(Of String) = Ui.Answer(Sub() LordaniaTests.Click(Main.Tools4, 1), Choose(Backup))
+                   Assert.Equal({"数据库备份", "备份成功！"}, Messages)
+                   Assert.Equal(IO.File.ReadAllBytes(Ui.Database), IO.File.ReadAllBytes(Backup))
+                   Data.DeleteRecords("delete from 员工档案")
+                   Messages = Ui.Answer(Sub() LordaniaTests.Click(Main.Tools4, 2), Choose(Backup))
+                   Assert.Equal({"数据库恢复", "恢复成功，程序将自动关闭，请重新打开以自动刷新数据库！"}, Messages)
+                   Assert.True(Main.IsDisposed)
+                   Assert.Equal("王五", New Wuming.Operation(Access.Connection.Connect).GetUniqueValue("select 姓名 from 员工档案"))
+                   IO.Directory.Delete(IO.Path.GetDirectoryName(Backup), True)
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Tools4 link 4 closes the window only when the user says yes; 退出 closes it straight away.
+    ''' </summary>
+    <Fact>
+    Public Sub ExitAsksThenClosesAndTheMenuItemCloses()
+        Ui.Run(Sub()
+                   Dim Main As MainFrm = cylalin.My.MyProject.Forms.MainFrm
+                   Ui.Answer(Sub() LordaniaTests.Click(Main.Tools4, 4), Sub(Shown) Ui.Press(Shown, DialogResult.No))
+                   Assert.False(Main.IsDisposed)
+                   Assert.Equal({"是否要退出？"}, Ui.Answer(Sub() LordaniaTests.Click(Main.Tools4, 4), AddressOf Ui.Yes))
+                   Assert.True(Main.IsDisposed)
+                   Main = cylalin.My.MyProject.Forms.MainFrm
+                   Main.退出EToolStripMenuItem.PerformClick()
+                   Assert.True(Main.IsDisposed)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsAboutBox1()
+        Ui.Run(Sub()
+                   Dim Shown As New List(Of String)
+                   Dim Messages As List(Of String) = Ui.Answer(Sub() cylalin.My.MyProject.Forms.MainFrm.关于AToolStripMenuItem.PerformClick(),
+                                                               Sub(About)
+                                                                   Shown.Add(CType(About, AboutBox1).LabelProductName.Text)
+                                                                   Shown.Add(CType(About, AboutBox1).LabelVersion.Text)
+                                                                   CType(About, AboutBox1).OKButton.PerformClick()
+                                                               End Sub)
+                   Assert.Equal({"关于 cylalin"}, Messages)
+                   Assert.Equal({"cylalin", "版本 " & GetType(AboutBox1).Assembly.GetName().Version.ToString()}, Shown)
+               End Sub)
+    End Sub
 End Class
