@@ -26,6 +26,7 @@ Public Class MainWindowTests
                    Assert.Equal(Now.Month > 6, Main.IsDisposed)
                End Sub)
     End Sub
+
     ''' <summary>
     ''' Opens the parts screen as its menu item does, behind the trial check.
     ''' </summary>
@@ -67,7 +68,7 @@ Public Class MainWindowTests
                    Assert.Equal({True, True, True, True, True}, Buttons(Main))
                    Messages = Ui.Answer(Sub() Main.ToolEdit.PerformClick())
                    Messages.AddRange(Ui.Answer(Sub() Main.ToolFind.PerformClick()))
-                   Assert.Equal({"配件添加/修改", New MaterialFind().Text}, Messages)
+                   Assert.Equal({"配件添加/修改", "配件  查找"}, Messages)
                    Main.ToolPrint.PerformClick()
                    Ui.Pump()
                    Assert.Equal(1, Access.MaterialPrint.CrystalReportViewer1.Grid.Rows.Count)
@@ -96,6 +97,7 @@ Public Class MainWindowTests
                    Assert.Equal({False, False, False, False, False}, Links())
                End Sub)
     End Sub
+
     <Fact>
     Public Sub SidePanelLinksActLikeTheToolbarAndOpenTheirScreens()
         Ui.Run(Sub()
