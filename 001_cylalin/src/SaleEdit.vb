@@ -30,7 +30,6 @@ Public Class SaleEdit
             Exit Sub
         End If
         
-        Call SaveMaterial() '保存销售材料
         If IsAddRecord Then '判断是保存还是保存
             ' A number counts as taken if it exists in either the sales record table or the sales
             ' order table.
@@ -39,6 +38,7 @@ Public Class SaleEdit
                 Me.OrderID.Focus()
                 Exit Sub
             End If
+            Call SaveMaterial() '保存销售材料
             If OperatData.InsertRecords("insert into 销售记录 (单号,客户编号,客户名称,业务员,总额,已收,日期,状态,说明)  values ( '" & _
                     SqlStr(Trim(Me.OrderID.Text)) & "','" & SqlStr(Trim(Me.CmbGuestID.Text)) & "','" & SqlStr(Trim(Me.GuestName.Text)) & "','" & _
                     SqlStr(Trim(Me.CmbDutyMan.Text)) & "'," & Val(AllCount.Text) & "," & Val(AlreadyGet.Text) & ",'" & SqlStr(Trim(Me.DTHappen.Text)) & "','未审','" & _
@@ -61,6 +61,7 @@ Public Class SaleEdit
                 Me.OrderID.Focus()
                 Exit Sub
             End If
+            Call SaveMaterial() '保存销售材料
             ' The row is matched by KeyString, the number it was opened with, so the same
             ' statement can also rename it to the new number.
             If OperatData.UpdateRecords("Update  销售记录 Set 单号='" & SqlStr(Trim(Me.OrderID.Text)) & "',客户编号='" & SqlStr(Trim(Me.CmbGuestID.Text)) & _
