@@ -24,7 +24,6 @@ Public Class SaleOrderEdit
             OrderID.Focus()
             Exit Sub
         End If
-        SaveMaterial()
         If IsAddRecord = True Then  'ADD INTO THE NEW RECORDS
             ' A number counts as used if it appears in either 销售订单 or 销售记录; & "" makes a missing
             ' row compare as an empty string.
@@ -33,6 +32,7 @@ Public Class SaleOrderEdit
                 OrderID.Focus()
                 Exit Sub
             End If
+            SaveMaterial()
             ' A new order always starts as 未审.
             If OperatData.InsertRecords("insert into 销售订单 (单号,客户编号,客户名称,业务员,总额,已收,日期,开单日期,状态,说明)  values ( '" & SqlText(Trim(OrderID.Text)) & "','" & SqlText(Trim(CmbGuestID.Text)) & "','" & SqlText(Trim(GuestName.Text)) & "','" & SqlText(Trim(CmbDutyMan.Text)) & "'," & Val(AllCount.Text) & "," & Val(AlreadyGet.Text) & ",'" & SqlText(Trim(DTHappen.Text)) & "','" & SqlText(Trim(DateTimePicker1.Text)) & "','未审','" & SqlText(Trim(Explain.Text)) & "')") = True Then
                 MainFrm.ToolMenuReFresh.PerformClick()
@@ -50,6 +50,7 @@ Public Class SaleOrderEdit
                 OrderID.Focus()
                 Exit Sub
             End If
+            SaveMaterial()
             ' The Where clause matches the old key, KeyString, so 单号 itself can be changed.
             ' Success needs at least one affected row.
             If OperatData.UpdateRecords("Update  销售订单 Set 单号='" & SqlText(Trim(OrderID.Text)) & "',客户编号='" & SqlText(Trim(CmbGuestID.Text)) & "',客户名称='" & SqlText(Trim(GuestName.Text)) & "',业务员='" & SqlText(Trim(CmbDutyMan.Text)) & "',总额=" & Val(AllCount.Text) & ",已收=" & Val(AlreadyGet.Text) & ",日期='" & SqlText(Trim(DTHappen.Text)) & "',开单日期='" & SqlText(Trim(DateTimePicker1.Text)) & "',说明='" & SqlText(Trim(Explain.Text)) & "' Where 单号='" & SqlText(KeyString) & "'") > 0 Then
@@ -73,7 +74,7 @@ Public Class SaleOrderEdit
         While Records.Read
             CmbDutyMan.Items.Add(Records("姓名"))
         End While
-        DTHappen.Text = "1990-01-01"
+        DTHappen.Value = #1/1/1990#
     End Sub
     Private Sub Browse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Browse.Click
         Dim fl As MaterialSelectForSaleOrder = New MaterialSelectForSaleOrder
