@@ -206,4 +206,146 @@ Public Class SalesTests
                    Assert.Equal({"P2,机油,1,50", "P1,刹车片,2,40"}, Access.SortSale.ListView1.Items.Cast(Of ListViewItem).Select(AddressOf Texts))
                End Sub)
     End Sub
+
+    ''' <summary>
+    ''' Stock on hand is purchases less purchase returns less (sales less sales returns): here
+    ''' 10 - 2 - (7 - 1) = 2, in the sale's and the order's parts dialogs alike.
+    ''' </summary>
+    <Fact>
+    Public Sub StockCheckCountsReturnsBothWays()
+        Ui.Run(Sub()
+                   Seed()
+                   Db.InsertRecords("insert into 采购退货配件材料 (单号,配件编号,配件名称,数量,单价,总额) values ('BB-1','P1','刹车片',2,12,24)")
+                   Record("销售记录", "销售记录材料", "S-1", "已审", 7)
+                   Record("销售退货记录", "销售退货记录材料", "S-1", "已审", 1)
+                   Dim Screen As Sale = OpenSale()
+                   Dim Messages As List(Of String) = Ui.Answer(Sub() Screen.添加AToolStripMenuItem.PerformClick(),
+                                                               Sub(Shown)
+                                                                   CType(Shown, SaleEdit).Browse.PerformClick()
+                                                                   Assert.Equal("P1,刹车片,2,20,40", Texts(CType(Shown, SaleEdit).ListView1.Items.Cast(Of ListViewItem).Single()))
+                                                                   Shown.Close()
+                                                               End Sub,
+                                                               Sub(Shown)
+                                                                   Part("3")(Shown)
+                                                                   Part("2")(Shown)
+                                                               End Sub)
+                   Assert.Equal("编号P1的配件库存量不足！", Messages(2))
+                   Access.SaleOrderMessage.Dispose()
+                   Access.SaleOrderMessage = New SaleOrder
+                   Access.SaleOrderMessage.Show()
+                   Messages = Ui.Answer(Sub() Access.SaleOrderMessage.添加AToolStripMenuItem.PerformClick(),
+                                        Sub(Shown)
+                                            CType(Shown, SaleOrderEdit).Browse.PerformClick()
+                                            Shown.Close()
+                                        End Sub,
+                                        Sub(Shown)
+                                            Part("3")(Shown)
+                                            Shown.Close()
+                                        End Sub)
+                   Assert.Equal("编号P1配件库存量不足！", Messages(2))
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A new number already held by a sale or an order is refused, and the sale that holds it
+    ''' keeps its lines; so is an empty number.
+    ''' </summary>
+    <Fact>
+    Public Sub SaleRefusesAnEmptyOrExistingNumber()
+        Ui.Run(Sub()
+                   Seed()
+                   Record("销售记录", "销售记录材料", "S-1", "未审", 1)
+                   Db.InsertRecords("insert into 销售订单 (单号) values ('O-1')")
+                   Dim Screen As Sale = OpenSale()
+                   Dim Messages As List(Of String) = Ui.Answer(Sub() Screen.添加AToolStripMenuItem.PerformClick(),
+                                                               Sub(Shown)
+                                                                   Dim Edit As SaleEdit = Shown
+                                                                   Edit.Browse.PerformClick()
+                                                                   For Each Number As String In {"", "S-1", "O-1"}
+                                                                       Edit.OrderID.Text = Number
+                                                                       Edit.Button2.PerformClick()
+                                                                   Next
+                                                                   Edit.Close()
+                                                               End Sub, Part("2"))
+                   Assert.Equal({"单号不能为空！", "此单号已经存在，请重新输入！", "此单号已经存在，请重新输入！"}, Messages.Skip(2))
+                   Assert.Equal("1", Count("销售记录材料"))
+                   Assert.Equal("1", Count("销售记录"))
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Once audited, a sale or a sales return can be neither saved from its edit dialog nor
+    ''' deleted, and is audited once only; an unaudited sale still can.
+    ''' </summary>
+    <Fact>
+    Public Sub AuditBlocksEditAndDelete()
+        Ui.Run(Sub()
+                   Seed()
+                   Record("销售记录", "销售记录材料", "S-1", "未审", 1)
+                   Record("销售记录", "销售记录材料", "S-2", "未审", 1)
+                   Record("销售退货记录", "销售退货记录材料", "S-1", "已审", 1)
+                   Dim Screen As Sale = OpenSale()
+                   Ui.Pick(Screen.ListView1, 0)
+                   Dim Messages As List(Of String) = Ui.Answer(Sub() Screen.审核CToolStripMenuItem.PerformClick(), AddressOf Ui.Yes)
+                   Ui.Pump()
+                   Assert.Equal("审核信息成功！", Messages(1))
+                   Assert.Equal("S-2", Screen.ListView1.Items.Cast(Of ListViewItem).Single().Text)
+                   Screen.显示所有AToolStripMenuItem.PerformClick()
+                   Assert.Equal("S-1,已审", Screen.ListView1.Items(0).Text & "," & Screen.ListView1.Items(0).SubItems(7).Text)
+                   Ui.Pick(Screen.ListView1, 0)
+                   Messages = Ui.Answer(Sub()
+                                            Screen.审核CToolStripMenuItem.PerformClick()
+                                            Screen.删除DToolStripMenuItem.PerformClick()
+                                            Screen.修改EToolStripMenuItem.PerformClick()
+                                        End Sub, AddressOf Ui.Ok, AddressOf Ui.Ok, Sub(Shown) CType(Shown, SaleEdit).Button2.PerformClick())
+                   Assert.Equal({"该记录已审核！", "该记录已审核，无法删除！", "配件销售添加／修改", "该记录已审核，无法修改！"}, Messages)
+                   Ui.Pick(Screen.ListView1, 1)
+                   Messages = Ui.Answer(Sub() Screen.修改EToolStripMenuItem.PerformClick(),
+                                        Sub(Shown)
+                                            CType(Shown, SaleEdit).Explain.Text = "改"
+                                            CType(Shown, SaleEdit).Button2.PerformClick()
+                                        End Sub)
+                   Assert.Equal({"配件销售添加／修改", "修改销售信息成功！", "P1"}, Messages)
+                   Assert.Equal("改", Db.GetUniqueValue("select 说明 from 销售记录 where 单号='S-2'"))
+                   Ui.Pump()
+                   Ui.Pick(Screen.ListView1, 0)
+                   Ui.Answer(Sub() Screen.删除DToolStripMenuItem.PerformClick(), AddressOf Ui.Yes)
+                   Assert.Equal("S-1", Db.GetUniqueValue("select group_concat(单号) from 销售记录"))
+                   Assert.Equal("1", Count("销售记录材料"))
+                   Access.BackSaleMessage.Dispose()
+                   Access.BackSaleMessage = New BackSale
+                   Access.BackSaleMessage.Show()
+                   Access.BackSaleMessage.显示所有AToolStripMenuItem.PerformClick()
+                   Ui.Pick(Access.BackSaleMessage.ListView1, 0)
+                   Messages = Ui.Answer(Sub()
+                                            Access.BackSaleMessage.删除DToolStripMenuItem.PerformClick()
+                                            Access.BackSaleMessage.修改EToolStripMenuItem.PerformClick()
+                                        End Sub, AddressOf Ui.Ok, Sub(Shown) CType(Shown, BackSaleEdit).Button2.PerformClick())
+                   Assert.Equal({"该记录已审核，无法删除！", "销售退货添加/修改", "该记录已审核，无法修改！"}, Messages)
+                   Assert.Equal("1", Count("销售退货记录材料"))
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Auditing an order moves that order and its lines, and no other order's, into sales.
+    ''' </summary>
+    <Fact>
+    Public Sub OrderAuditMovesExactlyTheOrdersLines()
+        Ui.Run(Sub()
+                   Seed()
+                   Db.InsertRecords("insert into 销售订单 (单号,客户编号,总额,已收,状态) values ('O-1','G1',20,0,'未审')")
+                   Db.InsertRecords("insert into 销售订单 (单号,客户编号,总额,已收,状态) values ('O-2','G1',40,0,'未审')")
+                   Db.InsertRecords("insert into 销售订单材料 values ('O-1','P1','刹车片',1,0,20,20)")
+                   Db.InsertRecords("insert into 销售订单材料 values ('O-2','P1','刹车片',2,0,20,40)")
+                   Access.SaleOrderMessage.Dispose()
+                   Access.SaleOrderMessage = New SaleOrder
+                   Access.SaleOrderMessage.Show()
+                   Ui.Pump()
+                   Ui.Pick(Access.SaleOrderMessage.ListView1, 1)
+                   Ui.Answer(Sub() Access.SaleOrderMessage.审核CToolStripMenuItem.PerformClick(), AddressOf Ui.Yes)
+                   Assert.Equal("O-2,已审", String.Join(",", Db.GetDataTable("select 单号,状态 from 销售记录").Rows(0).ItemArray))
+                   Assert.Equal("O-2,2", Db.GetUniqueValue("select group_concat(单号 || ',' || cast(数量 as integer), ';') from 销售记录材料"))
+                   Assert.Equal("O-1,1", Db.GetUniqueValue("select group_concat(单号 || ',' || cast(数量 as integer), ';') from 销售订单 natural join 销售订单材料"))
+               End Sub)
+    End Sub
 End Class
