@@ -1,30 +1,243 @@
 Imports cylalin
 
+''' <summary>
+''' The master-data jobs (JOBS.md 5-14), driven through the screens, their context-menu items and
+''' their dialogs as a user drives them.
+''' </summary>
 Public Class MasterDataTests
+    Private Shared Function Db() As Wuming.Operation
+        Return New Wuming.Operation(Access.Connection.Connect)
+    End Function
+
+    Private Shared Function Column(ByVal List As ListView, ByVal Index As Integer) As String()
+        Return List.Items.Cast(Of ListViewItem).Select(Function(Row) Row.SubItems(Index).Text).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' The rows that the print window opened last shows, as the report viewer's grid holds them.
+    ''' </summary>
+    Private Shared Function Printed(Of T As Form)() As Integer
+        Dim Shown As Form = Application.OpenForms.OfType(Of T).Last()
+        Dim Viewer As Control = Shown.Controls.OfType(Of CrystalDecisions.Windows.Forms.CrystalReportViewer).Single()
+        Printed = CType(Viewer, CrystalDecisions.Windows.Forms.CrystalReportViewer).Grid.Rows.Count
+        Shown.Close()
+    End Function
+
     <Fact>
-    Public Sub MaterialAddSavesThePartAndListsIt()
+    Public Sub MaterialAddEditDeleteAndPrint()
         Ui.Run(Sub()
                    Access.MaterialInfo.Dispose()
                    Access.MaterialInfo = New Material
                    Access.MaterialInfo.Show()
                    Ui.Pump()
-                   Dim Messages As List(Of String) = Ui.Answer(Sub() Access.MaterialInfo.添加AToolStripMenuItem.PerformClick(),
-                                                               Sub(Shown)
-                                                                   Dim Edit As MaterialEdit = Shown
-                                                                   Edit.MaterialName.Text = "刹车片"
-                                                                   Edit.InPrice.Text = "12.5"
-                                                                   Edit.Button2.PerformClick()
-                                                               End Sub)
+                   Dim Screen As Material = Access.MaterialInfo
+                   Dim Messages As New List(Of String)
+                   For Each Name As String In {"刹车片", "机油"}
+                       Messages.AddRange(Ui.Answer(Sub() Screen.添加AToolStripMenuItem.PerformClick(),
+                                                   Sub(Shown)
+                                                       Dim Edit As MaterialEdit = Shown
+                                                       Edit.MaterialName.Text = Name
+                                                       Edit.InPrice.Text = "12.50"
+                                                       Edit.Button2.PerformClick()
+                                                   End Sub))
+                       Ui.Pump()
+                   Next
+                   Assert.Equal({"刹车片", "机油"}, Column(Screen.ListView1, 1))
+                   Assert.Equal("12.5", Screen.ListView1.Items(0).SubItems(4).Text)
+                   Ui.Pick(Screen.ListView1, 1)
+                   Assert.Equal("机油", Screen.MaterialName.Text)
+                   Messages.AddRange(Ui.Answer(Sub() Screen.修改EToolStripMenuItem.PerformClick(),
+                                               Sub(Shown)
+                                                   Dim Edit As MaterialEdit = Shown
+                                                   Assert.Equal("机油", Edit.MaterialName.Text)
+                                                   Edit.MaterialName.Text = "机油滤芯"
+                                                   Edit.Button2.PerformClick()
+                                               End Sub))
                    Ui.Pump()
-                   Assert.Equal("添加配件材料信息成功！", Messages(1))
-                   Assert.Equal("刹车片", Access.MaterialInfo.ListView1.Items(0).SubItems(1).Text)
-                   Assert.Equal("12.5", Access.MaterialInfo.ListView1.Items(0).SubItems(4).Text)
-                   Ui.Pick(Access.MaterialInfo.ListView1, 0)
-                   Assert.Equal("刹车片", Access.MaterialInfo.MaterialName.Text)
-                   Messages = Ui.Answer(Sub() Access.MaterialInfo.删除DToolStripMenuItem.PerformClick(), AddressOf Ui.Yes)
+                   Assert.Equal({"刹车片", "机油滤芯"}, Column(Screen.ListView1, 1))
+                   Screen.打印PToolStripMenuItem.PerformClick()
+                   Assert.Equal(2, Printed(Of PrintMaterial)())
+                   Ui.Pick(Screen.ListView1, 0)
+                   Messages.AddRange(Ui.Answer(Sub() Screen.删除DToolStripMenuItem.PerformClick(), AddressOf Ui.Yes))
                    Ui.Pump()
-                   Assert.Equal(0, Access.MaterialInfo.ListView1.Items.Count)
-                   Assert.Equal("0", New Wuming.Operation(Access.Connection.Connect).GetUniqueValue("select count(*) from 配件材料"))
+                   Assert.Equal(2, Messages.Where(Function(Text) Text = "添加配件材料信息成功！").Count())
+                   Assert.Contains("修改配件材料信息成功！", Messages)
+                   Assert.Equal({"机油滤芯"}, Column(Screen.ListView1, 1))
+                   Assert.Equal("机油滤芯|12.5", Db.GetUniqueValue("select 名称 || '|' || 进价 from 配件材料"))
+               End Sub)
+    End Sub
+    <Fact>
+    Public Sub EmployeeAddEditDeleteAndPrint()
+        Ui.Run(Sub()
+                   Dim Screen As New Employee
+                   Screen.Show()
+                   Ui.Pump()
+                   Dim Messages As New List(Of String)
+                   For Each Name As String In {"张三", "李四"}
+                       Messages.AddRange(Ui.Answer(Sub() Screen.添加AToolStripMenuItem.PerformClick(),
+                                                   Sub(Shown)
+                                                       Dim Edit As EmployeeEdit = Shown
+                                                       Edit.EmployeeName.Text = Name
+                                                       Edit.Phone.Text = "0571-1234"
+                                                       Edit.Button2.PerformClick()
+                                                   End Sub))
+                       Ui.Pump()
+                   Next
+                   Assert.Equal({"张三", "李四"}, Column(Screen.ListView1, 0))
+                   Ui.Pick(Screen.ListView1, 1)
+                   Assert.Equal("0571-1234", Screen.Phone.Text)
+                   Messages.AddRange(Ui.Answer(Sub() Screen.修改EToolStripMenuItem.PerformClick(),
+                                               Sub(Shown)
+                                                   Dim Edit As EmployeeEdit = Shown
+                                                   Edit.EmployeeName.Text = "王五"
+                                                   Edit.Button2.PerformClick()
+                                               End Sub))
+                   Ui.Pump()
+                   Assert.Equal({"张三", "王五"}, Column(Screen.ListView1, 0))
+                   Screen.打印PToolStripMenuItem.PerformClick()
+                   Assert.Equal(2, Printed(Of PrintEmployee)())
+                   Ui.Pick(Screen.ListView1, 0)
+                   Messages.AddRange(Ui.Answer(Sub() Screen.删除DToolStripMenuItem.PerformClick(), AddressOf Ui.Yes))
+                   Ui.Pump()
+                   Assert.Contains("修改员工档案成功！", Messages)
+                   Assert.Equal({"王五"}, Column(Screen.ListView1, 0))
+                   Assert.Equal("王五|0571-1234", Db.GetUniqueValue("select 姓名 || '|' || 电话 from 员工档案"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub GuestAddEditDeleteAndPrint()
+        Ui.Run(Sub()
+                   Access.GuestMessage.Dispose()
+                   Access.GuestMessage = New guest
+                   Access.GuestMessage.Show()
+                   Ui.Pump()
+                   Dim Screen As guest = Access.GuestMessage
+                   Dim Messages As New List(Of String), Birthday As String = ""
+                   For Each Name As String In {"甲公司", "乙公司"}
+                       Messages.AddRange(Ui.Answer(Sub() Screen.添加AToolStripMenuItem.PerformClick(),
+                                                   Sub(Shown)
+                                                       Dim Edit As GuestEdit = Shown
+                                                       Edit.GuestName.Text = Name
+                                                       Edit.DTBrithday.Value = New Date(1990, 5, 3)
+                                                       Birthday = Edit.DTBrithday.Text
+                                                       Edit.Button2.PerformClick()
+                                                   End Sub))
+                   Next
+                   Screen.刷新RToolStripMenuItem.PerformClick()
+                   Ui.Pump()
+                   Assert.Equal({"甲公司", "乙公司"}, Column(Screen.ListView1, 1))
+                   Ui.Pick(Screen.ListView1, 1)
+                   Assert.Equal("乙公司", Screen.GuestName.Text)
+                   Assert.Equal(Birthday, Screen.DTBrithday.Text)
+                   Messages.AddRange(Ui.Answer(Sub() Screen.修改EToolStripMenuItem.PerformClick(),
+                                               Sub(Shown)
+                                                   Dim Edit As GuestEdit = Shown
+                                                   Assert.Equal(New Date(1990, 5, 3), Edit.DTBrithday.Value.Date)
+                                                   Edit.GuestName.Text = "丙公司"
+                                                   Edit.Button2.PerformClick()
+                                               End Sub))
+                   Screen.刷新RToolStripMenuItem.PerformClick()
+                   Ui.Pump()
+                   Assert.Equal({"甲公司", "丙公司"}, Column(Screen.ListView1, 1))
+                   Screen.打印PToolStripMenuItem.PerformClick()
+                   Assert.Equal(2, Printed(Of PrintGuest)())
+                   Ui.Pick(Screen.ListView1, 0)
+                   Messages.AddRange(Ui.Answer(Sub() Screen.删除DToolStripMenuItem.PerformClick(), AddressOf Ui.Yes))
+                   Ui.Pump()
+                   Assert.Contains("修改客户信息成功！", Messages)
+                   Assert.Equal({"丙公司"}, Column(Screen.ListView1, 1))
+                   Assert.Equal("1", Db.GetUniqueValue("select count(*) from 客户信息 where 客户名称='丙公司'"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MemberAddEditDeleteAndPrint()
+        Ui.Run(Sub()
+                   Access.MemberMessage.Dispose()
+                   Access.MemberMessage = New MemberCard
+                   Access.MemberMessage.Show()
+                   Ui.Pump()
+                   Dim Screen As MemberCard = Access.MemberMessage
+                   Dim Messages As New List(Of String)
+                   For Each Name As String In {"赵一", "钱二"}
+                       Messages.AddRange(Ui.Answer(Sub() Screen.添加AToolStripMenuItem.PerformClick(),
+                                                   Sub(Shown)
+                                                       Dim Edit As MemberEdit = Shown
+                                                       Edit.GuestName.Text = Name
+                                                       Edit.DTIssueCard.Value = New Date(2020, 2, 29)
+                                                       Edit.Discount.Text = "0.80"
+                                                       Edit.Button2.PerformClick()
+                                                   End Sub))
+                   Next
+                   Screen.刷新RToolStripMenuItem.PerformClick()
+                   Ui.Pump()
+                   Assert.Equal({"赵一", "钱二"}, Column(Screen.ListView1, 2))
+                   Assert.Equal("0.8", Screen.ListView1.Items(0).SubItems(5).Text)
+                   Ui.Pick(Screen.ListView1, 1)
+                   Assert.Equal("钱二", Screen.GuestName.Text)
+                   Assert.Equal(New Date(2020, 2, 29), Screen.DTIssueCard.Value.Date)
+                   Messages.AddRange(Ui.Answer(Sub() Screen.修改EToolStripMenuItem.PerformClick(),
+                                               Sub(Shown)
+                                                   Dim Edit As MemberEdit = Shown
+                                                   Assert.Equal(New Date(2020, 2, 29), Edit.DTIssueCard.Value.Date)
+                                                   Edit.Discount.Text = "0.9"
+                                                   Edit.Button2.PerformClick()
+                                               End Sub))
+                   Screen.刷新RToolStripMenuItem.PerformClick()
+                   Ui.Pump()
+                   Assert.Equal({"0.8", "0.9"}, Column(Screen.ListView1, 5))
+                   Screen.打印PToolStripMenuItem.PerformClick()
+                   Assert.Equal(2, Printed(Of PrintMember)())
+                   Ui.Pick(Screen.ListView1, 0)
+                   Messages.AddRange(Ui.Answer(Sub() Screen.删除DToolStripMenuItem.PerformClick(), AddressOf Ui.Yes))
+                   Ui.Pump()
+                   Assert.Contains("修改会员信息成功！", Messages)
+                   Assert.Equal({"钱二"}, Column(Screen.ListView1, 2))
+                   Assert.Equal("0.9", Db.GetUniqueValue("select 折扣 from 会员信息"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ProviderAddEditDeleteAndPrint()
+        Ui.Run(Sub()
+                   Access.ProviderMessage.Dispose()
+                   Access.ProviderMessage = New Provider
+                   Access.ProviderMessage.Show()
+                   Ui.Pump()
+                   Dim Screen As Provider = Access.ProviderMessage
+                   Dim Messages As New List(Of String)
+                   For Each Name As String In {"东风配件", "南方汽配"}
+                       Messages.AddRange(Ui.Answer(Sub() Screen.添加AToolStripMenuItem.PerformClick(),
+                                                   Sub(Shown)
+                                                       Dim Edit As ProviderEdit = Shown
+                                                       Edit.ProviderName.Text = Name
+                                                       Edit.Fax.Text = "88"
+                                                       Edit.Button2.PerformClick()
+                                                   End Sub))
+                   Next
+                   Screen.刷新RToolStripMenuItem.PerformClick()
+                   Ui.Pump()
+                   Assert.Equal({"东风配件", "南方汽配"}, Column(Screen.ListView1, 1))
+                   Ui.Pick(Screen.ListView1, 1)
+                   Assert.Equal("南方汽配", Screen.ProviderName.Text)
+                   Messages.AddRange(Ui.Answer(Sub() Screen.修改EToolStripMenuItem.PerformClick(),
+                                               Sub(Shown)
+                                                   Dim Edit As ProviderEdit = Shown
+                                                   Edit.ProviderName.Text = "北方汽配"
+                                                   Edit.Button2.PerformClick()
+                                               End Sub))
+                   Screen.刷新RToolStripMenuItem.PerformClick()
+                   Ui.Pump()
+                   Assert.Equal({"东风配件", "北方汽配"}, Column(Screen.ListView1, 1))
+                   Screen.打印PToolStripMenuItem.PerformClick()
+                   Assert.Equal(2, Printed(Of PrintProvider)())
+                   Ui.Pick(Screen.ListView1, 0)
+                   Messages.AddRange(Ui.Answer(Sub() Screen.删除DToolStripMenuItem.PerformClick(), AddressOf Ui.Yes))
+                   Ui.Pump()
+                   Assert.Contains("修改供应商信息成功！", Messages)
+                   Assert.Equal({"北方汽配"}, Column(Screen.ListView1, 1))
+                   Assert.Equal("北方汽配|88", Db.GetUniqueValue("select 供应商名称 || '|' || 传真 from 供应商信息"))
                End Sub)
     End Sub
 End Class
