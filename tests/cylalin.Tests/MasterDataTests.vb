@@ -240,4 +240,95 @@ Public Class MasterDataTests
                    Assert.Equal("北方汽配|88", Db.GetUniqueValue("select 供应商名称 || '|' || 传真 from 供应商信息"))
                End Sub)
     End Sub
+    ''' <summary>
+    ''' Drives a category screen, opened modal as its menu item opens it: adds two names, is
+    ''' refused a duplicate and an empty name, renames the second, deletes the first. Returns the
+    ''' messages; Lists gets the list after the adds and at the end.
+    ''' </summary>
+    Private Shared Function DriveCategories(ByVal Screen As Form, ByVal Lists As List(Of String())) As List(Of String)
+        ' The screens' parts, Friend in some and Public in others, are reached by name.
+        Dim Part = Function(Owner As Form, Name As String) Owner.GetType().GetProperty(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(Owner)
+        Dim Click = Sub(Name As String) Part(Screen, Name).PerformClick()
+        Dim Save = Function(Name As String) As Action(Of Form)
+                       Return Sub(Edit As Form)
+                                  Part(Edit, "TypeName").Text = Name
+                                  Part(Edit, "Button2").PerformClick()
+                              End Sub
+                   End Function
+        Dim Refused As Action(Of Form) = Sub(Edit As Form)
+                                             Save("甲")(Edit)
+                                             Save(" ")(Edit)
+                                             Edit.Close()
+                                         End Sub
+        Dim Failure As Exception = Nothing
+        Dim Drive As Action(Of Form) = Sub(Shown)
+                                           Try
+                                               Ui.Pump()
+                                               For i As Integer = 1 To 3
+                                                   Click("添加AToolStripMenuItem")
+                                               Next
+                                               Click("刷新RToolStripMenuItem")
+                                               Ui.Pump()
+                                               Lists.Add(Column(Part(Screen, "ListView1"), 0))
+                                               Ui.Pick(Part(Screen, "ListView1"), 1)
+                                               Click("修改EToolStripMenuItem")
+                                               Ui.Pump()
+                                               Ui.Pick(Part(Screen, "ListView1"), 0)
+                                               Click("删除DToolStripMenuItem")
+                                               Click("刷新RToolStripMenuItem")
+                                               Ui.Pump()
+                                               Lists.Add(Column(Part(Screen, "ListView1"), 0))
+                                           Catch ex As Exception
+                                               Failure = ex
+                                           End Try
+                                           Shown.Close()
+                                       End Sub
+        DriveCategories = Ui.Answer(Sub() Screen.ShowDialog(), Drive, Save("甲"), AddressOf Ui.Ok, Save("乙"), AddressOf Ui.Ok,
+                         Refused, AddressOf Ui.Ok, AddressOf Ui.Ok, Save("丙"), AddressOf Ui.Ok, AddressOf Ui.Yes)
+        If Failure IsNot Nothing Then Throw Failure
+    End Function
+
+    Private Shared Sub AssertCategories(ByVal Messages As List(Of String), ByVal Lists As List(Of String()), ByVal Table As String, ByVal Saved As String)
+        Assert.Equal({"甲", "乙"}, Lists(0))
+        Assert.Equal({"丙"}, Lists(1))
+        Assert.Equal({"名称已经存在，请重新输入！", "名称不能为空！"}, Messages.Skip(6).Take(2))
+        Assert.Equal({"添加" & Saved & "信息成功！", "修改" & Saved & "信息成功！"}, {Messages(2), Messages(9)})
+        Assert.Equal("丙", Db.GetUniqueValue("select group_concat(名称) from " & Table))
+    End Sub
+
+    <Fact>
+    Public Sub CarTypeAddEditDelete()
+        Ui.Run(Sub()
+                   Access.CarTypeMessage.Dispose()
+                   Access.CarTypeMessage = New CarType
+                   Dim Lists As New List(Of String())
+                   AssertCategories(DriveCategories(Access.CarTypeMessage, Lists), Lists, "车型", "车型")
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub GuestTypeAddEditDelete()
+        Ui.Run(Sub()
+                   Dim Lists As New List(Of String())
+                   AssertCategories(DriveCategories(New GuestTypeList, Lists), Lists, "客户类型", "客户类型")
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MemberTypeAddEditDelete()
+        Ui.Run(Sub()
+                   Dim Lists As New List(Of String())
+                   AssertCategories(DriveCategories(New MemberType, Lists), Lists, "会员类型", "会员类型")
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ProviderTypeAddEditDelete()
+        Ui.Run(Sub()
+                   Access.ProviderTypeMessage.Dispose()
+                   Access.ProviderTypeMessage = New ProviderType
+                   Dim Lists As New List(Of String())
+                   AssertCategories(DriveCategories(Access.ProviderTypeMessage, Lists), Lists, "供应商类型", "供应商类型")
+               End Sub)
+    End Sub
 End Class
