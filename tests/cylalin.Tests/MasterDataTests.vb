@@ -331,4 +331,64 @@ Public Class MasterDataTests
                    AssertCategories(DriveCategories(Access.ProviderTypeMessage, Lists), Lists, "供应商类型", "供应商类型")
                End Sub)
     End Sub
+    ''' <summary>
+    ''' 辅助管理's finds open their screen as MainFrm's handlers do, then click its 查找; the search
+    ''' the user makes there filters the screen's list.
+    ''' </summary>
+    <Fact>
+    Public Sub FindsOpenTheirScreenAndFilterIt()
+        Ui.Run(Sub()
+                   For Each Name As String In {"东风", "南方"}
+                       Db.InsertRecords("insert into 配件材料 (编号,名称) values ('F-" & Name & "','" & Name & "刹车片')")
+                       Db.InsertRecords("insert into 客户信息 (客户编号,客户名称) values ('G-" & Name & "','" & Name & "车行')")
+                       Db.InsertRecords("insert into 会员信息 (卡号,客户名称) values ('M-" & Name & "','" & Name & "车行')")
+                       Db.InsertRecords("insert into 供应商信息 (供应商编号,供应商名称) values ('P-" & Name & "','" & Name & "汽配')")
+                   Next
+                   Dim Search = Function(Fill As Action(Of Form)) As Action(Of Form)
+                                    Return Sub(Shown)
+                                               Ui.Pump()
+                                               Fill(Shown)
+                                               Shown.Close()
+                                           End Sub
+                                End Function
+                   Access.MaterialInfo.Dispose()
+                   Access.MaterialInfo = New Material
+                   Access.MaterialInfo.Show()
+                   Ui.Answer(Sub() Access.MaterialInfo.查找FToolStripMenuItem.PerformClick(),
+                             Search(Sub(Find As MaterialFind)
+                                        Find.MaterialName.Text = "南方"
+                                        Find.Button2.PerformClick()
+                                    End Sub))
+                   Assert.Equal({"F-南方"}, Column(Access.MaterialInfo.ListView1, 0))
+                   Access.GuestMessage.Dispose()
+                   Access.GuestMessage = New guest
+                   Access.GuestMessage.Show()
+                   Ui.Answer(Sub() Access.GuestMessage.查找FToolStripMenuItem.PerformClick(),
+                             Search(Sub(Find As GuestFind)
+                                        Find.GuestID.Text = "G-"
+                                        Find.GuestName.Text = "东风"
+                                        Find.Button2.PerformClick()
+                                    End Sub))
+                   Assert.Equal({"G-东风"}, Column(Access.GuestMessage.ListView1, 0))
+                   Access.MemberMessage.Dispose()
+                   Access.MemberMessage = New MemberCard
+                   Access.MemberMessage.Show()
+                   Ui.Answer(Sub() Access.MemberMessage.查找FToolStripMenuItem.PerformClick(),
+                             Search(Sub(Find As MemberFind)
+                                        Find.MemberID.Text = "M-"
+                                        Find.GuestName.Text = "南方"
+                                        Find.Button2.PerformClick()
+                                    End Sub))
+                   Assert.Equal({"M-南方"}, Column(Access.MemberMessage.ListView1, 0))
+                   Access.ProviderMessage.Dispose()
+                   Access.ProviderMessage = New Provider
+                   Access.ProviderMessage.Show()
+                   Ui.Answer(Sub() Access.ProviderMessage.查找FToolStripMenuItem.PerformClick(),
+                             Search(Sub(Find As ProviderFind)
+                                        Find.ProviderName.Text = "东风"
+                                        Find.Button2.PerformClick()
+                                    End Sub))
+                   Assert.Equal({"P-东风"}, Column(Access.ProviderMessage.ListView1, 0))
+               End Sub)
+    End Sub
 End Class
