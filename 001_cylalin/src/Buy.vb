@@ -195,7 +195,7 @@ Public Class Buy
         BuyTargetForm.ShowDialog(Me)
     End Sub
 
-    Private Sub ListView1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ListView1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseUp
         If e.Button = Windows.Forms.MouseButtons.Right Then
             If ListView1.SelectedItems.Count > 0 Then
                 ContextMenuStrip1.Items(1).Enabled = True
@@ -223,7 +223,7 @@ Public Class Buy
 
     End Sub
 
-    Private Sub ListView1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ListView1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseDoubleClick
         If ListView1.SelectedItems.Count > 0 Then
             ContextMenuStrip1.Items(1).PerformClick()
         End If

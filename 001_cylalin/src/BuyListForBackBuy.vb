@@ -109,9 +109,9 @@ Public Class BuyListForBackBuy
     End Sub
 
     Private Sub SaleListForBackSale_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
-        If Access.BackSaleTargetForm.OrderID.Text = "[浏览....]" Then
-            Access.BackSaleTargetForm.OrderID.Items.Clear()
-            Access.BackSaleTargetForm.OrderID.Items.Add("[浏览....]")
+        If Access.BackBuyTargetForm.OrderID.Text = "[浏览....]" Then
+            Access.BackBuyTargetForm.OrderID.Items.Clear()
+            Access.BackBuyTargetForm.OrderID.Items.Add("[浏览....]")
         End If
     End Sub
 

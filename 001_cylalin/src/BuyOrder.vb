@@ -227,19 +227,19 @@ Public Class BuyOrder
             If OperatData.UpdateRecords("Update 采购订单 Set 状态='已审' Where 单号='" & SqlText(ListView1.FocusedItem.Text) & "'") > 0 Then
                 Dim SqlStringSelect As String = "select 单号,供应商编号,供应商名称,导购员 ,总额,已付,开单日期,日期,说明 from 采购订单 Where 单号='" & SqlText(Trim(ListView1.FocusedItem.Text & "")) & "'"
                 Dim RecordReader As OleDbDataReader = OperatData.GetRecords(SqlStringSelect)
-                OperatData.DeleteRecords("delect * from  采购记录 where 单号='" & SqlText(Trim(ListView1.FocusedItem.Text & "")) & "'")
+                OperatData.DeleteRecords("delete * from  采购记录 where 单号='" & SqlText(Trim(ListView1.FocusedItem.Text & "")) & "'")
                 ' 修改采购记录库存 
                 If RecordReader.Read() Then
                     If OperatData.InsertRecords("insert into 采购记录 (单号,供应商编号,供应商名称,导购员,总额,已付,日期,状态,说明 )  " & "values ( '" & SqlText(RecordReader.Item("单号")) & "','" & SqlText(RecordReader.Item("供应商编号")) & "','" & SqlText(RecordReader.Item("供应商名称")) & "','" & SqlText(RecordReader.Item("导购员")) & "'," & RecordReader.Item("总额") & "" & "," & RecordReader.Item("已付") & "" & ",'" & SqlText(RecordReader.Item("日期")) & "','" & "已审" & "','" & SqlText(RecordReader.Item("说明")) & "')") Then
-                        OperatData.DeleteRecords("delect * from  采购订单 where 单号='" & SqlText(Trim(ListView1.FocusedItem.Text & "")) & "'")
+                        OperatData.DeleteRecords("delete * from  采购订单 where 单号='" & SqlText(Trim(ListView1.FocusedItem.Text & "")) & "'")
                         '获取入数据库 配件记录
                         Dim SqlStringSelectMaterialRecord As String = "select 配件编号,配件名称,数量,单价,总额 from 采购订单材料 Where 单号='" & SqlText(RecordReader.Item("单号")) & "'"
                         Dim ReadMaterialRecord As OleDbDataReader = OperatData.GetRecords(SqlStringSelectMaterialRecord)
-                        OperatData.DeleteRecords("delect * from  采购配件材料 where 单号='" & SqlText(RecordReader.Item("单号")) & "'")
+                        OperatData.DeleteRecords("delete * from  采购配件材料 where 单号='" & SqlText(RecordReader.Item("单号")) & "'")
                         Do While ReadMaterialRecord.Read()
                             OperatData.InsertRecords("Insert into 采购配件材料 (单号,配件编号,配件名称,数量,单价,总额)" & " values ( '" & SqlText(RecordReader.Item("单号")) & "','" & SqlText(ReadMaterialRecord.Item("配件编号")) & "','" & SqlText(ReadMaterialRecord.Item("配件名称")) & "'," & ReadMaterialRecord.Item("数量") & "," & ReadMaterialRecord.Item("单价") & "," & ReadMaterialRecord.Item("总额") & "" & ")")
                         Loop
-                        OperatData.DeleteRecords("delect * from  采购订单材料 where 单号='" & SqlText(RecordReader.Item("单号")) & "'")
+                        OperatData.DeleteRecords("delete * from  采购订单材料 where 单号='" & SqlText(RecordReader.Item("单号")) & "'")
                     End If
                 End If
                 MainFrm.ToolMenuReFresh.PerformClick()

@@ -49,7 +49,8 @@ Public Class BuySorted
     End Sub
 
     Private Sub 打印PToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 打印PToolStripMenuItem.Click
-
+        Dim BuySortedReport As New PrintBuySorted
+        BuySortedReport.Show()
     End Sub
 
     ''' <summary>

@@ -4,8 +4,8 @@ Public Class PrintBuy
     Dim OperatData As New Operation(Access.Connection.Connect)
     Private Sub PrintMaterial_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim RptCustomer As New RptBuy
-        ' Loads every 采购记录 row; only these eight columns reach the report.
-        RptCustomer.SetDataSource(OperatData.GetDataTable("select 单号,供应商编号,供应商名称,导购员 ,总额,已付,日期,状态 from 采购记录"))
+        ' Loads the 采购记录 rows that match KeyString; only these eight columns reach the report.
+        RptCustomer.SetDataSource(OperatData.GetDataTable("select 单号,供应商编号,供应商名称,导购员 ,总额,已付,日期,状态 from 采购记录 Where " & KeyString))
         Me.CrystalReportViewer1.ReportSource = RptCustomer
     End Sub
 End Class
