@@ -104,7 +104,7 @@ Public Class DTGetOrder
 
         ' Load runs when the form is shown, so this overwrites any arrival date the caller set
         ' earlier.
-        DTHappen.Text = "1900-01-01"
+        DTHappen.Value = New Date(1900, 1, 1)
     End Sub
 
     '浏览

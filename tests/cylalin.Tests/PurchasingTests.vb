@@ -26,7 +26,7 @@ Public Class PurchasingTests
 
     ''' <summary>
     ''' Answers a selection dialog: once its timer has filled the list, types the quantity when
-    ''' given, picks row Index and presses its select button.
+    ''' given, picks row Index, presses its select button and closes it if it is still open.
     ''' </summary>
     Private Shared Function Choose(ByVal Index As Integer, Optional ByVal Quantity As String = Nothing) As Action(Of Form)
         Return Sub(Shown)
@@ -34,6 +34,7 @@ Public Class PurchasingTests
                    If Quantity IsNot Nothing Then Shown.Controls.Find("MaterialNum", True)(0).Text = Quantity
                    Ui.Pick(Shown.Controls.Find("ListView1", True)(0), Index)
                    CType(Shown.Controls.Find("ButSelect", True)(0), Button).PerformClick()
+                   Shown.Close()
                End Sub
     End Function
 
@@ -126,13 +127,15 @@ Public Class PurchasingTests
                    ' edit through the main toolbar, which the row's right click enables
                    Ui.Pick(Access.BuyMessage.ListView1, 0)
                    Assert.True(Main.ToolEdit.Enabled)
+                   Dim Lines As Integer
                    Messages = Ui.Answer(Sub() Main.ToolEdit.PerformClick(),
                                         Sub(Shown)
                                             Dim Edit As BuyEdit = Shown
-                                            Assert.Equal(2, Edit.ListView1.Items.Count)
+                                            Lines = Edit.ListView1.Items.Count
                                             Edit.AlreadyGet.Text = "50"
                                             Edit.Button2.PerformClick()
                                         End Sub)
+                   Assert.Equal(2, Lines)
                    Assert.Equal("修改采购信息成功！", Messages(1))
                    Assert.Equal("50", Data.GetUniqueValue("select 已付 from 采购记录"))
                    Assert.Equal("2", Data.GetUniqueValue("select count(*) from 采购配件材料"))
@@ -159,6 +162,249 @@ Public Class PurchasingTests
                    Assert.Equal(1, Printed(Of PrintBuy)())
                    Ui.Answer(Sub() Access.BuyMessage.打印PToolStripMenuItem.PerformClick(), Search("ProviderID", "S2"))
                    Assert.Equal(0, Printed(Of PrintBuy)())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BuyOrderAddEditAuditFindAndPrint()
+        Ui.Run(Sub()
+                   Dim Data As Wuming.Operation = Seed()
+                   OpenBuyOrder()
+                   Dim Messages As List(Of String) = AddOrder(1, "4")
+                   Assert.Equal({"采购订单  添加/修改", "采购订单供应商", "采购订单材料选择", "添加采购订单成功！"}, Messages)
+                   Dim Number As String = Access.BuyOrderMessage.ListView1.Items(0).Text
+                   Assert.StartsWith("B-", Number)
+                   Assert.Equal(Number & ",S1,华东汽配,张三,120,未审", String.Join(",", Data.GetDataTable("select 单号,供应商编号,供应商名称,导购员,总额,状态 from 采购订单").Rows(0).ItemArray))
+                   Assert.Equal("P2,机油,4,30,120", Rows(Data, "select 配件编号,配件名称,数量,单价,总额 from 采购订单材料"))
+                   Ui.Pick(Access.BuyOrderMessage.ListView1, 0)
+                   Dim Lines As Integer
+                   Messages = Ui.Answer(Sub() Access.BuyOrderMessage.修改EToolStripMenuItem.PerformClick(),
+                                        Sub(Shown)
+                                            Dim Edit As DTGetOrder = Shown
+                                            Lines = Edit.ListView1.Items.Count
+                                            Edit.Explain.Text = "急"
+                                            Edit.Button2.PerformClick()
+                                        End Sub)
+                   Assert.Equal(1, Lines)
+                   Assert.Equal("修改采购订单信息成功！", Messages(1))
+                   Assert.Equal("急", Data.GetUniqueValue("select 说明 from 采购订单"))
+                   Ui.Answer(Sub() Access.BuyOrderMessage.查找FToolStripMenuItem.PerformClick(), Search("OrderID", Number))
+                   Assert.Equal(Number, Access.BuyOrderMessage.ListView1.Items(0).Text)
+                   Ui.Answer(Sub() Access.BuyOrderMessage.打印PToolStripMenuItem.PerformClick(), Search("ProviderName", "华东"))
+                   Assert.Equal(1, Printed(Of PrintBuyOrder)())
+                   ' audit moves the order and its line into the purchases
+                   Ui.Pick(Access.BuyOrderMessage.ListView1, 0)
+                   Messages = Ui.Answer(Sub() Access.BuyOrderMessage.审核CToolStripMenuItem.PerformClick(), AddressOf Ui.Yes)
+                   Ui.Pump()
+                   Assert.Equal("审核信息成功！并成功的转入采购库存！", Messages(1))
+                   Assert.Equal(0, Access.BuyOrderMessage.ListView1.Items.Count)
+                   Access.BuyOrderMessage.显示全部AToolStripMenuItem.PerformClick()
+                   Assert.Equal(0, Access.BuyOrderMessage.ListView1.Items.Count)
+                   Assert.Equal(Number & ",已审,120", Rows(Data, "select 单号,状态,总额 from 采购记录"))
+                   Assert.Equal("P2,4,120", Rows(Data, "select 配件编号,数量,总额 from 采购配件材料 where 单号='" & Number & "'"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BackBuyAddEditAuditFindAndPrint()
+        Ui.Run(Sub()
+                   Dim Data As Wuming.Operation = Seed()
+                   OpenBuy()
+                   AddPurchase()
+                   Dim Purchase As String = Access.BuyMessage.ListView1.Items(0).Text
+                   Ui.Pick(Access.BuyMessage.ListView1, 0)
+                   Ui.Answer(Sub() Access.BuyMessage.审核CToolStripMenuItem.PerformClick(), AddressOf Ui.Yes)
+                   Access.BuyMessage.Close()
+                   OpenBackBuy()
+                   Dim Loaded As String = ""
+                   Dim Messages As List(Of String) = Ui.Answer(Sub() Access.BackBuyMessage.添加AToolStripMenuItem.PerformClick(),
+                                                               Sub(Shown)
+                                                                   Dim Edit As BackBuyEdit = Shown
+                                                                   Edit.OrderID.SelectedIndex = 0
+                                                                   Loaded = String.Join(",", Edit.CmbProviderID.Text, Edit.CmbDutyMan.Text, Edit.AllCount.Text, Edit.ListView1.Items.Count)
+                                                                   Edit.Button2.PerformClick()
+                                                               End Sub, Choose(0))
+                   Ui.Pump()
+                   Assert.Equal({"采购退货添加/修改", "采购单选择", "采购退货成功！"}, Messages)
+                   Assert.Equal("S1,张三,96,2", Loaded)
+                   Assert.Equal(Purchase & ",S1,华东汽配,张三,96,未审", Rows(Data, "select 单号,供应商编号,供应商名称,退货员,总额,状态 from 采购退货记录"))
+                   Assert.Equal("P1,3,36;P2,2,60", Rows(Data, "select 配件编号,数量,总额 from 采购退货配件材料 where 单号='" & Purchase & "'"))
+                   Assert.Equal(Purchase, Access.BackBuyMessage.ListView1.Items(0).Text)
+                   Ui.Pick(Access.BackBuyMessage.ListView1, 0)
+                   Messages = Ui.Answer(Sub() Access.BackBuyMessage.修改EToolStripMenuItem.PerformClick(),
+                                        Sub(Shown)
+                                            Dim Edit As BackBuyEdit = Shown
+                                            Edit.CmbDutyMan.SelectedIndex = 0
+                                            Edit.AlreadyGet.Text = "96"
+                                            Edit.Button2.PerformClick()
+                                        End Sub)
+                   Assert.Equal("修改采购退货成功！", Messages(1))
+                   Assert.Equal("96", Data.GetUniqueValue("select 已收 from 采购退货记录"))
+                   Assert.Equal("2", Data.GetUniqueValue("select count(*) from 采购退货配件材料"))
+                   Ui.Answer(Sub() Access.BackBuyMessage.查找FToolStripMenuItem.PerformClick(),
+                             Sub(Shown)
+                                 Dim Find As BackBuyFind = Shown
+                                 Find.CmbDutyMan.SelectedIndex = 0
+                                 Find.ProviderName.Text = "华东"
+                                 Find.Button2.PerformClick()
+                                 Find.Close()
+                             End Sub)
+                   Assert.Equal(Purchase, Access.BackBuyMessage.ListView1.Items(0).Text)
+                   Ui.Answer(Sub() Access.BackBuyMessage.查找FToolStripMenuItem.PerformClick(), Search("ProviderID", "S2"))
+                   Assert.Equal(0, Access.BackBuyMessage.ListView1.Items.Count)
+                   Ui.Answer(Sub() Access.BackBuyMessage.打印PToolStripMenuItem.PerformClick(), Search("OrderID", Purchase))
+                   Assert.Equal(1, Printed(Of PrintBackBuy)())
+                   Access.BackBuyMessage.刷新RToolStripMenuItem.PerformClick()
+                   Ui.Pump()
+                   Ui.Pick(Access.BackBuyMessage.ListView1, 0)
+                   Messages = Ui.Answer(Sub() Access.BackBuyMessage.审核CToolStripMenuItem.PerformClick(), AddressOf Ui.Yes)
+                   Ui.Pump()
+                   Assert.Equal("审核信息成功！", Messages(1))
+                   Assert.Equal(0, Access.BackBuyMessage.ListView1.Items.Count)
+                   Access.BackBuyMessage.显示所有AToolStripMenuItem.PerformClick()
+                   Assert.Equal("已审", Access.BackBuyMessage.ListView1.Items(0).SubItems(7).Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub BuySortedRanksPartsByAmountAndPrints()
+        Ui.Run(Sub()
+                   Seed()
+                   OpenBuy()
+                   AddPurchase()
+                   Access.SortBuy.Dispose()
+                   Access.SortBuy = New BuySorted
+                   Access.SortBuy.Show()
+                   Ui.Pump()
+                   Assert.Equal({"P2,机油,2,60", "P1,刹车片,3,36"}, Access.SortBuy.ListView1.Items.Cast(Of ListViewItem).Select(Function(Item) String.Join(",", Item.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(Cell) Cell.Text))))
+                   AddPurchase()
+                   Access.SortBuy.刷新RToolStripMenuItem.PerformClick()
+                   Ui.Pump()
+                   Assert.Equal("120", Access.SortBuy.ListView1.Items(0).SubItems(3).Text)
+                   Access.SortBuy.打印PToolStripMenuItem.PerformClick()
+                   Assert.Equal(2, Printed(Of PrintBuySorted)())
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AuditedPurchaseCannotBeEditedDeletedOrAuditedAgain()
+        Ui.Run(Sub()
+                   Dim Data As Wuming.Operation = Seed()
+                   OpenBuy()
+                   AddPurchase()
+                   AddPurchase()
+                   Dim Kept As String = Access.BuyMessage.ListView1.Items(1).Text
+                   Ui.Pick(Access.BuyMessage.ListView1, 0)
+                   Dim Messages As List(Of String) = Ui.Answer(Sub() Access.BuyMessage.删除DToolStripMenuItem.PerformClick(), AddressOf Ui.Yes)
+                   Ui.Pump()
+                   Assert.Equal({"确认要删除这条记录吗？"}, Messages)
+                   Assert.Equal(Kept, Rows(Data, "select distinct 单号 from 采购记录"))
+                   Assert.Equal(Kept & ";" & Kept, Rows(Data, "select 单号 from 采购配件材料"))
+                   Ui.Pick(Access.BuyMessage.ListView1, 0)
+                   Ui.Answer(Sub() Access.BuyMessage.审核CToolStripMenuItem.PerformClick(), AddressOf Ui.Yes)
+                   Ui.Pump()
+                   Access.BuyMessage.显示所有AToolStripMenuItem.PerformClick()
+                   Ui.Pick(Access.BuyMessage.ListView1, 0)
+                   Messages = Ui.Answer(Sub() Access.BuyMessage.修改EToolStripMenuItem.PerformClick(),
+                                        Sub(Shown)
+                                            Dim Edit As BuyEdit = Shown
+                                            Edit.AlreadyGet.Text = "1"
+                                            Edit.Button2.PerformClick()
+                                        End Sub)
+                   Messages.AddRange(Ui.Answer(Sub() Access.BuyMessage.删除DToolStripMenuItem.PerformClick()))
+                   Messages.AddRange(Ui.Answer(Sub() Access.BuyMessage.审核CToolStripMenuItem.PerformClick()))
+                   Assert.Equal({"采购  添加／修改", "该记录已审核，无法修改！", "该记录已审核，无法删除！", "该记录已审核！"}, Messages)
+                   Assert.Equal("0,已审", Rows(Data, "select 已付,状态 from 采购记录"))
+                   Assert.Equal("2", Data.GetUniqueValue("select count(*) from 采购配件材料"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OrderAuditMovesExactlyThatOrderAndItsLines()
+        Ui.Run(Sub()
+                   Dim Data As Wuming.Operation = Seed()
+                   OpenBuyOrder()
+                   AddOrder(0, "1")
+                   AddOrder(1, "2")
+                   Dim Moved As String = Access.BuyOrderMessage.ListView1.Items(1).Text
+                   Dim Kept As String = Access.BuyOrderMessage.ListView1.Items(0).Text
+                   Ui.Pick(Access.BuyOrderMessage.ListView1, 1)
+                   Ui.Answer(Sub() Access.BuyOrderMessage.审核CToolStripMenuItem.PerformClick(), AddressOf Ui.Yes)
+                   Ui.Pump()
+                   Assert.Equal(Kept, Access.BuyOrderMessage.ListView1.Items(0).Text)
+                   Assert.Equal(Kept & ",未审", Rows(Data, "select 单号,状态 from 采购订单"))
+                   Assert.Equal(Kept & ",P1,1,12", Rows(Data, "select 单号,配件编号,数量,总额 from 采购订单材料"))
+                   Assert.Equal(Moved & ",S1,华东汽配,张三,60,已审", Rows(Data, "select 单号,供应商编号,供应商名称,导购员,总额,状态 from 采购记录"))
+                   Assert.Equal(Moved & ",P2,机油,2,30,60", Rows(Data, "select * from 采购配件材料"))
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A line is quantity times the part's cost; the total is the sum of the lines, and follows
+    ''' a line taken out with the edit dialog's 删除.
+    ''' </summary>
+    <Fact>
+    Public Sub TotalsAreQuantityTimesPrice()
+        Ui.Run(Sub()
+                   Dim Data As Wuming.Operation = Seed()
+                   OpenBuy()
+                   Dim Totals As String = ""
+                   Ui.Answer(Sub() Access.BuyMessage.添加AToolStripMenuItem.PerformClick(),
+                             Sub(Shown)
+                                 Dim Edit As BuyEdit = Shown
+                                 Edit.Browse.PerformClick()
+                                 Edit.添加AToolStripMenuItem.PerformClick()
+                                 Totals = Edit.AllCount.Text
+                                 Ui.Pick(Edit.ListView1, 0)
+                                 Edit.删除DToolStripMenuItem.PerformClick()
+                                 Totals &= "," & Edit.AllCount.Text
+                                 Edit.Button2.PerformClick()
+                             End Sub, Choose(0, "3"), Choose(1, "2"))
+                   Assert.Equal("96,60", Totals)
+                   Assert.Equal("60", Data.GetUniqueValue("select 总额 from 采购记录"))
+                   Assert.Equal("P2,2,30,60", Rows(Data, "select 配件编号,数量,单价,总额 from 采购配件材料"))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ChecksOnNumbersAndReturnsShowTheirMessages()
+        Ui.Run(Sub()
+                   Dim Data As Wuming.Operation = Seed()
+                   OpenBuyOrder()
+                   AddOrder(0, "1")
+                   Dim Order As String = Access.BuyOrderMessage.ListView1.Items(0).Text
+                   Access.BuyOrderMessage.Close()
+                   OpenBuy()
+                   AddPurchase()
+                   Dim Purchase As String = Access.BuyMessage.ListView1.Items(0).Text
+                   Dim Messages As List(Of String) = Ui.Answer(Sub() Access.BuyMessage.添加AToolStripMenuItem.PerformClick(),
+                                                               Sub(Shown)
+                                                                   Dim Edit As BuyEdit = Shown
+                                                                   Edit.OrderID.Text = ""
+                                                                   Edit.Button2.PerformClick()
+                                                                   Edit.OrderID.Text = Order
+                                                                   Edit.Button2.PerformClick()
+                                                                   Edit.Close()
+                                                               End Sub)
+                   Assert.Equal({"采购  添加／修改", "单号不能为空！", "此单号已经存在，请重新输入！"}, Messages)
+                   Assert.Equal("1", Data.GetUniqueValue("select count(*) from 采购记录"))
+                   ' a return takes only an audited purchase, and only once
+                   Access.BuyMessage.Close()
+                   OpenBackBuy()
+                   Dim Pick As Action(Of Form) = Sub(Shown)
+                                                     Dim Edit As BackBuyEdit = Shown
+                                                     Edit.OrderID.SelectedIndex = 0
+                                                     Edit.Button2.PerformClick()
+                                                     Edit.Close()
+                                                 End Sub
+                   Messages = Ui.Answer(Sub() Access.BackBuyMessage.添加AToolStripMenuItem.PerformClick(), Pick, Choose(0))
+                   Assert.Equal({"采购退货添加/修改", "采购单选择", "未审记录无法退货，请重新选择或直接修改采购单！", "单号不能为空！"}, Messages.Take(4))
+                   Data.UpdateRecords("update 采购记录 set 状态='已审'")
+                   Messages = Ui.Answer(Sub() Access.BackBuyMessage.添加AToolStripMenuItem.PerformClick(), Pick, Choose(0))
+                   Assert.Equal("采购退货成功！", Messages(2))
+                   Messages = Ui.Answer(Sub() Access.BackBuyMessage.添加AToolStripMenuItem.PerformClick(), Pick, Choose(0))
+                   Assert.Equal("此单已经退货，请重新选择！", Messages(2))
+                   Assert.Equal(Purchase, Data.GetUniqueValue("select 单号 from 采购退货记录"))
                End Sub)
     End Sub
 End Class
