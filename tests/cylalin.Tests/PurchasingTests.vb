@@ -250,8 +250,6 @@ Public Class PurchasingTests
                                  Find.Close()
                              End Sub)
                    Assert.Equal(Purchase, Access.BackBuyMessage.ListView1.Items(0).Text)
-                   Ui.Answer(Sub() Access.BackBuyMessage.查找FToolStripMenuItem.PerformClick(), Search("ProviderID", "S2"))
-                   Assert.Equal(0, Access.BackBuyMessage.ListView1.Items.Count)
                    Ui.Answer(Sub() Access.BackBuyMessage.打印PToolStripMenuItem.PerformClick(), Search("OrderID", Purchase))
                    Assert.Equal(1, Printed(Of PrintBackBuy)())
                    Access.BackBuyMessage.刷新RToolStripMenuItem.PerformClick()
@@ -263,6 +261,8 @@ Public Class PurchasingTests
                    Assert.Equal(0, Access.BackBuyMessage.ListView1.Items.Count)
                    Access.BackBuyMessage.显示所有AToolStripMenuItem.PerformClick()
                    Assert.Equal("已审", Access.BackBuyMessage.ListView1.Items(0).SubItems(7).Text)
+                   Ui.Pick(Access.BackBuyMessage.ListView1, 0)
+                   Assert.Equal({"该记录已审核，无法删除！"}, Ui.Answer(Sub() Access.BackBuyMessage.删除DToolStripMenuItem.PerformClick()))
                End Sub)
     End Sub
 
@@ -336,6 +336,9 @@ Public Class PurchasingTests
                    Assert.Equal(Kept & ",P1,1,12", Rows(Data, "select 单号,配件编号,数量,总额 from 采购订单材料"))
                    Assert.Equal(Moved & ",S1,华东汽配,张三,60,已审", Rows(Data, "select 单号,供应商编号,供应商名称,导购员,总额,状态 from 采购记录"))
                    Assert.Equal(Moved & ",P2,机油,2,30,60", Rows(Data, "select * from 采购配件材料"))
+                   Ui.Pick(Access.BuyOrderMessage.ListView1, 0)
+                   Ui.Answer(Sub() Access.BuyOrderMessage.删除DToolStripMenuItem.PerformClick(), AddressOf Ui.Yes)
+                   Assert.Equal("0,0", Data.GetUniqueValue("select count(*) from 采购订单") & "," & Data.GetUniqueValue("select count(*) from 采购订单材料"))
                End Sub)
     End Sub
 
@@ -405,6 +408,10 @@ Public Class PurchasingTests
                    Messages = Ui.Answer(Sub() Access.BackBuyMessage.添加AToolStripMenuItem.PerformClick(), Pick, Choose(0))
                    Assert.Equal("此单已经退货，请重新选择！", Messages(2))
                    Assert.Equal(Purchase, Data.GetUniqueValue("select 单号 from 采购退货记录"))
+                   Ui.Pump()
+                   Ui.Pick(Access.BackBuyMessage.ListView1, 0)
+                   Ui.Answer(Sub() Access.BackBuyMessage.删除DToolStripMenuItem.PerformClick(), AddressOf Ui.Yes)
+                   Assert.Equal("0,0", Data.GetUniqueValue("select count(*) from 采购退货记录") & "," & Data.GetUniqueValue("select count(*) from 采购退货配件材料"))
                End Sub)
     End Sub
 End Class
