@@ -19,9 +19,6 @@ Public Class BackBuyEdit
             Me.OrderID.Focus()
             Exit Sub
         End If
-        ' Item lines are rewritten before the duplicate checks below, so they stay saved even when
-        ' those checks stop the header save.
-        SaveMaterial()
         If IsAddRecord = True Then
             ' Appending "" lets a Nothing result compare as text.
             If OperatData.GetUniqueValue("select 单号 from 采购退货记录 where 单号='" & SqlText(Trim(OrderID.Text)) & "'") & "" = Trim(OrderID.Text) Then
@@ -29,6 +26,7 @@ Public Class BackBuyEdit
                 Me.OrderID.Focus()
                 Exit Sub
             End If
+            SaveMaterial()
 
             '插入采购退货记录
             If OperatData.InsertRecords("insert into 采购退货记录 (单号,供应商编号,供应商名称,退货员,总额,已收,日期,状态,说明 )  values ( '" & SqlText(Trim(OrderID.Text)) & "','" & SqlText(Trim(Me.CmbProviderID.Text)) & "','" & SqlText(Trim(ProviderName.Text)) & "','" & SqlText(Trim(CmbDutyMan.Text)) & "'," & Val(AllCount.Text) & "," & Val(AlreadyGet.Text) & ",'" & SqlText(Trim(DTHappen.Text)) & "','未审','" & SqlText(Trim(Explain.Text)) & "')") = True Then
@@ -46,6 +44,7 @@ Public Class BackBuyEdit
                 Me.OrderID.Focus()
                 Exit Sub
             End If
+            SaveMaterial()
             '修改采购退货记录
             If OperatData.UpdateRecords("Update  采购退货记录 Set 单号='" & SqlText(Trim(OrderID.Text)) & "',供应商编号='" & SqlText(Trim(CmbProviderID.Text)) & "',供应商名称='" & SqlText(Trim(ProviderName.Text)) & "',退货员='" & SqlText(Trim(CmbDutyMan.Text)) & "',总额=" & Val(AllCount.Text) & ",已收=" & Val(AlreadyGet.Text) & ",日期='" & SqlText(Trim(DTHappen.Text)) & "',说明='" & SqlText(Trim(Explain.Text)) & "' Where 单号='" & SqlText(KeyString) & "'") > 0 Then
                 MainFrm.ToolMenuReFresh.PerformClick()

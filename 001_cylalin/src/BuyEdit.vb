@@ -27,8 +27,6 @@ Public Class BuyEdit
             Exit Sub
         End If
 
-        SaveMaterial()
-
         If IsAddRecord = True Then
             ' An order number must be unique across both 采购记录 and 采购订单. Appending "" lets an empty
             ' lookup result compare as text.
@@ -37,6 +35,7 @@ Public Class BuyEdit
                 OrderID.Focus()
                 Exit Sub
             End If
+            SaveMaterial()
             ' New records always start as 未审. 总额 and 已付 are written unquoted through Val, so
             ' non-numeric text is saved as 0 and "12.5元" as 12.5.
             Dim insertbool As Boolean = OperatData.InsertRecords("insert into 采购记录 (单号,供应商编号,供应商名称,导购员,总额,已付,日期,状态,说明 ) " & _
@@ -58,6 +57,7 @@ Public Class BuyEdit
                 OrderID.Focus()
                 Exit Sub
             End If
+            SaveMaterial()
             ' Matches the row by its old number in KeyString, so the number itself can be changed.
             ' It counts as saved only if at least one row was updated.
             If OperatData.UpdateRecords("Update  采购记录 " & _

@@ -33,8 +33,6 @@ Public Class DTGetOrder
                 MsgBox("单号不能为空！", MsgBoxStyle.Information, "提示")
                 OrderID.Focus()
             Else
-                ' Part rows are written here, ahead of the order-number checks below.
-                Call SaveMaterial()
                 If IsAddRecord Then
                     ' The number must be free in both 采购订单 and 采购记录. Appending "" makes a number
                     ' that isn't found compare as empty. Because Or does not short-circuit, both
@@ -45,6 +43,7 @@ Public Class DTGetOrder
                         OrderID.Focus()
                         Exit Sub
                     Else
+                        Call SaveMaterial()
                         ' New orders always start as 未审, so they stay editable until approved. Val
                         ' reads only leading digits, so "12abc" stores 12 and non-numeric text
                         ' stores 0.
@@ -70,6 +69,7 @@ Public Class DTGetOrder
                         OrderID.Focus()
                         Exit Sub
                     Else
+                        Call SaveMaterial()
                         ' The WHERE uses KeyString, not the new number, so the order number itself
                         ' can be renamed. 状态 is left untouched. Nothing follows unless at least
                         ' one row changed.
@@ -102,9 +102,9 @@ Public Class DTGetOrder
             CmbDutyMan.Items.Add(dr.Item("姓名"))
         Loop
 
-        ' Load runs when the form is shown, so this overwrites any arrival date the caller set
-        ' earlier.
-        DTHappen.Value = New Date(1900, 1, 1)
+        ' A new order's arrival date starts at 1900-01-01; an edited one keeps the date the caller
+        ' read.
+        If IsAddRecord Then DTHappen.Value = New Date(1900, 1, 1)
     End Sub
 
     '浏览

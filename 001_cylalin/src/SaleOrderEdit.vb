@@ -74,7 +74,7 @@ Public Class SaleOrderEdit
         While Records.Read
             CmbDutyMan.Items.Add(Records("姓名"))
         End While
-        DTHappen.Value = #1/1/1990#
+        If IsAddRecord Then DTHappen.Value = #1/1/1990#
     End Sub
     Private Sub Browse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Browse.Click
         Dim fl As MaterialSelectForSaleOrder = New MaterialSelectForSaleOrder

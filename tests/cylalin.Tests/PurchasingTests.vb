@@ -183,11 +183,19 @@ Public Class PurchasingTests
                                             Dim Edit As DTGetOrder = Shown
                                             Lines = Edit.ListView1.Items.Count
                                             Edit.Explain.Text = "急"
+                                            Edit.DTHappen.Value = #2/3/2025#
                                             Edit.Button2.PerformClick()
                                         End Sub)
                    Assert.Equal(1, Lines)
                    Assert.Equal("修改采购订单信息成功！", Messages(1))
                    Assert.Equal("急", Data.GetUniqueValue("select 说明 from 采购订单"))
+                   ' an edit reopens with the arrival date it saved
+                   Dim Arrival As Date
+                   Ui.Answer(Sub() Access.BuyOrderMessage.修改EToolStripMenuItem.PerformClick(), Sub(Shown)
+                                                                                                  Arrival = CType(Shown, DTGetOrder).DTHappen.Value.Date
+                                                                                                  Shown.Close()
+                                                                                              End Sub)
+                   Assert.Equal(#2/3/2025#, Arrival)
                    Ui.Answer(Sub() Access.BuyOrderMessage.查找FToolStripMenuItem.PerformClick(), Search("OrderID", Number))
                    Assert.Equal(Number, Access.BuyOrderMessage.ListView1.Items(0).Text)
                    Ui.Answer(Sub() Access.BuyOrderMessage.打印PToolStripMenuItem.PerformClick(), Search("ProviderName", "华东"))
@@ -383,14 +391,17 @@ Public Class PurchasingTests
                    Dim Messages As List(Of String) = Ui.Answer(Sub() Access.BuyMessage.添加AToolStripMenuItem.PerformClick(),
                                                                Sub(Shown)
                                                                    Dim Edit As BuyEdit = Shown
+                                                                   Edit.Browse.PerformClick()
                                                                    Edit.OrderID.Text = ""
                                                                    Edit.Button2.PerformClick()
                                                                    Edit.OrderID.Text = Order
                                                                    Edit.Button2.PerformClick()
                                                                    Edit.Close()
-                                                               End Sub)
-                   Assert.Equal({"采购  添加／修改", "单号不能为空！", "此单号已经存在，请重新输入！"}, Messages)
+                                                               End Sub, Choose(0, "1"))
+                   Assert.Equal({"采购  添加／修改", "采购材料选择", "单号不能为空！", "此单号已经存在，请重新输入！"}, Messages)
                    Assert.Equal("1", Data.GetUniqueValue("select count(*) from 采购记录"))
+                   ' a refused number takes none of the dialog's lines
+                   Assert.Equal("0", Data.GetUniqueValue("select count(*) from 采购配件材料 where 单号='" & Order & "'"))
                    ' a return takes only an audited purchase, and only once
                    Access.BuyMessage.Close()
                    OpenBackBuy()

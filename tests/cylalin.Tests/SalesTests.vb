@@ -129,6 +129,21 @@ Public Class SalesTests
                                  CType(Shown, SaleOrderFind).Button2.PerformClick()
                                  Shown.Close()
                              End Sub)
+                   ' an edit reopens with the delivery date it saved
+                   Dim Delivery As Date
+                   For Each Reply As Action(Of SaleOrderEdit) In {Sub(Edit)
+                                                                      Edit.DTHappen.Value = #2/3/2025#
+                                                                      Edit.Button2.PerformClick()
+                                                                  End Sub,
+                                                                  Sub(Edit)
+                                                                      Delivery = Edit.DTHappen.Value.Date
+                                                                      Edit.Close()
+                                                                  End Sub}
+                       Ui.Pump()
+                       Ui.Pick(Screen.ListView1, 0)
+                       Ui.Answer(Sub() Screen.修改EToolStripMenuItem.PerformClick(), Sub(Shown) Reply(Shown))
+                   Next
+                   Assert.Equal(#2/3/2025#, Delivery)
                    Ui.Pick(Screen.ListView1, 0)
                    Messages = Ui.Answer(Sub() Screen.审核CToolStripMenuItem.PerformClick(), AddressOf Ui.Yes)
                    Ui.Pump()
