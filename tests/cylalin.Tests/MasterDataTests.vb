@@ -13,16 +13,6 @@ Public Class MasterDataTests
         Return List.Items.Cast(Of ListViewItem).Select(Function(Row) Row.SubItems(Index).Text).ToArray()
     End Function
 
-    ''' <summary>
-    ''' The rows that the print window opened last shows, as the report viewer's grid holds them.
-    ''' </summary>
-    Private Shared Function Printed(Of T As Form)() As Integer
-        Dim Shown As Form = Application.OpenForms.OfType(Of T).Last()
-        Dim Viewer As Control = Shown.Controls.OfType(Of CrystalDecisions.Windows.Forms.CrystalReportViewer).Single()
-        Printed = CType(Viewer, CrystalDecisions.Windows.Forms.CrystalReportViewer).Grid.Rows.Count
-        Shown.Close()
-    End Function
-
     <Fact>
     Public Sub MaterialAddEditDeleteAndPrint()
         Ui.Run(Sub()
@@ -56,7 +46,7 @@ Public Class MasterDataTests
                    Ui.Pump()
                    Assert.Equal({"刹车片", "机油滤芯"}, Column(Screen.ListView1, 1))
                    Screen.打印PToolStripMenuItem.PerformClick()
-                   Assert.Equal(2, Printed(Of PrintMaterial)())
+                   Assert.Equal(2, Ui.Printed(Of PrintMaterial)())
                    Ui.Pick(Screen.ListView1, 0)
                    Messages.AddRange(Ui.Answer(Sub() Screen.删除DToolStripMenuItem.PerformClick(), AddressOf Ui.Yes))
                    Ui.Pump()
@@ -95,7 +85,7 @@ Public Class MasterDataTests
                    Ui.Pump()
                    Assert.Equal({"张三", "王五"}, Column(Screen.ListView1, 0))
                    Screen.打印PToolStripMenuItem.PerformClick()
-                   Assert.Equal(2, Printed(Of PrintEmployee)())
+                   Assert.Equal(2, Ui.Printed(Of PrintEmployee)())
                    Ui.Pick(Screen.ListView1, 0)
                    Messages.AddRange(Ui.Answer(Sub() Screen.删除DToolStripMenuItem.PerformClick(), AddressOf Ui.Yes))
                    Ui.Pump()
@@ -141,7 +131,7 @@ Public Class MasterDataTests
                    Ui.Pump()
                    Assert.Equal({"甲公司", "丙公司"}, Column(Screen.ListView1, 1))
                    Screen.打印PToolStripMenuItem.PerformClick()
-                   Assert.Equal(2, Printed(Of PrintGuest)())
+                   Assert.Equal(2, Ui.Printed(Of PrintGuest)())
                    Ui.Pick(Screen.ListView1, 0)
                    Messages.AddRange(Ui.Answer(Sub() Screen.删除DToolStripMenuItem.PerformClick(), AddressOf Ui.Yes))
                    Ui.Pump()
@@ -188,7 +178,7 @@ Public Class MasterDataTests
                    Ui.Pump()
                    Assert.Equal({"0.8", "0.9"}, Column(Screen.ListView1, 5))
                    Screen.打印PToolStripMenuItem.PerformClick()
-                   Assert.Equal(2, Printed(Of PrintMember)())
+                   Assert.Equal(2, Ui.Printed(Of PrintMember)())
                    Ui.Pick(Screen.ListView1, 0)
                    Messages.AddRange(Ui.Answer(Sub() Screen.删除DToolStripMenuItem.PerformClick(), AddressOf Ui.Yes))
                    Ui.Pump()
@@ -231,7 +221,7 @@ Public Class MasterDataTests
                    Ui.Pump()
                    Assert.Equal({"东风配件", "北方汽配"}, Column(Screen.ListView1, 1))
                    Screen.打印PToolStripMenuItem.PerformClick()
-                   Assert.Equal(2, Printed(Of PrintProvider)())
+                   Assert.Equal(2, Ui.Printed(Of PrintProvider)())
                    Ui.Pick(Screen.ListView1, 0)
                    Messages.AddRange(Ui.Answer(Sub() Screen.删除DToolStripMenuItem.PerformClick(), AddressOf Ui.Yes))
                    Ui.Pump()

@@ -25,15 +25,11 @@ Public Class PurchasingTests
     End Function
 
     ''' <summary>
-    ''' Answers a selection dialog: once its timer has filled the list, types the quantity when
-    ''' given, picks row Index, presses its select button and closes it if it is still open.
+    ''' Answers a selection dialog as Ui.Choose does, then closes it if it is still open.
     ''' </summary>
     Private Shared Function Choose(ByVal Index As Integer, Optional ByVal Quantity As String = Nothing) As Action(Of Form)
         Return Sub(Shown)
-                   Ui.Pump()
-                   If Quantity IsNot Nothing Then Shown.Controls.Find("MaterialNum", True)(0).Text = Quantity
-                   Ui.Pick(Shown.Controls.Find("ListView1", True)(0), Index)
-                   CType(Shown.Controls.Find("ButSelect", True)(0), Button).PerformClick()
+                   Ui.Choose(Index, Quantity)(Shown)
                    Shown.Close()
                End Sub
     End Function
@@ -47,15 +43,6 @@ Public Class PurchasingTests
                    CType(Shown.Controls.Find("Button2", True)(0), Button).PerformClick()
                    If Not Shown.IsDisposed Then Shown.Close()
                End Sub
-    End Function
-
-    ''' <summary>
-    ''' The rows that the newest open print window of type T shows.
-    ''' </summary>
-    Private Shared Function Printed(Of T As Form)() As Integer
-        Ui.Pump()
-        Dim Report As T = Application.OpenForms.OfType(Of T).Last()
-        Return CType(Report.Controls.Find("CrystalReportViewer1", True)(0), CrystalDecisions.Windows.Forms.CrystalReportViewer).Grid.Rows.Count
     End Function
 
     Private Shared Sub OpenBuy()
@@ -159,9 +146,9 @@ Public Class PurchasingTests
                    Assert.Equal(0, Access.BuyMessage.ListView1.Items.Count)
                    Assert.Same(Main, Access.BuyMessage.MdiParent)
                    Ui.Answer(Sub() Access.BuyMessage.打印PToolStripMenuItem.PerformClick(), Search("ProviderID", "S1"))
-                   Assert.Equal(1, Printed(Of PrintBuy)())
+                   Assert.Equal(1, Ui.Printed(Of PrintBuy)())
                    Ui.Answer(Sub() Access.BuyMessage.打印PToolStripMenuItem.PerformClick(), Search("ProviderID", "S2"))
-                   Assert.Equal(0, Printed(Of PrintBuy)())
+                   Assert.Equal(0, Ui.Printed(Of PrintBuy)())
                End Sub)
     End Sub
 
@@ -199,7 +186,7 @@ Public Class PurchasingTests
                    Ui.Answer(Sub() Access.BuyOrderMessage.查找FToolStripMenuItem.PerformClick(), Search("OrderID", Number))
                    Assert.Equal(Number, Access.BuyOrderMessage.ListView1.Items(0).Text)
                    Ui.Answer(Sub() Access.BuyOrderMessage.打印PToolStripMenuItem.PerformClick(), Search("ProviderName", "华东"))
-                   Assert.Equal(1, Printed(Of PrintBuyOrder)())
+                   Assert.Equal(1, Ui.Printed(Of PrintBuyOrder)())
                    ' audit moves the order and its line into the purchases
                    Ui.Pick(Access.BuyOrderMessage.ListView1, 0)
                    Messages = Ui.Answer(Sub() Access.BuyOrderMessage.审核CToolStripMenuItem.PerformClick(), AddressOf Ui.Yes)
@@ -259,7 +246,7 @@ Public Class PurchasingTests
                              End Sub)
                    Assert.Equal(Purchase, Access.BackBuyMessage.ListView1.Items(0).Text)
                    Ui.Answer(Sub() Access.BackBuyMessage.打印PToolStripMenuItem.PerformClick(), Search("OrderID", Purchase))
-                   Assert.Equal(1, Printed(Of PrintBackBuy)())
+                   Assert.Equal(1, Ui.Printed(Of PrintBackBuy)())
                    Access.BackBuyMessage.刷新RToolStripMenuItem.PerformClick()
                    Ui.Pump()
                    Ui.Pick(Access.BackBuyMessage.ListView1, 0)
@@ -290,7 +277,7 @@ Public Class PurchasingTests
                    Ui.Pump()
                    Assert.Equal("120", Access.SortBuy.ListView1.Items(0).SubItems(3).Text)
                    Access.SortBuy.打印PToolStripMenuItem.PerformClick()
-                   Assert.Equal(2, Printed(Of PrintBuySorted)())
+                   Assert.Equal(2, Ui.Printed(Of PrintBuySorted)())
                End Sub)
     End Sub
 

@@ -33,30 +33,6 @@ Public Class SalesTests
         Return String.Join(",", Row.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(Cell) Cell.Text))
     End Function
 
-    ''' <summary>
-    ''' Picks the part in the parts dialog, enters the quantity and presses 选择.
-    ''' </summary>
-    Private Shared Function Part(ByVal Quantity As String) As Action(Of Form)
-        Return Sub(Shown)
-                   Ui.Pump()
-                   Dim List As ListView = Shown.Controls.Find("ListView1", False)(0)
-                   Ui.Pick(List, 0)
-                   Shown.Controls.Find("MaterialNum", False)(0).Text = Quantity
-                   CType(Shown.Controls.Find("ButSelect", False)(0), Button).PerformClick()
-               End Sub
-    End Function
-
-    ''' <summary>
-    ''' Picks the first row of a selection dialog (customer or sale) and presses 选择.
-    ''' </summary>
-    Private Shared Function Choose(ByVal Index As Integer) As Action(Of Form)
-        Return Sub(Shown)
-                   Ui.Pump()
-                   Ui.Pick(Shown.Controls.Find("ListView1", False)(0), Index)
-                   CType(Shown.Controls.Find("ButSelect", False)(0), Button).PerformClick()
-               End Sub
-    End Function
-
     Private Shared Function OpenSale() As Sale
         Access.SaleMessage.Dispose()
         Access.SaleMessage = New Sale
@@ -80,14 +56,14 @@ Public Class SalesTests
                                                                    Edit.Browse.PerformClick()
                                                                    Edit.CmbDutyMan.Text = "张三"
                                                                    Edit.Button2.PerformClick()
-                                                               End Sub, Choose(0), Part("3"))
+                                                               End Sub, Ui.Choose(0), Ui.Choose(0, "3"))
                    Ui.Pump()
                    Assert.StartsWith("S-", Number)
                    Assert.Equal({"配件销售添加／修改", "销售客户选择", "销售  配件选择", "添加销售记录成功！"}, Messages.Take(4))
                    Assert.Equal(Number & ",G1,李四,张三,60,0," & Today.ToShortDateString & ",未审,", Texts(Screen.ListView1.Items(0)))
                    Assert.Equal("P1,刹车片,3,20,60", String.Join(",", Db.GetDataTable("select 材料编号,材料名称,数量,单价,金额 from 销售记录材料 where 单号='" & Number & "'").Rows(0).ItemArray))
                    Ui.Answer(Sub() Screen.打印PToolStripMenuItem.PerformClick(), Sub(Shown) CType(Shown, PrintSaleCondition).Button2.PerformClick())
-                   Assert.Equal(2, Application.OpenForms.OfType(Of PrintSale).Single().CrystalReportViewer1.Grid.Rows.Count)
+                   Assert.Equal(2, Ui.Printed(Of PrintSale)())
                    Ui.Answer(Sub() cylalin.My.MyProject.Forms.MainFrm.销售单查找FToolStripMenuItem.PerformClick(),
                              Sub(Shown)
                                  Ui.Pump()
@@ -116,7 +92,7 @@ Public Class SalesTests
                                                                    Edit.Browse.PerformClick()
                                                                    Edit.CmbDutyMan.Text = "张三"
                                                                    Edit.Button2.PerformClick()
-                                                               End Sub, Choose(0), Part("2"))
+                                                               End Sub, Ui.Choose(0), Ui.Choose(0, "2"))
                    Ui.Pump()
                    Assert.Equal({"销售订单  添加／修改", "订单  客户选择", "销售订单  配件选择", "添加销售订单成功！"}, Messages.Take(4))
                    Dim Number As String = Screen.ListView1.Items(0).Text
@@ -152,7 +128,7 @@ Public Class SalesTests
                    Assert.Equal(Number & ",已审,40", String.Join(",", Db.GetDataTable("select 单号,状态,总额 from 销售记录").Rows(0).ItemArray))
                    Assert.Equal(Number & ",P1,2,40", String.Join(",", Db.GetDataTable("select 单号,材料编号,数量,金额 from 销售记录材料").Rows(0).ItemArray))
                    Ui.Answer(Sub() Screen.打印PToolStripMenuItem.PerformClick(), Sub(Shown) CType(Shown, PrintSaleOrderCondition).Button2.PerformClick())
-                   Assert.Equal(0, Application.OpenForms.OfType(Of PrintSaleOrder).Single().CrystalReportViewer1.Grid.Rows.Count)
+                   Assert.Equal(0, Ui.Printed(Of PrintSaleOrder)())
                End Sub)
     End Sub
 
@@ -175,8 +151,8 @@ Public Class SalesTests
                                                                    Edit.Button2.PerformClick()
                                                                End Sub,
                                                                Sub(Shown)
-                                                                   Choose(1)(Shown)
-                                                                   Choose(0)(Shown)
+                                                                   Ui.Choose(1)(Shown)
+                                                                   Ui.Choose(0)(Shown)
                                                                End Sub)
                    Ui.Pump()
                    Assert.Equal({"销售退货添加/修改", "销售单选择", "未审记录无法退货，请重新选择或直接修改采购单！", "退货成功！"}, Messages)
@@ -188,7 +164,7 @@ Public Class SalesTests
                                             Shown.Close()
                                         End Sub,
                                         Sub(Shown)
-                                            Choose(0)(Shown)
+                                            Ui.Choose(0)(Shown)
                                             Shown.Close()
                                         End Sub)
                    Assert.Equal("此单已经退货，请重新选择！", Messages(2))
@@ -241,8 +217,8 @@ Public Class SalesTests
                                                                    Shown.Close()
                                                                End Sub,
                                                                Sub(Shown)
-                                                                   Part("3")(Shown)
-                                                                   Part("2")(Shown)
+                                                                   Ui.Choose(0, "3")(Shown)
+                                                                   Ui.Choose(0, "2")(Shown)
                                                                End Sub)
                    Assert.Equal("编号P1的配件库存量不足！", Messages(2))
                    Access.SaleOrderMessage.Dispose()
@@ -254,7 +230,7 @@ Public Class SalesTests
                                             Shown.Close()
                                         End Sub,
                                         Sub(Shown)
-                                            Part("3")(Shown)
+                                            Ui.Choose(0, "3")(Shown)
                                             Shown.Close()
                                         End Sub)
                    Assert.Equal("编号P1配件库存量不足！", Messages(2))
@@ -281,7 +257,7 @@ Public Class SalesTests
                                                                        Edit.Button2.PerformClick()
                                                                    Next
                                                                    Edit.Close()
-                                                               End Sub, Part("2"))
+                                                               End Sub, Ui.Choose(0, "2"))
                    Assert.Equal({"单号不能为空！", "此单号已经存在，请重新输入！", "此单号已经存在，请重新输入！"}, Messages.Skip(2))
                    Assert.Equal("1", Count("销售记录材料"))
                    Assert.Equal("1", Count("销售记录"))

@@ -99,6 +99,30 @@ Public Module Ui
     End Sub
 
     ''' <summary>
+    ''' Answers a selection dialog: once its timer has filled the list, picks row Index, types
+    ''' the quantity when given and presses its select button.
+    ''' </summary>
+    Public Function Choose(ByVal Index As Integer, Optional ByVal Quantity As String = Nothing) As Action(Of Form)
+        Return Sub(Shown)
+                   Pump()
+                   Pick(Shown.Controls.Find("ListView1", True)(0), Index)
+                   If Quantity IsNot Nothing Then Shown.Controls.Find("MaterialNum", True)(0).Text = Quantity
+                   CType(Shown.Controls.Find("ButSelect", True)(0), Button).PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>
+    ''' The rows that the newest open print window of type T shows in its report viewer; the
+    ''' window is then closed.
+    ''' </summary>
+    Public Function Printed(Of T As Form)() As Integer
+        Pump()
+        Dim Report As T = Application.OpenForms.OfType(Of T).Last()
+        Printed = CType(Report.Controls.Find("CrystalReportViewer1", True)(0), CrystalDecisions.Windows.Forms.CrystalReportViewer).Grid.Rows.Count
+        Report.Close()
+    End Function
+
+    ''' <summary>
     ''' Lets the message loop run for a while: timers tick and lists fill.
     ''' </summary>
     Public Sub Pump(Optional ByVal Milliseconds As Integer = 400)
