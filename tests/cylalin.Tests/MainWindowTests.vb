@@ -130,6 +130,9 @@ Public Class MainWindowTests
                    Dim Main As MainFrm = cylalin.My.MyProject.Forms.MainFrm
                    Dim Data As New Wuming.Operation(Access.Connection.Connect)
                    Dim Backup As String = IO.Path.Combine(IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName, "backup.wzj")
+                   ' Mono's file dialog opens in the folder it last showed, which it keeps in ~/.mono; one
+                   ' that is gone (an earlier run's folder) leaves it unable to save, so it starts here.
+                   Type.GetType("System.Windows.Forms.MWFConfig, System.Windows.Forms").GetMethod("SetValue").Invoke(Nothing, {"FileDialog", "LastFolder", Environment.CurrentDirectory})
                    Data.InsertRecords("insert into 员工档案 (姓名) values ('王五')")
                    Dim Messages As List(Of String) = Ui.Answer(Sub() LordaniaTests.Click(Main.Tools4, 1), Choose(Backup))
                    Assert.Equal({"数据库备份", "备份成功！"}, Messages)
