@@ -151,6 +151,7 @@ Public Class BackBuy
             Access.BackBuyTargetForm.OrderID.Text = rr.Item("单号") & ""
             Access.BackBuyTargetForm.CmbProviderID.Text = rr.Item("供应商编号") & ""
             Access.BackBuyTargetForm.ProviderName.Text = rr.Item("供应商名称") & ""
+            Access.BackBuyTargetForm.CmbDutyMan.Items.Add(rr.Item("退货员") & "")
             Access.BackBuyTargetForm.CmbDutyMan.Text = rr.Item("退货员") & ""
             Access.BackBuyTargetForm.AllCount.Text = rr.Item("总额") & ""
             Access.BackBuyTargetForm.AlreadyGet.Text = (rr.Item("已收") & "")

@@ -61,10 +61,12 @@ Public Class BackBuyEdit
     Private Sub SaleEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim DbHere As OleDb.OleDbDataReader
         DbHere = OperatData.GetRecords("select 姓名 from 员工档案 ")
+        Dim DutyMan As String = Me.CmbDutyMan.Text
         Me.CmbDutyMan.Items.Clear()
         Do While DbHere.Read
             Me.CmbDutyMan.Items.Add(DbHere.Item("姓名"))
         Loop
+        Me.CmbDutyMan.Text = DutyMan
     End Sub
     Private Sub ListView1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseUp
         If e.Button = Windows.Forms.MouseButtons.Right Then

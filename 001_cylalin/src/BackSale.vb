@@ -201,6 +201,7 @@ Public Class BackSale
             BackSaleTargetForm.OrderID.Text = reader.Item("单号") & ""
             BackSaleTargetForm.CmbGuestID.Text = reader.Item("客户编号") & ""
             BackSaleTargetForm.GuestName.Text = reader.Item("客户名称") & ""
+            BackSaleTargetForm.CmbDutyMan.Items.Add(reader.Item("退货员") & "")
             BackSaleTargetForm.CmbDutyMan.Text = reader.Item("退货员") & ""
             BackSaleTargetForm.AllCount.Text = reader.Item("总额") & ""
             BackSaleTargetForm.AlreadyGet.Text = reader.Item("已付") & ""

@@ -79,10 +79,12 @@ Public Class BackSaleEdit
 
         Dim datareader As OleDbDataReader = OperatData.GetRecords("select 姓名 from 员工档案 ")
 
+        Dim DutyMan As String = CmbDutyMan.Text
         CmbDutyMan.Items.Clear()
         While datareader.Read()
             CmbDutyMan.Items.Add(datareader("姓名"))
         End While
+        CmbDutyMan.Text = DutyMan
 
     End Sub
 

@@ -158,6 +158,7 @@ Public Class Buy
             BuyTargetForm.CmbProviderID.Items.Add(DataReadToRecord("供应商编号") & "")
             BuyTargetForm.CmbProviderID.Text = DataReadToRecord("供应商编号") & ""
             BuyTargetForm.ProviderName.Text = DataReadToRecord("供应商名称") & ""
+            BuyTargetForm.CmbDutyMan.Items.Add(DataReadToRecord("导购员") & "")
             BuyTargetForm.CmbDutyMan.Text = DataReadToRecord("导购员") & ""
             BuyTargetForm.AllCount.Text = DataReadToRecord("总额") & ""
             BuyTargetForm.AlreadyGet.Text = DataReadToRecord("已付") & ""

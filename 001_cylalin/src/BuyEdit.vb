@@ -73,10 +73,12 @@ Public Class BuyEdit
 
     Private Sub SaleEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim dr As OleDb.OleDbDataReader = OperatData.GetRecords("select 姓名 from 员工档案 ")
+        Dim DutyMan As String = CmbDutyMan.Text
         CmbDutyMan.Items.Clear()
         Do While dr.Read()
             CmbDutyMan.Items.Add(dr("姓名"))
         Loop
+        CmbDutyMan.Text = DutyMan
     End Sub
     ' 浏览
     Private Sub Browse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Browse.Click

@@ -133,6 +133,7 @@ Public Class BuyOrder
             BuyOrderTargerForm.CmbProviderID.Items.Add(RecordReader.Item("供应商编号") & "")
             BuyOrderTargerForm.CmbProviderID.Text = RecordReader.Item("供应商编号") & ""
             BuyOrderTargerForm.ProviderName.Text = RecordReader.Item("供应商名称") & ""
+            BuyOrderTargerForm.CmbDutyMan.Items.Add(RecordReader.Item("导购员") & "")
             BuyOrderTargerForm.CmbDutyMan.Text = RecordReader.Item("导购员") & ""
             BuyOrderTargerForm.AllCount.Text = RecordReader.Item("总额") & ""
             BuyOrderTargerForm.AlreadyGet.Text = RecordReader.Item("已付") & ""

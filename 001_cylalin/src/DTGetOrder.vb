@@ -95,12 +95,14 @@ Public Class DTGetOrder
         Dim dr As System.Data.OleDb.OleDbDataReader
         dr = OperatData.GetRecords("select 姓名 from 员工档案 ")
 
+        Dim DutyMan As String = CmbDutyMan.Text
         ' Clearing first keeps a reopened dialog from listing staff twice.
         CmbDutyMan.Items.Clear()
 
         Do While dr.Read
             CmbDutyMan.Items.Add(dr.Item("姓名"))
         Loop
+        CmbDutyMan.Text = DutyMan
 
         ' A new order's arrival date starts at 1900-01-01; an edited one keeps the date the caller
         ' read.

@@ -144,6 +144,7 @@ Public Class MemberCard
             MC.Appearance.Text = data("状态") & ""
             MC.SurplusValue.Text = data("卡余额") & ""
             MC.Explain.Text = data("备注") & ""
+            MC.CmbCardType.Items.Add(data("卡类型") & "")
             MC.CmbCardType.Text = data("卡类型") & ""
             MC.IsAddRecord = False
             ' KeyString keeps the card number as read from the database, separate from the
@@ -173,6 +174,7 @@ Public Class MemberCard
                 Appearance.Text = data("状态") & ""
                 SurplusValue.Text = data("卡余额") & ""
                 Explain.Text = data("备注") & ""
+                CmbCardType.Items.Add(data("卡类型") & "")
                 CmbCardType.Text = data("卡类型") & ""
             End If
         End If

@@ -64,9 +64,11 @@ Public Class ProviderEdit
         Dim DRProviderType As System.Data.OleDb.OleDbDataReader
         ' With no type selected in this list, an empty type is saved.
         DRProviderType = OperatData.GetRecords("select 名称 from 供应商类型 ")
+        Dim ProviderType As String = CmbProviderType.Text
         CmbProviderType.Items.Clear()
         While DRProviderType.Read
             CmbProviderType.Items.Add(DRProviderType("名称"))
         End While
+        CmbProviderType.Text = ProviderType
     End Sub
 End Class

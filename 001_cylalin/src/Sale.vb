@@ -129,6 +129,7 @@ Public Class Sale
                 CmbGuestID.Items.Add(rs("客户编号") & "")
                 CmbGuestID.Text = rs("客户编号") & ""
                 GuestName.Text = rs("客户名称") & ""
+                CmbDutyMan.Items.Add(rs("业务员") & "")
                 CmbDutyMan.Text = rs("业务员") & ""
                 AllCount.Text = rs("总额") & ""
                 AlreadyGet.Text = rs("已收") & ""
@@ -207,6 +208,7 @@ Public Class Sale
             SaleTargetForm.CmbGuestID.Items.Add(rs("客户编号") & "")
             SaleTargetForm.CmbGuestID.Text = rs("客户编号") & ""
             SaleTargetForm.GuestName.Text = rs("客户名称") & ""
+            SaleTargetForm.CmbDutyMan.Items.Add(rs("业务员") & "")
             SaleTargetForm.CmbDutyMan.Text = rs("业务员") & ""
             SaleTargetForm.AllCount.Text = rs("总额") & ""
             SaleTargetForm.AlreadyGet.Text = rs("已收") & ""

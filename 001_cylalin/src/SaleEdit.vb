@@ -83,10 +83,12 @@ Public Class SaleEdit
     Private Sub SaleEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim OleReader As OleDb.OleDbDataReader '得到业务员
         OleReader = OperatData.GetRecords("select 姓名 from 员工档案 ")
+        Dim DutyMan As String = Me.CmbDutyMan.Text
         Me.CmbDutyMan.Items.Clear()
         Do While OleReader.Read
             Me.CmbDutyMan.Items.Add(OleReader("姓名"))
         Loop
+        Me.CmbDutyMan.Text = DutyMan
     End Sub
 
     Private Sub Browse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Browse.Click

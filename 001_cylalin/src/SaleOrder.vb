@@ -253,6 +253,7 @@ Public Class SaleOrder
             SaleOrderTargetForm.CmbGuestID.Items.Add(RecordReader("客户编号") & "")
             SaleOrderTargetForm.CmbGuestID.Text = RecordReader("客户编号") & ""
             SaleOrderTargetForm.GuestName.Text = RecordReader("客户名称") & ""
+            SaleOrderTargetForm.CmbDutyMan.Items.Add(RecordReader("业务员") & "")
             SaleOrderTargetForm.CmbDutyMan.Text = RecordReader("业务员") & ""
             SaleOrderTargetForm.AllCount.Text = RecordReader("总额") & ""
             SaleOrderTargetForm.AlreadyGet.Text = RecordReader("已收") & ""

@@ -70,10 +70,12 @@ Public Class SaleOrderEdit
     Private Sub SaleEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '加载所有的业务员
         Dim Records As OleDbDataReader = OperatData.GetRecords("select 姓名 from 员工档案 ")
+        Dim DutyMan As String = CmbDutyMan.Text
         CmbDutyMan.Items.Clear()
         While Records.Read
             CmbDutyMan.Items.Add(Records("姓名"))
         End While
+        CmbDutyMan.Text = DutyMan
         If IsAddRecord Then DTHappen.Value = #1/1/1990#
     End Sub
     Private Sub Browse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Browse.Click

@@ -149,6 +149,7 @@ Public Class MasterDataTests
                    Access.MemberMessage.Show()
                    Ui.Pump()
                    Dim Screen As MemberCard = Access.MemberMessage
+                   Db.InsertRecords("insert into 会员类型 (名称) values ('金卡')")
                    Dim Messages As New List(Of String)
                    For Each Name As String In {"赵一", "钱二"}
                        Messages.AddRange(Ui.Answer(Sub() Screen.添加AToolStripMenuItem.PerformClick(),
@@ -157,6 +158,7 @@ Public Class MasterDataTests
                                                        Edit.GuestName.Text = Name
                                                        Edit.DTIssueCard.Value = New Date(2020, 2, 29)
                                                        Edit.Discount.Text = "0.80"
+                                                       Edit.CmbCardType.SelectedIndex = 0
                                                        Edit.Button2.PerformClick()
                                                    End Sub))
                    Next
@@ -165,7 +167,7 @@ Public Class MasterDataTests
                    Assert.Equal({"赵一", "钱二"}, Column(Screen.ListView1, 2))
                    Assert.Equal("0.8", Screen.ListView1.Items(0).SubItems(5).Text)
                    Ui.Pick(Screen.ListView1, 1)
-                   Assert.Equal("钱二", Screen.GuestName.Text)
+                   Assert.Equal("钱二,金卡", Screen.GuestName.Text & "," & Screen.CmbCardType.Text)
                    Assert.Equal(New Date(2020, 2, 29), Screen.DTIssueCard.Value.Date)
                    Messages.AddRange(Ui.Answer(Sub() Screen.修改EToolStripMenuItem.PerformClick(),
                                                Sub(Shown)
@@ -184,7 +186,7 @@ Public Class MasterDataTests
                    Ui.Pump()
                    Assert.Contains("修改会员信息成功！", Messages)
                    Assert.Equal({"钱二"}, Column(Screen.ListView1, 2))
-                   Assert.Equal("0.9", Db.GetUniqueValue("select 折扣 from 会员信息"))
+                   Assert.Equal("0.9|金卡", Db.GetUniqueValue("select 折扣 || '|' || 卡类型 from 会员信息"))
                End Sub)
     End Sub
 
@@ -196,6 +198,7 @@ Public Class MasterDataTests
                    Access.ProviderMessage.Show()
                    Ui.Pump()
                    Dim Screen As Provider = Access.ProviderMessage
+                   Db.InsertRecords("insert into 供应商类型 (名称) values ('批发')")
                    Dim Messages As New List(Of String)
                    For Each Name As String In {"东风配件", "南方汽配"}
                        Messages.AddRange(Ui.Answer(Sub() Screen.添加AToolStripMenuItem.PerformClick(),
@@ -203,6 +206,7 @@ Public Class MasterDataTests
                                                        Dim Edit As ProviderEdit = Shown
                                                        Edit.ProviderName.Text = Name
                                                        Edit.Fax.Text = "88"
+                                                       Edit.CmbProviderType.SelectedIndex = 0
                                                        Edit.Button2.PerformClick()
                                                    End Sub))
                    Next
@@ -227,7 +231,7 @@ Public Class MasterDataTests
                    Ui.Pump()
                    Assert.Contains("修改供应商信息成功！", Messages)
                    Assert.Equal({"北方汽配"}, Column(Screen.ListView1, 1))
-                   Assert.Equal("北方汽配|88", Db.GetUniqueValue("select 供应商名称 || '|' || 传真 from 供应商信息"))
+                   Assert.Equal("北方汽配|88|批发", Db.GetUniqueValue("select 供应商名称 || '|' || 传真 || '|' || 供应商类型 from 供应商信息"))
                End Sub)
     End Sub
     ''' <summary>

@@ -124,7 +124,7 @@ Public Class PurchasingTests
                                         End Sub)
                    Assert.Equal(2, Lines)
                    Assert.Equal("修改采购信息成功！", Messages(1))
-                   Assert.Equal("50", Data.GetUniqueValue("select 已付 from 采购记录"))
+                   Assert.Equal("50,张三", Rows(Data, "select 已付,导购员 from 采购记录"))
                    Assert.Equal("2", Data.GetUniqueValue("select count(*) from 采购配件材料"))
                    ' audit: it leaves the list of unaudited purchases; 显示所有 shows it
                    Ui.Pump()
@@ -175,7 +175,7 @@ Public Class PurchasingTests
                                         End Sub)
                    Assert.Equal(1, Lines)
                    Assert.Equal("修改采购订单信息成功！", Messages(1))
-                   Assert.Equal("急", Data.GetUniqueValue("select 说明 from 采购订单"))
+                   Assert.Equal("急,张三", Rows(Data, "select 说明,导购员 from 采购订单"))
                    ' an edit reopens with the arrival date it saved
                    Dim Arrival As Date
                    Ui.Answer(Sub() Access.BuyOrderMessage.修改EToolStripMenuItem.PerformClick(), Sub(Shown)
@@ -229,12 +229,11 @@ Public Class PurchasingTests
                    Messages = Ui.Answer(Sub() Access.BackBuyMessage.修改EToolStripMenuItem.PerformClick(),
                                         Sub(Shown)
                                             Dim Edit As BackBuyEdit = Shown
-                                            Edit.CmbDutyMan.SelectedIndex = 0
                                             Edit.AlreadyGet.Text = "96"
                                             Edit.Button2.PerformClick()
                                         End Sub)
                    Assert.Equal("修改采购退货成功！", Messages(1))
-                   Assert.Equal("96", Data.GetUniqueValue("select 已收 from 采购退货记录"))
+                   Assert.Equal("96,张三", Rows(Data, "select 已收,退货员 from 采购退货记录"))
                    Assert.Equal("2", Data.GetUniqueValue("select count(*) from 采购退货配件材料"))
                    Ui.Answer(Sub() Access.BackBuyMessage.查找FToolStripMenuItem.PerformClick(),
                              Sub(Shown)

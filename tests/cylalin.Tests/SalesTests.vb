@@ -62,6 +62,14 @@ Public Class SalesTests
                    Assert.Equal({"配件销售添加／修改", "销售客户选择", "销售  配件选择", "添加销售记录成功！"}, Messages.Take(4))
                    Assert.Equal(Number & ",G1,李四,张三,60,0," & Today.ToShortDateString & ",未审,", Texts(Screen.ListView1.Items(0)))
                    Assert.Equal("P1,刹车片,3,20,60", String.Join(",", Db.GetDataTable("select 材料编号,材料名称,数量,单价,金额 from 销售记录材料 where 单号='" & Number & "'").Rows(0).ItemArray))
+                   Ui.Pick(Screen.ListView1, 0)
+                   Assert.Equal("张三", Screen.CmbDutyMan.Text)
+                   Ui.Answer(Sub() Screen.修改EToolStripMenuItem.PerformClick(),
+                             Sub(Shown)
+                                 CType(Shown, SaleEdit).Explain.Text = "改"
+                                 CType(Shown, SaleEdit).Button2.PerformClick()
+                             End Sub)
+                   Assert.Equal("改,张三", String.Join(",", Db.GetDataTable("select 说明,业务员 from 销售记录 where 单号='" & Number & "'").Rows(0).ItemArray))
                    Ui.Answer(Sub() Screen.打印PToolStripMenuItem.PerformClick(), Sub(Shown) CType(Shown, PrintSaleCondition).Button2.PerformClick())
                    Assert.Equal(2, Ui.Printed(Of PrintSale)())
                    Ui.Answer(Sub() cylalin.My.MyProject.Forms.MainFrm.销售单查找FToolStripMenuItem.PerformClick(),
@@ -125,7 +133,7 @@ Public Class SalesTests
                    Ui.Pump()
                    Assert.Equal("审核信息成功！并成功转入销售库存！", Messages(1))
                    Assert.Equal(0, Screen.ListView1.Items.Count)
-                   Assert.Equal(Number & ",已审,40", String.Join(",", Db.GetDataTable("select 单号,状态,总额 from 销售记录").Rows(0).ItemArray))
+                   Assert.Equal(Number & ",已审,40,张三", String.Join(",", Db.GetDataTable("select 单号,状态,总额,业务员 from 销售记录").Rows(0).ItemArray))
                    Assert.Equal(Number & ",P1,2,40", String.Join(",", Db.GetDataTable("select 单号,材料编号,数量,金额 from 销售记录材料").Rows(0).ItemArray))
                    Ui.Answer(Sub() Screen.打印PToolStripMenuItem.PerformClick(), Sub(Shown) CType(Shown, PrintSaleOrderCondition).Button2.PerformClick())
                    Assert.Equal(0, Ui.Printed(Of PrintSaleOrder)())
@@ -158,6 +166,13 @@ Public Class SalesTests
                    Assert.Equal({"销售退货添加/修改", "销售单选择", "未审记录无法退货，请重新选择或直接修改采购单！", "退货成功！"}, Messages)
                    Assert.Equal("S-1,G1,李四,张三,40,0," & Today.ToShortDateString & ",未审,", Texts(Screen.ListView1.Items(0)))
                    Assert.Equal("S-1,P1,2,40", String.Join(",", Db.GetDataTable("select 单号,材料编号,数量,金额 from 销售退货记录材料").Rows(0).ItemArray))
+                   Ui.Pick(Screen.ListView1, 0)
+                   Ui.Answer(Sub() Screen.修改EToolStripMenuItem.PerformClick(),
+                             Sub(Shown)
+                                 CType(Shown, BackSaleEdit).Explain.Text = "改"
+                                 CType(Shown, BackSaleEdit).Button2.PerformClick()
+                             End Sub)
+                   Assert.Equal("改,张三", String.Join(",", Db.GetDataTable("select 说明,退货员 from 销售退货记录").Rows(0).ItemArray))
                    Messages = Ui.Answer(Sub() Screen.添加AToolStripMenuItem.PerformClick(),
                                         Sub(Shown)
                                             CType(Shown, BackSaleEdit).OrderID.Text = "[浏览....]"
