@@ -119,7 +119,7 @@ Public Class BackBuyEdit
             退货价ToolStripMenuItem.Text = "修改退货单价回车确认"
             Me.ContextMenuStrip1.Hide()
             '计算合计
-            Dim discount As Int64 = 0
+            Dim discount As Double = 0
             Dim i As Integer = 0
             For i = 0 To Me.ListView1.Items.Count - 1
                 discount = discount + Val(Me.ListView1.Items(i).SubItems(4).Text)

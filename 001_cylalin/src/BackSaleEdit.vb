@@ -157,9 +157,7 @@ Public Class BackSaleEdit
             ListView1.FocusedItem.SubItems(4).Text = Val(退货价ToolStripMenuItem.Text) * ListView1.FocusedItem.SubItems(2).Text    '金额(折后单价*数量)
             退货价ToolStripMenuItem.Text = "修改退货单价回车确认"
             ContextMenuStrip1.Hide()
-            ' stFee is Long, so each running sum is rounded to a whole number. Two amounts of 0.4
-            ' give 0.
-            Dim stFee As Long = 0
+            Dim stFee As Double = 0
             Dim k As Integer = 0
             For k = 0 To ListView1.Items.Count - 1
                 stFee = stFee + Val(ListView1.Items(k).SubItems(4).Text)

@@ -92,10 +92,9 @@ Public Class BuyEdit
             Exit Sub
         End If
         ListView1.FocusedItem.Remove()
-        Dim allCostss As Long = 0
+        Dim allCostss As Double = 0
         For i As Integer = 0 To ListView1.Items.Count - 1 Step 1
-            ' Column 4 is the line total. Each addition is rounded into a Long with banker's
-            ' rounding, so lines of 2.5 and 2.5 give 4.
+            ' Column 4 is the line total.
             allCostss += Val(ListView1.Items(i).SubItems(4).Text)
         Next
         AllCount.Text = allCostss
@@ -130,7 +129,7 @@ Public Class BuyEdit
             CmbProviderID.Text = "[临时供应商]"
         End If
 
-        Dim allCostss1 As Long = 0
+        Dim allCostss1 As Double = 0
         For i As Integer = 0 To ListView1.Items.Count - 1 Step 1
             allCostss1 += Val(ListView1.Items(i).SubItems(4).Text)
         Next
@@ -181,7 +180,7 @@ Public Class BuyEdit
 
     Private Sub 数量NToolStripMenuItem_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles 数量NToolStripMenuItem.KeyDown
         If e.KeyCode = Keys.Enter Then '回车
-            MsgBox(Val(数量NToolStripMenuItem.Text).ToString)
+            ChangeLine(2, 数量NToolStripMenuItem.Text)
             ContextMenuStrip1.Hide()
             数量NToolStripMenuItem.Text = "修改数量按回车确认"
         End If
@@ -189,10 +188,24 @@ Public Class BuyEdit
 
     Private Sub 单价PToolStripMenuItem_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles 单价PToolStripMenuItem.KeyDown
         If e.KeyCode = Keys.Enter Then '回车
-            MsgBox(Val(单价PToolStripMenuItem.Text).ToString)
+            ChangeLine(3, 单价PToolStripMenuItem.Text)
             ContextMenuStrip1.Hide()
             单价PToolStripMenuItem.Text = "修改单价按回车确认"
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Enter in 修改 > 数量 (Column 2) or 单价 (Column 3): sets that cell of the focused line, then
+    ''' the line's amount (quantity × unit price) and the total.
+    ''' </summary>
+    Private Sub ChangeLine(ByVal Column As Integer, ByVal Value As String)
+        ListView1.FocusedItem.SubItems(Column).Text = Val(Value)
+        ListView1.FocusedItem.SubItems(4).Text = Val(ListView1.FocusedItem.SubItems(2).Text) * Val(ListView1.FocusedItem.SubItems(3).Text)
+        Dim allCostss As Double = 0
+        For i As Integer = 0 To ListView1.Items.Count - 1 Step 1
+            allCostss += Val(ListView1.Items(i).SubItems(4).Text)
+        Next
+        AllCount.Text = allCostss
     End Sub
 
     Private Sub ListView1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.SelectedIndexChanged

@@ -66,12 +66,10 @@ Public Class BuyMaterialListForSelect
             item.SubItems.Add(Trim(Str(Val(MaterialNum.Text & "") * Val(ListView1.SelectedItems(index).SubItems(3).Text & ""))))
             Access.BuyTargetForm.ListView1.Items.AddRange(New ListViewItem() {item})
         Next
-        Dim AllCount As Long = 0
+        Dim AllCount As Double = 0
         ' The total is rebuilt from every row on the order, reading the amount in column 4, not
         ' just the rows added here.
         For index = 0 To Access.BuyTargetForm.ListView1.Items.Count - 1
-            ' The total is held as a Long, so each running sum is rounded back to a whole number;
-            ' 0 + 12.5 becomes 12.
             AllCount = AllCount + Val(Access.BuyTargetForm.ListView1.Items(index).SubItems(4).Text)
         Next
         Access.BuyTargetForm.AllCount.Text = AllCount

@@ -52,7 +52,7 @@ Public Class BuyOrderMaterialSelect
     End Sub
 
     Private Sub ButSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButSelect.Click
-        Dim TaleAllMoney As Long
+        Dim TaleAllMoney As Double
         Dim i As Integer = 0, LiItem As ListViewItem, MaterialCodeA As String
         With ListView1
             For i = 0 To .SelectedItems.Count - 1
@@ -72,8 +72,6 @@ Public Class BuyOrderMaterialSelect
             ' Sums every line already on the order, not only the ones just added, so the total
             ' replaces the old one.
             For i = 0 To .Items.Count - 1
-                ' The running total is a Long, so it is rounded to a whole number after every
-                ' line; line amounts 2.4 and 2.4 give 2, then 4.
                 TaleAllMoney = TaleAllMoney + Val(.Items(i).SubItems(4).Text)
             Next i
         End With

@@ -120,7 +120,7 @@ Public Class DTGetOrder
         ' The total is rebuilt from column 4 (line total) of the remaining rows, e.g. rows of 30
         ' and 45 give 75.
         Me.ListView1.FocusedItem.Remove()
-        Dim Intcount As Long = 0
+        Dim Intcount As Double = 0
 
         For i = 0 To ListView1.Items.Count - 1
             Intcount = Intcount + Val(ListView1.Items(i).SubItems(4).Text)
@@ -201,7 +201,7 @@ Public Class DTGetOrder
 
     Private Sub 数量NToolStripMenuItem_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles 数量NToolStripMenuItem.KeyDown
         If e.KeyCode = Keys.Enter Then
-            MsgBox(Val(数量NToolStripMenuItem.Text).ToString())
+            ChangeLine(2, 数量NToolStripMenuItem.Text)
             ContextMenuStrip1.Hide()
             数量NToolStripMenuItem.Text = "修改数量按回车确认"
 
@@ -210,11 +210,25 @@ Public Class DTGetOrder
 
     Private Sub 单价PToolStripMenuItem_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles 单价PToolStripMenuItem.KeyDown
         If e.KeyCode = Keys.Enter Then
-            MsgBox(Val(单价PToolStripMenuItem.Text).ToString())
+            ChangeLine(3, 单价PToolStripMenuItem.Text)
             ContextMenuStrip1.Hide()
             单价PToolStripMenuItem.Text = "修改单价按回车确认"
 
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Enter in 修改 > 数量 (Column 2) or 单价 (Column 3): sets that cell of the focused line, then
+    ''' the line's amount (quantity × unit price) and the total.
+    ''' </summary>
+    Private Sub ChangeLine(ByVal Column As Integer, ByVal Value As String)
+        ListView1.FocusedItem.SubItems(Column).Text = Val(Value)
+        ListView1.FocusedItem.SubItems(4).Text = Val(ListView1.FocusedItem.SubItems(2).Text) * Val(ListView1.FocusedItem.SubItems(3).Text)
+        Dim allCostss As Double = 0
+        For i As Integer = 0 To ListView1.Items.Count - 1 Step 1
+            allCostss += Val(ListView1.Items(i).SubItems(4).Text)
+        Next
+        AllCount.Text = allCostss
     End Sub
 
     Private Sub ListView1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView1.SelectedIndexChanged

@@ -101,7 +101,7 @@ Public Class HairdressingMaterialListForSelect
             Access.SaleTargetForm.ListView1.Items.AddRange(New ListViewItem() {ItemLV})
         Next
         Dim j As Integer
-        Dim sum As Long
+        Dim sum As Double
         sum = 0
         ' This totals column 4 of every row on the sales form, so lines added earlier count too.
         For j = 0 To Access.SaleTargetForm.ListView1.Items.Count - 1

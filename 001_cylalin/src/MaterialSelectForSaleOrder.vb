@@ -56,7 +56,7 @@ Public Class MaterialSelectForSaleOrder
     End Sub
 
     Private Sub ButSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButSelect.Click
-        Dim CountA As Long
+        Dim CountA As Double
         Dim stockCount, sellCount As Double
         Dim i As Integer = 0
         For i = 0 To ListView1.SelectedItems.Count - 1

@@ -98,11 +98,9 @@ Public Class SaleEdit
 
     Private Sub 删除DToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 删除DToolStripMenuItem.Click
         Me.ListView1.FocusedItem.Remove()
-        Dim Sum As Long = 0 '求总额
+        Dim Sum As Double = 0 '求总额
         Dim I As Integer
         For I = 0 To ListView1.Items.Count - 1
-            ' Val returns a Double, and storing each running sum into the Long rounds it to a
-            ' whole number.
             Sum = Sum + Val(Me.ListView1.Items(I).SubItems(4).Text)
 
         Next
@@ -151,7 +149,7 @@ Public Class SaleEdit
             Me.CmbGuestID.Text = "[临时客户]"         '自动还原浏览....
         End If
 
-        Dim MSum As Long = 0 '求材料总额
+        Dim MSum As Double = 0 '求材料总额
         Dim I As Integer
         For I = 0 To ListView1.Items.Count - 1
             MSum = MSum + Val(ListView1.Items(I).SubItems(4).Text)

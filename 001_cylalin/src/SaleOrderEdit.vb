@@ -85,7 +85,7 @@ Public Class SaleOrderEdit
 
     Private Sub 删除DToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 删除DToolStripMenuItem.Click
         ListView1.FocusedItem.Remove()
-        Dim SummCount As Long = 0
+        Dim SummCount As Double = 0
         Dim i As Integer
         For i = 0 To ListView1.Items.Count - 1
             ' SubItems(4) is the 总额 column, the line amount.
@@ -117,7 +117,7 @@ Public Class SaleOrderEdit
     End Sub
 
     Private Sub CmbGuestID_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbGuestID.SelectedIndexChanged
-        Dim SummCount As Long = 0
+        Dim SummCount As Double = 0
         Dim i As Integer
         Dim Discount As Single
         Dim GuestNameSelectFrm As GuestSelectForSaleOrder

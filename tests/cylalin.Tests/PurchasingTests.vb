@@ -337,13 +337,14 @@ Public Class PurchasingTests
     End Sub
 
     ''' <summary>
-    ''' A line is quantity times the part's cost; the total is the sum of the lines, and follows
-    ''' a line taken out with the edit dialog's 删除.
+    ''' A line is quantity times the part's cost; the total is the sum of the lines, fractions
+    ''' kept, and follows a line taken out with the edit dialog's 删除.
     ''' </summary>
     <Fact>
     Public Sub TotalsAreQuantityTimesPrice()
         Ui.Run(Sub()
                    Dim Data As Wuming.Operation = Seed()
+                   Data.UpdateRecords("update 配件材料 set 进价=22.5 where 编号='P2'")
                    OpenBuy()
                    Dim Totals As String = ""
                    Ui.Answer(Sub() Access.BuyMessage.添加AToolStripMenuItem.PerformClick(),
@@ -356,10 +357,39 @@ Public Class PurchasingTests
                                  Edit.删除DToolStripMenuItem.PerformClick()
                                  Totals &= "," & Edit.AllCount.Text
                                  Edit.Button2.PerformClick()
+                             End Sub, Choose(0, "3"), Choose(1, "3"))
+                   Assert.Equal("103.5,67.5", Totals)
+                   Assert.Equal("67.5", Data.GetUniqueValue("select 总额 from 采购记录"))
+                   Assert.Equal("P2,3,22.5,67.5", Rows(Data, "select 配件编号,数量,单价,总额 from 采购配件材料"))
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' 修改 > 数量 and 单价 on a picked line: Enter sets the line's quantity or unit price, its
+    ''' amount and the total, and the box shows its prompt again.
+    ''' </summary>
+    <Fact>
+    Public Sub ChangingQuantityOrPriceSetsTheLineAndTotal()
+        Ui.Run(Sub()
+                   Dim Data As Wuming.Operation = Seed()
+                   OpenBuy()
+                   Dim Seen As New List(Of String)
+                   Ui.Answer(Sub() Access.BuyMessage.添加AToolStripMenuItem.PerformClick(),
+                             Sub(Shown)
+                                 Dim Edit As BuyEdit = Shown
+                                 Edit.Browse.PerformClick()
+                                 Edit.添加AToolStripMenuItem.PerformClick()
+                                 Ui.Pick(Edit.ListView1, 1)
+                                 For Each Box As ToolStripTextBox In {Edit.数量NToolStripMenuItem, Edit.单价PToolStripMenuItem}
+                                     Box.Text = If(Box Is Edit.数量NToolStripMenuItem, "12", "22.5")
+                                     GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Box.TextBox, {New KeyEventArgs(Keys.Enter)})
+                                     Seen.Add(Edit.ListView1.Items(1).SubItems(2).Text & "," & Edit.ListView1.Items(1).SubItems(3).Text & "," & Edit.ListView1.Items(1).SubItems(4).Text & "," & Edit.AllCount.Text & "," & Box.Text)
+                                 Next
+                                 Edit.Button2.PerformClick()
                              End Sub, Choose(0, "3"), Choose(1, "2"))
-                   Assert.Equal("96,60", Totals)
-                   Assert.Equal("60", Data.GetUniqueValue("select 总额 from 采购记录"))
-                   Assert.Equal("P2,2,30,60", Rows(Data, "select 配件编号,数量,单价,总额 from 采购配件材料"))
+                   Assert.Equal({"12,30,360,396,修改数量按回车确认", "12,22.5,270,306,修改单价按回车确认"}, Seen)
+                   Assert.Equal("306", Data.GetUniqueValue("select 总额 from 采购记录"))
+                   Assert.Equal("P1,3,12,36;P2,12,22.5,270", Rows(Data, "select 配件编号,数量,单价,总额 from 采购配件材料"))
                End Sub)
     End Sub
 

@@ -100,6 +100,8 @@ Public Class ReportsTests
                    Screen.刷新RToolStripMenuItem.PerformClick()
                    Ui.Pump()
                    Assert.Equal({"采购配件|付出|150|110| ", "采购退货|收入|0|0| ", "销售配件|收入|0|0| ", "销售退货|付出|0|0| ", "采购订单|付出|0|0| ", "销售订单|收入|30|10| "}, Listed(Screen.ListView1))
+                   ' each heading sits over its values
+                   Assert.Equal({"项目用途=采购配件", "类型=付出", "金额=150", "交易=110"}, Screen.ListView1.Columns.Cast(Of ColumnHeader).Select(Function(Column) Column.Text & "=" & Screen.ListView1.Items(0).SubItems(Column.Index).Text))
                    Screen.打印PToolStripMenuItem.PerformClick()
                    Assert.Equal({"采购配件|150|付出|110", "采购退货|0|收入|0", "销售配件|0|收入|0", "销售退货|0|付出|0", "采购订单|0|付出|0", "销售订单|30|收入|10"}, Printed())
                End Sub)

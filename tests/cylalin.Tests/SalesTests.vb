@@ -45,6 +45,7 @@ Public Class SalesTests
     Public Sub SaleAddsASaleOfAPartToACustomerThenPrintsAndFindsIt()
         Ui.Run(Sub()
                    Seed()
+                   Db.UpdateRecords("update 配件材料 set 售价=20.5")
                    Record("销售记录", "销售记录材料", "S-0", "已审", 1)
                    Dim Screen As Sale = OpenSale()
                    Dim Number As String = ""
@@ -60,8 +61,8 @@ Public Class SalesTests
                    Ui.Pump()
                    Assert.StartsWith("S-", Number)
                    Assert.Equal({"配件销售添加／修改", "销售客户选择", "销售  配件选择", "添加销售记录成功！"}, Messages.Take(4))
-                   Assert.Equal(Number & ",G1,李四,张三,60,0," & Today.ToShortDateString & ",未审,", Texts(Screen.ListView1.Items(0)))
-                   Assert.Equal("P1,刹车片,3,20,60", String.Join(",", Db.GetDataTable("select 材料编号,材料名称,数量,单价,金额 from 销售记录材料 where 单号='" & Number & "'").Rows(0).ItemArray))
+                   Assert.Equal(Number & ",G1,李四,张三,61.5,0," & Today.ToShortDateString & ",未审,", Texts(Screen.ListView1.Items(0)))
+                   Assert.Equal("P1,刹车片,3,20.5,61.5", String.Join(",", Db.GetDataTable("select 材料编号,材料名称,数量,单价,金额 from 销售记录材料 where 单号='" & Number & "'").Rows(0).ItemArray))
                    Ui.Pick(Screen.ListView1, 0)
                    Assert.Equal("张三", Screen.CmbDutyMan.Text)
                    Ui.Answer(Sub() Screen.修改EToolStripMenuItem.PerformClick(),
