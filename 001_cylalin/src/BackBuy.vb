@@ -168,6 +168,7 @@ Public Class BackBuy
         ' This still reads from rr after the successful Read, so it takes the 单号 stored in the
         ' database rather than the list text.
         SqlStr1 = "select 配件编号,配件名称,数量,单价,总额 from 采购退货配件材料 Where 单号='" & Replace(rr.Item("单号") & "", "'", "''") & "'"
+        rr.Close()
         Try
             Dim myAdapter As New OleDb.OleDbDataAdapter(SqlStr1, Access.Connection.Connect)
             Dim myDataSet As New DataSet
@@ -211,6 +212,7 @@ Public Class BackBuy
                 DTHappen.Text = rr.Item("日期") & ""
                 Explain.Text = rr.Item("说明") & ""
             End If
+            rr.Close()
         End If
     End Sub
 
