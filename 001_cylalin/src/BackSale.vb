@@ -132,6 +132,7 @@ Public Class BackSale
                 DTHappen.Text = reader.Item("日期") & ""
                 Explain.Text = reader.Item("说明") & ""
             End If
+            reader.Close()
         End If
     End Sub
     Private Sub ListView1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseUp
@@ -195,7 +196,9 @@ Public Class BackSale
         BackSaleTargetForm = New BackSaleEdit
         Dim sqlstring As String = "select 单号,客户编号,客户名称,退货员 ,总额,已付,日期,说明 from 销售退货记录 Where 单号='" & Trim(Replace(ListView1.FocusedItem.Text, "'", "''") & "'") & ""
         Dim reader As OleDb.OleDbDataReader = OperatData.GetRecords(sqlstring)
+        Dim strOrderID As String = ""
         If reader.Read Then
+            strOrderID = reader.Item("单号") & ""
             ' The 单号 is added to the OrderID list so that setting its Text has a matching entry.
             BackSaleTargetForm.OrderID.Items.Add(reader.Item("单号") & "")
             BackSaleTargetForm.OrderID.Text = reader.Item("单号") & ""
@@ -212,8 +215,9 @@ Public Class BackSale
             BackSaleTargetForm.IsAddRecord = False
             BackSaleTargetForm.KeyString = reader.Item("单号") & ""
         End If
+        reader.Close()
         ' Material lines are matched to the header by the same 单号.
-        Dim sqlstring2 As String = "select 材料编号,材料名称,数量,单价,金额 from 销售退货记录材料 Where 单号='" & Replace(reader.Item("单号") & "", "'", "''") & "'"
+        Dim sqlstring2 As String = "select 材料编号,材料名称,数量,单价,金额 from 销售退货记录材料 Where 单号='" & Replace(strOrderID, "'", "''") & "'"
         Try
             Dim da As New OleDb.OleDbDataAdapter(sqlstring2, Access.Connection.Connect)
             Dim ds As New DataSet
