@@ -71,14 +71,16 @@ Public Class BackSaleFind
     End Sub
 
     Private Sub CarFind_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim cn As OleDb.OleDbDataReader = Nothing
         Try
-            Dim cn As OleDb.OleDbDataReader
             cn = OperatData.GetRecords("select 姓名 from 员工档案 ")
             CmbDutyMan.Items.Clear()
             While cn.Read()
                 CmbDutyMan.Items.Add(cn.Item("姓名"))
             End While
         Catch ex As Exception
+        Finally
+            If cn IsNot Nothing Then cn.Close()
         End Try
     End Sub
 End Class
