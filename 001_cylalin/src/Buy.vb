@@ -168,11 +168,15 @@ Public Class Buy
             ' this as a change to an existing record.
             BuyTargetForm.IsAddRecord = False
             BuyTargetForm.KeyString = DataReadToRecord("单号") & ""
+        Else
+            DataReadToRecord.Close()
+            Exit Sub
         End If
 
         ' Loads the parts of this order into the edit dialog's own list before the dialog is
         ' shown.
         SqlString = "select 配件编号,配件名称,数量,单价,总额 from 采购配件材料 Where 单号='" & Replace(DataReadToRecord("单号") & "", "'", "''") & "'"
+        DataReadToRecord.Close()
         Try
             DataRead = New OleDbDataAdapter(SqlString, Connection.Connect)
             DataTemp = New DataSet
@@ -305,6 +309,7 @@ Public Class Buy
                 DTHappen.Text = DataReadToRecord("日期") & ""
                 Explain.Text = DataReadToRecord("说明") & ""
             End If
+            DataReadToRecord.Close()
         End If
     End Sub
 
