@@ -47,9 +47,9 @@ Public Class BuyFind
                 Lvi = New ListViewItem(strtempID, i)
 
                 For j = 1 To dsd.Tables(0).Columns.Count - 1
-                    ' & "" turns DBNull into "". Numeric-looking text is shown as a Double, so
-                    ' "007" becomes 7.
-                    If IsNumeric(Trim(dsd.Tables(0).Rows(i).Item(j) & "")) Then
+                    ' & "" turns DBNull into "". Number columns are shown as a Double; text keeps
+                    ' its form, so a supplier code "007" stays "007".
+                    If dsd.Tables(0).Columns(j).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(dsd.Tables(0).Rows(i).Item(j) & "")) Then
                         Lvi.SubItems.Add(CDbl((dsd.Tables(0).Rows(i).Item(j) & "")))
                     Else
                         Lvi.SubItems.Add(Trim(dsd.Tables(0).Rows(i).Item(j) & ""))
@@ -75,6 +75,7 @@ Public Class BuyFind
             While Reader.Read()
                 CmbBuyMan.Items.Add(Reader("姓名"))
             End While
+            Reader.Close()
         Catch ex As Exception
 
         End Try
