@@ -28,9 +28,9 @@ Public Class BuyOrderFind
                 ' The first selected column becomes the item text; the rest follow as subitems in
                 ' select-list order.
                 For Newcol = 1 To ds.Tables(0).Columns.Count - 1
-                    ' Appending "" turns DBNull into empty text; numbers go through CDbl, so
-                    ' "12.50" shows as 12.5.
-                    If IsNumeric(Trim(ds.Tables(0).Rows(rowint)(Newcol) & "")) Then
+                    ' Appending "" turns DBNull into empty text; number columns, not text ones
+                    ' such as the supplier code, go through CDbl, so "12.50" shows as 12.5.
+                    If ds.Tables(0).Columns(Newcol).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(ds.Tables(0).Rows(rowint)(Newcol) & "")) Then
                         lvi.SubItems.Add(CStr(CDbl(ds.Tables(0).Rows(rowint)(Newcol) & "")))
                     Else
                         lvi.SubItems.Add(Trim(ds.Tables(0).Rows(rowint)(Newcol) & ""))
@@ -45,7 +45,7 @@ Public Class BuyOrderFind
     End Sub
 
     Private Sub CarFind_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim Rstd As OleDb.OleDbDataReader
+        Dim Rstd As OleDb.OleDbDataReader = Nothing
         Try
             Rstd = OperatData.GetRecords("select 姓名 from 员工档案 ")
             CmbBuyMan.Items.Clear()
@@ -54,6 +54,8 @@ Public Class BuyOrderFind
             End While
         Catch ex As Exception
 
+        Finally
+            If Rstd IsNot Nothing Then Rstd.Close()
         End Try
     End Sub
 
