@@ -58,9 +58,11 @@ Public Class BuyOrderProviderSelect
     Private Sub ListView1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView1.SelectedIndexChanged
         If ListView1.SelectedItems.Count > 0 And ButSelect.Enabled Then
         ElseIf ListView1.SelectedItems.Count > 0 And Not ButSelect.Enabled Then
-        ElseIf ListView1.SelectedItems.Count <= 0 And ButSelect.Enabled Then
-        Else
             ButSelect.Enabled = True
+        ElseIf ListView1.SelectedItems.Count <= 0 And ButSelect.Enabled Then
+            ButSelect.Enabled = False
+        Else
+            ButSelect.Enabled = False
         End If
     End Sub
 
