@@ -53,9 +53,9 @@ Public Class CarType
     ''' through ToolMenuTimer, schedules one reload.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        FillData()
         ' Without this the list would reload on every tick.
         Timer1.Enabled = False
+        FillData()
     End Sub
 
     ''' <summary>
@@ -152,6 +152,7 @@ Public Class CarType
             ' KeyString keeps the name as read, separate from the editable TypeName box.
             editFrm.KeyString = dataReader.Item("名称") & ""
         End If
+        dataReader.Close()
         editFrm.ShowDialog(Me)
 
     End Sub
@@ -190,6 +191,7 @@ Public Class CarType
             editFrm.IsAddRecord = False
             editFrm.KeyString = dataReader.Item("名称") & ""
         End If
+        dataReader.Close()
         editFrm.ShowDialog(Me)
     End Sub
 
