@@ -131,6 +131,7 @@ Public Class Employee
                 Address.Text = Records("地址") & ""
                 Explain.Text = Records("说明") & ""
             End If
+            Records.Close()
         End If
     End Sub
 
@@ -200,6 +201,7 @@ Public Class Employee
             Employee.IsAddRecord = False
             Employee.KeyString = RecordEmployee("姓名") & ""
         End If
+        RecordEmployee.Close()
         Employee.ShowDialog()
     End Sub
 
