@@ -76,6 +76,7 @@ Public Class GuestFind
             While cmd.Read
                 CmbCarType.Items.Add(cmd("名称"))
             End While
+            cmd.Close()
         Catch ex As Exception
         End Try
     End Sub
