@@ -21,9 +21,9 @@ Public Class GuestSelectForSaleOrder
                 Dim ListinViewitem As New ListViewItem(oldValue, Sn)
                 Dim L As Int32
                 For L = 1 To Dset.Tables(0).Columns.Count - 1
-                    ' Appending "" turns DBNull into an empty string; numeric-looking text passes
-                    ' through CDbl, so "007" is shown as "7".
-                    If (IsNumeric(Trim(Dset.Tables(0).Rows(Sn).Item(L) & ""))) Then
+                    ' Appending "" turns DBNull into an empty string; number columns pass
+                    ' through CDbl, and text is kept as written, so "007" stays "007".
+                    If (Dset.Tables(0).Columns(L).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(Dset.Tables(0).Rows(Sn).Item(L) & ""))) Then
                         ListinViewitem.SubItems.Add(CDbl(Dset.Tables(0).Rows(Sn).Item(L) & ""))
                     Else
                         ListinViewitem.SubItems.Add(Trim(Dset.Tables(0).Rows(Sn).Item(L) & ""))
@@ -47,12 +47,12 @@ Public Class GuestSelectForSaleOrder
     End Sub
 
     ''' <summary>
-    ''' The timer starts enabled from the designer; its first tick fills the list and then disables
-    ''' it.
+    ''' The timer starts enabled from the designer; its first tick disables it and then fills the
+    ''' list.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Me.FillData()
         Timer1.Enabled = False
+        Me.FillData()
     End Sub
 
     Private Sub ButSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButSelect.Click
@@ -91,12 +91,13 @@ Public Class GuestSelectForSaleOrder
             Exit Sub
         End If
         If (ListView1.SelectedItems.Count > 0 And Me.ButSelect.Enabled = False) Then
+            Me.ButSelect.Enabled = True
             Exit Sub
         End If
         If (ListView1.SelectedItems.Count <= 0 And Me.ButSelect.Enabled = True) Then
-            Exit Sub
+            Me.ButSelect.Enabled = False
         Else
-            Me.ButSelect.Enabled = True
+            Me.ButSelect.Enabled = False
         End If
     End Sub
 End Class
