@@ -118,6 +118,7 @@ Public Class GuestTypeList
     End Sub
     '删除记录
     Private Sub 删除DToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 删除DToolStripMenuItem.Click
+        If Me.ListView1.FocusedItem Is Nothing Then Exit Sub
         If MsgBox("确认要删除这条记录吗？", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "删除") = MsgBoxResult.Yes Then
             Dim CategoryName As String
             CategoryName = Trim(Me.ListView1.FocusedItem.Text & "")
@@ -148,6 +149,7 @@ Public Class GuestTypeList
             GuestTypeInfo.IsAddRecord = False
             GuestTypeInfo.KeyString = myReader("名称") & ""
         End If
+        myReader.Close()
         GuestTypeInfo.ShowDialog(Me)
     End Sub
     '添加记录
@@ -177,6 +179,7 @@ Public Class GuestTypeList
             GuestTypeInfo.IsAddRecord = False
             GuestTypeInfo.KeyString = myReader("名称") & ""
         End If
+        myReader.Close()
         GuestTypeInfo.ShowDialog(Me)
     End Sub
     '工具条删除
