@@ -30,6 +30,7 @@ Public Class InWaMaterial
                 ListView1.Items.AddRange(New System.Windows.Forms.ListViewItem() {lvt})
             Next
         Catch eSqlStr As Exception
+            Timer1.Enabled = False
             MsgBox("无法打开数据库！", vbInformation, " 连接数据库")
             Exit Sub
         End Try
