@@ -433,6 +433,7 @@ Public Class MainFrm
                 Me.Close()
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "提示")
             Me.Close()
         End Try
     End Sub
@@ -513,7 +514,7 @@ Public Class MainFrm
                     MsgBox("备份成功！", MsgBoxStyle.Information, "提示")
                 End If
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "提示")
             End Try
         ElseIf Index = 2 Then
             Try
@@ -532,6 +533,7 @@ Public Class MainFrm
                     Me.Close()
                 End If
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical, "提示")
                 Me.Close()
             End Try
         End If
