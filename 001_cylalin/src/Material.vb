@@ -157,6 +157,7 @@ Public Class Material
             ' KeyString keeps the code as it was read, apart from the editable MaterialID box.
             MaterialEditFrm.KeyString = rc!编号 & ""
         End If
+        rc.Close()
         MaterialEditFrm.ShowDialog(Me)
 
     End Sub
@@ -215,6 +216,7 @@ Public Class Material
                 OutPrice.Text = rc!售价 & ""
                 Explain.Text = rc!备注 & ""
             End If
+            rc.Close()
         End If
 
     End Sub
