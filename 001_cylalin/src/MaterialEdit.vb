@@ -71,5 +71,6 @@ Public Class MaterialEdit
         While da.Read
             CmbCarType.Items.Add(da("名称"))
         End While
+        da.Close()
     End Sub
 End Class
