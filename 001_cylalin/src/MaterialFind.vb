@@ -59,9 +59,9 @@ Public Class MaterialFind
                 供货商 = Trim(CStr(MyDataSet.Tables(0).Rows(i).Item(0)))
                 Item = New ListViewItem(供货商, i)
                 For j = 1 To MyDataSet.Tables(0).Columns.Count - 1
-                    ' & "" turns DBNull into an empty string; numbers pass through CDbl, so
-                    ' "12.50" shows as "12.5".
-                    If IsNumeric(Trim(MyDataSet.Tables(0).Rows(i).Item(j) & "")) Then
+                    ' & "" turns DBNull into an empty string; numbers in non-text columns pass
+                    ' through CDbl, so "12.50" shows as "12.5".
+                    If MyDataSet.Tables(0).Columns(j).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(MyDataSet.Tables(0).Rows(i).Item(j) & "")) Then
                         Item.SubItems.Add(CStr(CDbl(MyDataSet.Tables(0).Rows(i).Item(j) & "")))
                     Else
                         Item.SubItems.Add(Trim(MyDataSet.Tables(0).Rows(i).Item(j) & ""))
