@@ -151,6 +151,7 @@ Public Class MemberCard
             ' editable text box.
             MC.KeyString = data("卡号")
         End If
+        data.Close()
         MC.ShowDialog(Me)
     End Sub
 
@@ -177,6 +178,7 @@ Public Class MemberCard
                 CmbCardType.Items.Add(data("卡类型") & "")
                 CmbCardType.Text = data("卡类型") & ""
             End If
+            data.Close()
         End If
     End Sub
 
