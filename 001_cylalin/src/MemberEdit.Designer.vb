@@ -140,7 +140,7 @@ Partial Class MemberEdit
         Me.DTIssueCard.Font = New System.Drawing.Font("宋体", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.DTIssueCard.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
         Me.DTIssueCard.Location = New System.Drawing.Point(90, 103)
-        Me.DTIssueCard.MaxDate = New Date(2020, 12, 31, 0, 0, 0, 0)
+        Me.DTIssueCard.MaxDate = System.Windows.Forms.DateTimePicker.MaximumDateTime
         Me.DTIssueCard.MinDate = New Date(1900, 1, 1, 0, 0, 0, 0)
         Me.DTIssueCard.Name = "DTIssueCard"
         Me.DTIssueCard.Size = New System.Drawing.Size(94, 21)
