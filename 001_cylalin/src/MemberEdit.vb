@@ -68,6 +68,7 @@ Public Class MemberEdit
         While reocrd.Read
             CmbCardType.Items.Add(reocrd.Item("名称"))
         End While
+        reocrd.Close()
         CmbCardType.Text = CardType
     End Sub
 End Class
