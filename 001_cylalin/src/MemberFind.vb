@@ -67,6 +67,7 @@ Public Class MemberFind
             While Reader.Read()
                 CmbMemberType.Items.Add(Reader("名称"))
             End While
+            Reader.Close()
         Catch ex As Exception
 
         End Try
