@@ -45,8 +45,8 @@ Public Class MemberType
     ''' Refresh and delete re-enable it to reload. Disabling it makes each load run once.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Me.FillData()
         Timer1.Enabled = False
+        Me.FillData()
     End Sub
 
     ''' <summary>
@@ -128,6 +128,7 @@ Public Class MemberType
             ' KeyString holds the name as stored, separately from the editable TypeName text.
             MyDialog.KeyString = Records("名称") & ""
         End If
+        Records.Close()
         MyDialog.ShowDialog(Me)
     End Sub
 
@@ -190,6 +191,7 @@ Public Class MemberType
             MyDialog.IsAddRecord = False
             MyDialog.KeyString = Records("名称") & ""
         End If
+        Records.Close()
         MyDialog.ShowDialog(Me)
     End Sub
 
