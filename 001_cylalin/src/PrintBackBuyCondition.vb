@@ -39,8 +39,8 @@ Public Class PrintBackBuyCondition
     Private Sub PrintBackBuyCondition_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' If the query fails, the error is ignored and the list stays empty.
+        Dim dr As OleDb.OleDbDataReader = Nothing
         Try
-            Dim dr As OleDb.OleDbDataReader
 
 
             'CmbBuyMan
@@ -51,6 +51,8 @@ Public Class PrintBackBuyCondition
             End While
         Catch ex As Exception
 
+        Finally
+            If dr IsNot Nothing Then dr.Close()
         End Try
     End Sub
 End Class
