@@ -69,6 +69,7 @@ Public Class ProviderEdit
         While DRProviderType.Read
             CmbProviderType.Items.Add(DRProviderType("名称"))
         End While
+        DRProviderType.Close()
         CmbProviderType.Text = ProviderType
     End Sub
 End Class
