@@ -40,8 +40,8 @@ Public Class ProviderFind
                 Dim LI As New ListViewItem(result, i)
 
                 For k As Integer = 1 To DataSet.Tables(0).Columns.Count - 1
-                    ' Numeric-looking text goes through CDbl, so "007" shows as "7".
-                    If IsNumeric(Trim(DataSet.Tables(0).Rows(i).Item(k) & "")) Then
+                    ' Number columns go through CDbl; text is shown as stored, so "007" stays "007".
+                    If DataSet.Tables(0).Columns(k).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(DataSet.Tables(0).Rows(i).Item(k) & "")) Then
                         LI.SubItems.Add(CStr(CDbl(DataSet.Tables(0).Rows(i).Item(k) & "")))
                     Else
                         LI.SubItems.Add(Trim(DataSet.Tables(0).Rows(i).Item(k) & ""))
@@ -66,6 +66,7 @@ Public Class ProviderFind
             While reader.Read()
                 CmbProviderType.Items.Add(reader("名称"))
             End While
+            reader.Close()
 
         Catch ex As Exception
         End Try
