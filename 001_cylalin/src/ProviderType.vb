@@ -161,6 +161,7 @@ End Sub
             ' TypeName.
             form.KeyString = CStr(DataReader("名称") & "")
         End If
+        DataReader.Close()
 
         form.ShowDialog(Me)
     End Sub
@@ -185,6 +186,7 @@ End Sub
             form.IsAddRecord = False
             form.KeyString = CStr(DataReader("名称") & "")
         End If
+        DataReader.Close()
 
         form.ShowDialog(Me)
     End Sub
