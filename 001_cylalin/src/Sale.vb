@@ -126,7 +126,7 @@ Public Class Sale
                 OrderID.Text = rs("单号") & ""
                 ' A DropDownList combo accepts Text only if the value is among its Items, so the
                 ' customer number is added before it is shown.
-                CmbGuestID.Items.Add(rs("客户编号") & "")
+                If Not CmbGuestID.Items.Contains(rs("客户编号") & "") Then CmbGuestID.Items.Add(rs("客户编号") & "")
                 CmbGuestID.Text = rs("客户编号") & ""
                 GuestName.Text = rs("客户名称") & ""
                 CmbDutyMan.Items.Add(rs("业务员") & "")
@@ -136,6 +136,7 @@ Public Class Sale
                 DTHappen.Text = rs("日期") & ""
                 Explain.Text = rs("说明") & ""
             End If
+            rs.Close()
         End If
     End Sub
 
@@ -219,7 +220,8 @@ Public Class Sale
             SaleTargetForm.IsAddRecord = False
             SaleTargetForm.KeyString = rs("单号") & ""
         End If
-        strkey = "select 材料编号,材料名称,数量,单价,金额 from 销售记录材料 Where 单号='" & Replace(rs("单号") & "", "'", "''") & "'"
+        rs.Close()
+        strkey = "select 材料编号,材料名称,数量,单价,金额 from 销售记录材料 Where 单号='" & Replace(SaleTargetForm.OrderID.Text & "", "'", "''") & "'"
         Try
             Dim ad As New OleDbDataAdapter(strkey, Connection.Connect)
             Dim ds As New DataSet
