@@ -72,6 +72,7 @@ Public Class SaleFind
       Do While Record.Read()
         CmbDutyMan.Items.Add(Record.Item("姓名"))
       Loop
+      Record.Close()
     Catch ex As Exception
     End Try
   End Sub
