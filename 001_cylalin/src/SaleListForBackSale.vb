@@ -30,12 +30,12 @@ Public Class SaleListForBackSale
     End Sub
 
     ''' <summary>
-    ''' The timer fires once after the form opens, loads the list and then stops, so the list is not
+    ''' The timer fires once after the form opens, stops and then loads the list, so the list is not
     ''' reloaded on every tick.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Call FillData()
         Timer1.Enabled = False
+        Call FillData()
     End Sub
 
     Private Sub ListView1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseUp
@@ -50,11 +50,11 @@ Public Class SaleListForBackSale
         If ListView1.SelectedItems.Count > 0 And ButSelect.Enabled = True Then
 
         ElseIf ListView1.SelectedItems.Count > 0 And ButSelect.Enabled = False Then
-
-        ElseIf ListView1.SelectedItems.Count <= 0 And ButSelect.Enabled = True Then
-
-        Else
             ButSelect.Enabled = True
+        ElseIf ListView1.SelectedItems.Count <= 0 And ButSelect.Enabled = True Then
+            ButSelect.Enabled = False
+        Else
+            ButSelect.Enabled = False
         End If
     End Sub
 
