@@ -262,6 +262,9 @@ Public Class SaleOrder
             SaleOrderTargetForm.Explain.Text = RecordReader("说明") & ""
             SaleOrderTargetForm.IsAddRecord = False
             SaleOrderTargetForm.KeyString = RecordReader("单号") & ""
+        Else
+            RecordReader.Close()
+            Exit Sub
         End If
 
         Dim SqlString2 As String = "select 材料编号,材料名称,数量,单价,金额 from 销售订单材料 Where 单号='" & SqlText(RecordReader("单号")) & "'"
