@@ -68,6 +68,7 @@ Public Class SaleOrderFind
             While Rec.Read()
                 CmbDutyMan.Items.Add(Rec("姓名"))
             End While
+            Rec.Close()
 
         Catch ex As Exception
         End Try
