@@ -62,12 +62,12 @@ Public Class BuyMaterialProviderForSelect
         If ListView1.SelectedItems.Count > 0 And Me.ButSelect.Enabled = True Then
 
         ElseIf ListView1.SelectedItems.Count > 0 And Me.ButSelect.Enabled = False Then
-
+            Me.ButSelect.Enabled = True
         ElseIf ListView1.SelectedItems.Count <= 0 And Me.ButSelect.Enabled = True Then
-
+            Me.ButSelect.Enabled = False
 
         Else
-            Me.ButSelect.Enabled = True
+            Me.ButSelect.Enabled = False
 
         End If
     End Sub
