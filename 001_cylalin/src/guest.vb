@@ -156,6 +156,7 @@ Public Class guest
                 MemberID.Text = AdapterRead("卡号") & ""
                 DTBrithday.Text = AdapterRead("生日") & ""
             End If
+            AdapterRead.Close()
         End If
     End Sub
 
@@ -232,6 +233,7 @@ Public Class guest
             objguest.IsAddRecord = False
             objguest.KeyString = AdapterRead("客户编号") & ""
         End If
+        AdapterRead.Close()
         objguest.ShowDialog()
     End Sub
 
@@ -258,6 +260,7 @@ Public Class guest
     Private Sub ListView1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseDoubleClick
         If ListView1.SelectedItems.Count > 0 Then
             ' Item 1 is 修改, so a double-click opens the edit dialog.
+            ContextMenuStrip1.Items(1).Enabled = True
             ContextMenuStrip1.Items(1).PerformClick()
         End If
     End Sub
