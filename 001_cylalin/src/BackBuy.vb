@@ -38,13 +38,13 @@ Public Class BackBuy
         End Try
     End Sub
     ''' <summary>
-    ''' Timer1 is used as a deferred refresh. It starts enabled, reloads once and then switches
-    ''' itself off. Anything that wants a reload sets Enabled = True, as the refresh item, delete
+    ''' Timer1 is used as a deferred refresh. It starts enabled, switches itself off and reloads
+    ''' once. Anything that wants a reload sets Enabled = True, as the refresh item, delete
     ''' and approve do.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        FillData()
         Timer1.Enabled = False
+        FillData()
     End Sub
 
     ''' <summary>

@@ -38,12 +38,12 @@ Public Class Buy
         End Try
     End Sub
     ''' <summary>
-    ''' Timer1 is enabled in the designer, so the first tick after the form opens fills the list. It
-    ''' then switches itself off, and refresh, delete and approve switch it back on to reload once.
+    ''' Timer1 is enabled in the designer, so the first tick after the form opens switches it off and
+    ''' fills the list; refresh, delete and approve switch it back on to reload once.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        FillData()
         Timer1.Enabled = False
+        FillData()
     End Sub
 
     ''' <summary>

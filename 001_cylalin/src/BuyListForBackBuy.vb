@@ -39,8 +39,8 @@ Public Class BuyListForBackBuy
     ''' it keeps this to one load.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        FillData()
         Timer1.Enabled = False
+        FillData()
     End Sub
 
     ''' <summary>

@@ -29,8 +29,8 @@ Public Class BuyMaterialListForSelect
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         ' The data loads on the first tick, after the form is shown, and only once.
-        Call FillData()
         Timer1.Enabled = False
+        Call FillData()
     End Sub
 
     Private Sub ListView1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseUp

@@ -44,9 +44,9 @@ Public Class BuyMaterialProviderForSelect
     End Sub
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         '//定时器，用于首次FillData;因为此时还未初始化其余窗体控件，不能在load中进行填充
-        FillData()
         ' The timer is disabled after its first tick, so the initial fill runs only once.
         Timer1.Enabled = False
+        FillData()
     End Sub
 
 

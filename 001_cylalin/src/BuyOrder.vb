@@ -38,8 +38,8 @@ Public Class BuyOrder
 
     ' 加载采购订单表。
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Call FillData()
         Timer1.Enabled = False
+        Call FillData()
     End Sub
     ' 激活窗体和当窗体重新得到焦点时，更新工具栏状态。
     Private Sub BuyOrder_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated

@@ -32,8 +32,8 @@ Public Class BuyOrderMaterialSelect
     ''' the timer stops further reloads.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        FillData()
         Timer1.Enabled = False
+        FillData()
     End Sub
 
     Private Sub ListView1_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseUp

@@ -42,8 +42,8 @@ Public Class BuyOrderProviderSelect
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         ' The timer is enabled at design time, so the list loads once after the form opens;
         ' disabling it stops reloading on later ticks.
-        FillData()
         Timer1.Enabled = False
+        FillData()
     End Sub
 
     Private Sub ListView1_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseUp

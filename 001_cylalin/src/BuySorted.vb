@@ -35,13 +35,13 @@ Public Class BuySorted
         End Try
     End Sub
     ''' <summary>
-    ''' Timer1 starts enabled, so the first tick fills the list once after the form is shown, then
-    ''' switches itself off. Refresh turns it back on, so reloading runs on the next tick rather
+    ''' Timer1 starts enabled, so the first tick switches itself off and fills the list once
+    ''' after the form is shown. Refresh turns it back on, so reloading runs on the next tick rather
     ''' than inside the click.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        FillData()
         Timer1.Enabled = False
+        FillData()
     End Sub
 
     Private Sub 刷新RToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 刷新RToolStripMenuItem.Click

@@ -34,11 +34,11 @@ Public Class Employee
         End Try
     End Sub
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        ' Timer1 is a one-shot reload: it is enabled in the designer, at start and by refresh and
+        ' delete, and the first tick turns it off and then fills the list.
+        Timer1.Enabled = False     '禁止timer1事件
         '数据填充
         FillData()
-        ' Timer1 is a one-shot reload: it is enabled in the designer, at start and by refresh and
-        ' delete, and the first tick fills the list and then turns it off.
-        Timer1.Enabled = False     '禁止timer1事件
     End Sub
     ''' <summary>
     ''' 对应于主窗口中的Activated事件

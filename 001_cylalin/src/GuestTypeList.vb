@@ -46,8 +46,8 @@ Public Class GuestTypeList
         ' Timer1 acts as a one-shot reload. It is enabled at design time, so the first tick loads
         ' the list after the form appears. Any code that sets Enabled = True schedules exactly one
         ' more reload.
-        Call FillData()
         Timer1.Enabled = False
+        Call FillData()
     End Sub
     '双击编辑
     Private Sub ListView1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)

@@ -44,11 +44,11 @@ Public Class HairdressingMaterialListForSelect
     End Sub
 
     ''' <summary>
-    ''' Loads the list on the first tick, then stops the timer so the query runs once per dialog.
+    ''' Stops the timer on the first tick and loads the list, so the query runs once per dialog.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        FillData()
         Timer1.Enabled = False
+        FillData()
     End Sub
 
     Private Sub ListView1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseUp

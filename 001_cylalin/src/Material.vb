@@ -101,13 +101,13 @@ Public Class Material
     End Sub
 
     ''' <summary>
-    ''' Timer1 starts enabled, so the first tick after the form opens fills the list. It then
-    ''' switches itself off, so each reload is one-shot; refresh and delete reload the list by
+    ''' Timer1 starts enabled, so the first tick after the form opens switches it off and
+    ''' fills the list, so each reload is one-shot; refresh and delete reload the list by
     ''' re-enabling it.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        FillData()
         Timer1.Enabled = False
+        FillData()
     End Sub
 
     Private Sub Material_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize

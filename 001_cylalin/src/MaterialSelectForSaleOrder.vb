@@ -31,10 +31,10 @@ Public Class MaterialSelectForSaleOrder
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        FillData()
         ' Stopping the timer after the first tick loads the list only once, after the form is
         ' shown.
         Timer1.Enabled = False
+        FillData()
     End Sub
 
     Private Sub ListView1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseUp

@@ -43,12 +43,12 @@ Public Class Provider
         End Try
     End Sub
     ''' <summary>
-    ''' Timer1 starts enabled, so its first tick loads the list once after the form is up, then it
-    ''' switches itself off. Refresh and delete reload the list by re-enabling it.
+    ''' Timer1 starts enabled, so its first tick switches it off and loads the list once after
+    ''' the form is up. Refresh and delete reload the list by re-enabling it.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        FillData()
         Timer1.Enabled = False
+        FillData()
     End Sub
 
     ''' <summary>

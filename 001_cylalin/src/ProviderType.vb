@@ -52,8 +52,8 @@ Public Class ProviderType
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         '时钟事件
-        FillData()
         Timer1.Enabled = False
+        FillData()
     End Sub
 
     Private Sub ListView1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)

@@ -41,8 +41,8 @@ Public Class Sale
     ''' exactly one reload.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Call FillData()
         Timer1.Enabled = False
+        Call FillData()
     End Sub
 
     Private Sub Sale_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated

@@ -38,13 +38,13 @@ Public Class SaleOrder
 
     End Sub
     ''' <summary>
-    ''' The timer fills the list once and then switches itself off. Refresh and delete start it
+    ''' The timer switches itself off and fills the list once. Refresh and delete start it
     ''' again to reload the list. It is enabled in the designer, so the first fill happens shortly
     ''' after the form opens.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        FillData()
         Timer1.Enabled = False
+        FillData()
     End Sub
 
     Private Sub SaleOrder_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated

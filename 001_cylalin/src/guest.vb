@@ -108,8 +108,8 @@ Public Class guest
     ''' tick after load. Refresh and delete re-arm it, and the tick switches it off again.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        FillData()
         Timer1.Enabled = False
+        FillData()
     End Sub
 
     ''' <summary>
