@@ -58,11 +58,11 @@ Public Class BuyListForBackBuy
         If ListView1.SelectedItems.Count > 0 And ButSelect.Enabled = True Then
 
         ElseIf ListView1.SelectedItems.Count > 0 And ButSelect.Enabled = False Then
-
-        ElseIf ListView1.SelectedItems.Count <= 0 And ButSelect.Enabled = True Then
-
-        Else
             ButSelect.Enabled = True
+        ElseIf ListView1.SelectedItems.Count <= 0 And ButSelect.Enabled = True Then
+            ButSelect.Enabled = False
+        Else
+            ButSelect.Enabled = False
         End If
     End Sub
 

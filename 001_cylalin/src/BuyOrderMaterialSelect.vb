@@ -46,9 +46,8 @@ Public Class BuyOrderMaterialSelect
 
     Private Sub ListView1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView1.SelectedIndexChanged
         If ListView1.SelectedItems.Count > 0 And ButSelect.Enabled Then Exit Sub
-        If ListView1.SelectedItems.Count > 0 And Not ButSelect.Enabled Then Exit Sub
-        If ListView1.SelectedItems.Count <= 0 And ButSelect.Enabled Then Exit Sub
-        ButSelect.Enabled = True
+        If ListView1.SelectedItems.Count > 0 And Not ButSelect.Enabled Then ButSelect.Enabled = True
+        If ListView1.SelectedItems.Count <= 0 And ButSelect.Enabled Then ButSelect.Enabled = False
     End Sub
 
     Private Sub ButSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButSelect.Click

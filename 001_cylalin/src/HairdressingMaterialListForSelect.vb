@@ -63,10 +63,11 @@ Public Class HairdressingMaterialListForSelect
         If Me.ListView1.SelectedItems.Count > 0 And Me.ButSelect.Enabled = True Then
 
         ElseIf Me.ListView1.SelectedItems.Count > 0 And Me.ButSelect.Enabled = False Then
-
-        ElseIf Me.ListView1.SelectedItems.Count <= 0 And Me.ButSelect.Enabled = True Then
-        Else
             Me.ButSelect.Enabled = True
+        ElseIf Me.ListView1.SelectedItems.Count <= 0 And Me.ButSelect.Enabled = True Then
+            Me.ButSelect.Enabled = False
+        Else
+            Me.ButSelect.Enabled = False
         End If
     End Sub
 

@@ -48,10 +48,11 @@ Public Class MaterialSelectForSaleOrder
     Private Sub ListView1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView1.SelectedIndexChanged
         If ListView1.SelectedItems.Count > 0 And ButSelect.Enabled = True Then
         ElseIf ListView1.SelectedItems.Count > 0 And ButSelect.Enabled = False Then
-        ElseIf ListView1.SelectedItems.Count <= 0 And ButSelect.Enabled = True Then
-
-        Else
             ButSelect.Enabled = True
+        ElseIf ListView1.SelectedItems.Count <= 0 And ButSelect.Enabled = True Then
+            ButSelect.Enabled = False
+        Else
+            ButSelect.Enabled = False
         End If
     End Sub
 
