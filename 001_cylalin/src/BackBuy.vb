@@ -24,7 +24,7 @@ Public Class BackBuy
                     ' Any other cell that parses as a number is stored through CDbl, which drops
                     ' its formatting. For example, a 供应商编号 of "0012" is shown as "12" and "5.50"
                     ' as "5.5".
-                    If IsNumeric(Trim(myDataSet.Tables(0).Rows(i).Item(j) & "")) Then
+                    If myDataSet.Tables(0).Columns(j).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(myDataSet.Tables(0).Rows(i).Item(j) & "")) Then
                         myListIterm.SubItems.Add(CDbl(myDataSet.Tables(0).Rows(i).Item(j) & ""))
                     Else
                         myListIterm.SubItems.Add(Trim(myDataSet.Tables(0).Rows(i).Item(j) & ""))
@@ -178,7 +178,7 @@ Public Class BackBuy
                 Dim strID As String = Trim(myDataSet.Tables(0).Rows(i).Item(0))
                 Dim myListIterm As New ListViewItem(strID, i)
                 For j As Integer = 1 To myDataSet.Tables(0).Columns.Count - 1
-                    If IsNumeric(Trim(myDataSet.Tables(0).Rows(i).Item(j) & "")) Then
+                    If myDataSet.Tables(0).Columns(j).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(myDataSet.Tables(0).Rows(i).Item(j) & "")) Then
                         myListIterm.SubItems.Add(CDbl(myDataSet.Tables(0).Rows(i).Item(j) & ""))
                     Else
                         myListIterm.SubItems.Add(Trim(myDataSet.Tables(0).Rows(i).Item(j) & ""))
@@ -294,7 +294,7 @@ Public Class BackBuy
                 Dim strID As String = Trim(myDataSet.Tables(0).Rows(i).Item(0))
                 Dim myListIterm As New ListViewItem(strID, i)
                 For j As Integer = 1 To myDataSet.Tables(0).Columns.Count - 1
-                    If IsNumeric(Trim(myDataSet.Tables(0).Rows(i).Item(j) & "")) Then
+                    If myDataSet.Tables(0).Columns(j).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(myDataSet.Tables(0).Rows(i).Item(j) & "")) Then
                         myListIterm.SubItems.Add(CDbl(myDataSet.Tables(0).Rows(i).Item(j) & ""))
                     Else
                         myListIterm.SubItems.Add(Trim(myDataSet.Tables(0).Rows(i).Item(j) & ""))

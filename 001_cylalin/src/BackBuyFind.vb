@@ -54,7 +54,7 @@ Public Class BackBuyFind
                 Dim f As Integer
                 For f = 1 To ds.Tables(0).Columns.Count - 1
                     ' Numeric text is normalised through Double, so "120.50" is listed as "120.5".
-                    If IsNumeric(Trim(ds.Tables(0).Rows(num).Item(f) & "")) Then
+                    If ds.Tables(0).Columns(f).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(ds.Tables(0).Rows(num).Item(f) & "")) Then
                         lstvList.SubItems.Add(CStr(CDbl(ds.Tables(0).Rows(num).Item(f) & "")))
                     Else
                         lstvList.SubItems.Add(Trim(ds.Tables(0).Rows(num).Item(f) & ""))

@@ -21,7 +21,7 @@ Public Class BackSale
                 For index2 = 1 To ds.Tables(0).Columns.Count - 1
                     ' DBNull & "" gives "", which IsNumeric rejects, so empty fields go to the
                     ' text branch.
-                    If IsNumeric(Trim(ds.Tables(0).Rows(index).Item(index2) & "")) Then
+                    If ds.Tables(0).Columns(index2).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(ds.Tables(0).Rows(index).Item(index2) & "")) Then
                         ' Numeric text goes through Double, so "12.50" shows as 12.5.
                         lstitem.SubItems.Add(CType(ds.Tables(0).Rows(index).Item(index2) & "", Double))
                     Else
@@ -231,7 +231,7 @@ Public Class BackSale
                 k = Trim(ds.Tables(0).Rows(index).Item(0)) '注意:由 DATAROW 取值, 索引值不能超出范围
                 lstitem = New ListViewItem(k, index)
                 For index2 = 1 To ds.Tables(0).Columns.Count - 1
-                    If IsNumeric(Trim(ds.Tables(0).Rows(index).Item(index2) & "")) Then
+                    If ds.Tables(0).Columns(index2).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(ds.Tables(0).Rows(index).Item(index2) & "")) Then
                         lstitem.SubItems.Add(CType(ds.Tables(0).Rows(index).Item(index2) & "", Double))
                     Else
                         lstitem.SubItems.Add(Trim(ds.Tables(0).Rows(index).Item(index2) & ""))
@@ -314,7 +314,7 @@ Public Class BackSale
                 k = Trim(ds.Tables(0).Rows(index).Item(0)) '注意:由 DATAROW 取值, 索引值不能超出范围
                 lstitem = New ListViewItem(k, index)
                 For index2 = 1 To ds.Tables(0).Columns.Count - 1
-                    If IsNumeric(Trim(ds.Tables(0).Rows(index).Item(index2) & "")) Then
+                    If ds.Tables(0).Columns(index2).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(ds.Tables(0).Rows(index).Item(index2) & "")) Then
                         lstitem.SubItems.Add(CType(ds.Tables(0).Rows(index).Item(index2) & "", Double))
                     Else
                         lstitem.SubItems.Add(Trim(ds.Tables(0).Rows(index).Item(index2) & ""))

@@ -23,7 +23,7 @@ Public Class Buy
                     ' A value that looks numeric is passed through CDbl, so "012" shows as 12 and
                     ' "100.50" as 100.5. A null becomes "", which is not numeric and is added as
                     ' empty text.
-                    If IsNumeric(Trim(DataTemp.Tables(0).Rows(I).Item(J) & "")) Then
+                    If DataTemp.Tables(0).Columns(J).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(DataTemp.Tables(0).Rows(I).Item(J) & "")) Then
                         ListItem.SubItems.Add(CDbl(DataTemp.Tables(0).Rows(I).Item(J) & ""))
                     Else
                         ListItem.SubItems.Add(Trim(DataTemp.Tables(0).Rows(I).Item(J) & ""))
@@ -186,7 +186,7 @@ Public Class Buy
                 TempStr = Trim(DataTemp.Tables(0).Rows(I).Item(0))
                 ListItem = New ListViewItem(TempStr, I)
                 For J = 1 To DataTemp.Tables(0).Columns.Count - 1
-                    If IsNumeric(Trim(DataTemp.Tables(0).Rows(I).Item(J) & "")) Then
+                    If DataTemp.Tables(0).Columns(J).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(DataTemp.Tables(0).Rows(I).Item(J) & "")) Then
                         ListItem.SubItems.Add(CDbl(DataTemp.Tables(0).Rows(I).Item(J) & ""))
                     Else
                         ListItem.SubItems.Add(Trim(DataTemp.Tables(0).Rows(I).Item(J) & ""))
@@ -276,7 +276,7 @@ Public Class Buy
                 TempStr = Trim(DataTemp.Tables(0).Rows(I).Item(0))
                 ListItem = New ListViewItem(TempStr, I)
                 For J = 1 To DataTemp.Tables(0).Columns.Count - 1
-                    If IsNumeric(Trim(DataTemp.Tables(0).Rows(I).Item(J) & "")) Then
+                    If DataTemp.Tables(0).Columns(J).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(DataTemp.Tables(0).Rows(I).Item(J) & "")) Then
                         ListItem.SubItems.Add(CDbl(DataTemp.Tables(0).Rows(I).Item(J) & ""))
                     Else
                         ListItem.SubItems.Add(Trim(DataTemp.Tables(0).Rows(I).Item(J) & ""))

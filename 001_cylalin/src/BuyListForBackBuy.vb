@@ -21,7 +21,7 @@ Public Class BuyListForBackBuy
                 For n As Integer = 1 To MyDataSet.Tables(0).Columns.Count - 1
                     ' Appending "" turns DBNull into an empty string. Numeric text goes through
                     ' CDbl, so "120.50" is shown as "120.5".
-                    If (IsNumeric(Trim(MyDataSet.Tables(0).Rows(i).Item(n) & ""))) Then
+                    If (MyDataSet.Tables(0).Columns(n).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(MyDataSet.Tables(0).Rows(i).Item(n) & ""))) Then
                         LstT.SubItems.Add(CDbl(MyDataSet.Tables(0).Rows(i).Item(n) & ""))
                     Else
                         LstT.SubItems.Add(Trim(MyDataSet.Tables(0).Rows(i).Item(n) & ""))
@@ -93,7 +93,7 @@ Public Class BuyListForBackBuy
                 Dim StrCode As String = Trim(MyDataSet.Tables(0).Rows(i).Item(0))
                 Dim LstT As New ListViewItem(StrCode, i)
                 For n As Integer = 1 To MyDataSet.Tables(0).Columns.Count - 1
-                    If (IsNumeric(Trim(MyDataSet.Tables(0).Rows(i).Item(n) & ""))) Then
+                    If (MyDataSet.Tables(0).Columns(n).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(MyDataSet.Tables(0).Rows(i).Item(n) & ""))) Then
                         LstT.SubItems.Add(CDbl(MyDataSet.Tables(0).Rows(i).Item(n) & ""))
                     Else
                         LstT.SubItems.Add(Trim(MyDataSet.Tables(0).Rows(i).Item(n) & ""))

@@ -26,9 +26,9 @@ Public Class BuyMaterialProviderForSelect
                 Dim IsMachine = Trim(Dset.Tables(0).Rows(I)(0))
                 Dim ListTemp As ListViewItem = New ListViewItem(IsMachine, I)
                 For J = 1 To Dset.Tables(0).Columns.Count - 1
-                    ' Numeric-looking fields are stored as Double, so "007" shows as "7". Column
-                    ' 0, the number, is only trimmed and keeps its zeros.
-                    If IsNumeric(Trim(Dset.Tables(0).Rows(I)(J) & "")) Then
+                    ' Number columns are shown as Double; text such as "007" keeps its zeros, and
+                    ' column 0, the number, is only trimmed.
+                    If Dset.Tables(0).Columns(J).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(Dset.Tables(0).Rows(I)(J) & "")) Then
                         ListTemp.SubItems.Add(CDbl(Dset.Tables(0).Rows(I)(J) & ""))
                     Else
                         ListTemp.SubItems.Add(Trim(Dset.Tables(0).Rows(I)(J) & ""))

@@ -22,7 +22,7 @@ Public Class BuyOrder
                 Dim TempOrderID = Trim(DataSet.Tables(0).Rows(Row).Item(0))
                 Dim ListViewItemTemp As New ListViewItem(TempOrderID, Row)
                 For Column As Integer = 1 To DataSet.Tables(0).Columns.Count - 1
-                    If IsNumeric(Trim(DataSet.Tables(0).Rows(Row).Item(Column) & "")) Then
+                    If DataSet.Tables(0).Columns(Column).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(DataSet.Tables(0).Rows(Row).Item(Column) & "")) Then
                         ListViewItemTemp.SubItems.Add(CDbl(DataSet.Tables(0).Rows(Row).Item(Column) & ""))
                     Else
                         ListViewItemTemp.SubItems.Add(Trim(DataSet.Tables(0).Rows(Row).Item(Column) & ""))
@@ -156,7 +156,7 @@ Public Class BuyOrder
                 Dim TempOrderID = Trim(DataSetMaterialRecord.Tables(0).Rows(Row).Item(0))
                 Dim ListViewItemTemp As New ListViewItem(TempOrderID, Row)
                 For Column As Integer = 1 To DataSetMaterialRecord.Tables(0).Columns.Count - 1
-                    If IsNumeric(Trim(DataSetMaterialRecord.Tables(0).Rows(Row).Item(Column) & "")) Then
+                    If DataSetMaterialRecord.Tables(0).Columns(Column).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(DataSetMaterialRecord.Tables(0).Rows(Row).Item(Column) & "")) Then
                         ListViewItemTemp.SubItems.Add(CDbl(DataSetMaterialRecord.Tables(0).Rows(Row).Item(Column) & ""))
                     Else
                         ListViewItemTemp.SubItems.Add(Trim(DataSetMaterialRecord.Tables(0).Rows(Row).Item(Column) & ""))
@@ -294,7 +294,7 @@ Public Class BuyOrder
                 Dim TempOrderID = Trim(DataSet.Tables(0).Rows(Row).Item(0))
                 Dim ListViewItemTemp As New ListViewItem(TempOrderID, Row)
                 For Column As Integer = 1 To DataSet.Tables(0).Columns.Count - 1
-                    If IsNumeric(Trim(DataSet.Tables(0).Rows(Row).Item(Column) & "")) Then
+                    If DataSet.Tables(0).Columns(Column).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(DataSet.Tables(0).Rows(Row).Item(Column) & "")) Then
                         ListViewItemTemp.SubItems.Add(CDbl(DataSet.Tables(0).Rows(Row).Item(Column) & ""))
                     Else
                         ListViewItemTemp.SubItems.Add(Trim(DataSet.Tables(0).Rows(Row).Item(Column) & ""))

@@ -13,7 +13,7 @@ Public Class BuyOrderMaterialSelect
                 Dim MyString As String = Trim(ds.Tables(0).Rows(i).Item(0))
                 Dim Mydata As New ListViewItem(MyString, i)
                 For j = 1 To ds.Tables(0).Columns.Count - 1
-                    If IsNumeric(Trim(ds.Tables(0).Rows(i).Item(j) & "")) Then
+                    If ds.Tables(0).Columns(j).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(ds.Tables(0).Rows(i).Item(j) & "")) Then
                         ' Numeric columns go through CDbl, so "12.50" shows as "12.5".
                         Mydata.SubItems.Add(CDbl(ds.Tables(0).Rows(i).Item(j) & ""))
                     Else

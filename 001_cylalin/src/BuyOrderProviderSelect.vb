@@ -19,7 +19,7 @@ Public Class BuyOrderProviderSelect
                 For col As Integer = 1 To ds.Tables(0).Columns.Count - 1
                     ' Appending "" turns a DBNull field into an empty string, so Trim and
                     ' IsNumeric do not fail on null columns.
-                    If IsNumeric(Trim(ds.Tables(0).Rows(row).Item(col) & "")) Then
+                    If ds.Tables(0).Columns(col).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(ds.Tables(0).Rows(row).Item(col) & "")) Then
                         ' Numeric-looking text is normalised through Double, so "012.50" is shown
                         ' as "12.5".
                         lvi.SubItems.Add(CStr(CDbl(ds.Tables(0).Rows(row).Item(col) & "")))

@@ -22,7 +22,7 @@ Public Class BuySorted
                 For count_Col = 1 To Ds.Tables(0).Columns.Count - 1
                     ' A null sum joined with "" becomes an empty string, which fails IsNumeric and
                     ' shows as a blank cell.
-                    If IsNumeric(Trim(Ds.Tables(0).Rows(count_Row).Item(count_Col) & "")) Then
+                    If Ds.Tables(0).Columns(count_Col).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(Ds.Tables(0).Rows(count_Row).Item(count_Col) & "")) Then
                         MyItem.SubItems.Add(CDbl(Ds.Tables(0).Rows(count_Row).Item(count_Col) & ""))
                     Else
                         MyItem.SubItems.Add(Trim(Ds.Tables(0).Rows(count_Row).Item(count_Col) & ""))

@@ -38,7 +38,7 @@ Public Class BuySortedFind
 
                 For j As Integer = 1 To ds.Tables(0).Columns.Count - 1
                     ' Numeric text goes through Double, so a price stored as 12.50 shows as 12.5.
-                    If IsNumeric(Trim(ds.Tables(0).Rows(i)(j) & "")) Then
+                    If ds.Tables(0).Columns(j).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(ds.Tables(0).Rows(i)(j) & "")) Then
                         liList.SubItems.Add(CDbl(ds.Tables(0).Rows(i)(j) & ""))
                     Else
                         liList.SubItems.Add(Trim(ds.Tables(0).Rows(i)(j) & ""))

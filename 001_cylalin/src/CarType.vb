@@ -27,9 +27,9 @@ Public Class CarType
                 Dim mItem = New ListViewItem(temp, m)
 
                 For n = 1 To myData.Tables(0).Columns.Count - 1
-                    ' Notes that look numeric go through CDbl before display, so "1.50" shows as
-                    ' 1.5 and "007" as 7.
-                    If IsNumeric(Trim(myData.Tables(0).Rows(m)(n) & "")) Then
+                    ' Number columns go through CDbl before display, so 1.50 shows as 1.5; text
+                    ' such as "007" stays as written.
+                    If myData.Tables(0).Columns(n).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(myData.Tables(0).Rows(m)(n) & "")) Then
                         mItem.SubItems.Add(CDbl(myData.Tables(0).Rows(m)(n) & ""))
                     Else
                         mItem.SubItems.Add(Trim(myData.Tables(0).Rows(m)(n) & ""))

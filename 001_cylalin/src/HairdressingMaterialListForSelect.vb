@@ -29,7 +29,7 @@ Public Class HairdressingMaterialListForSelect
                 Dim itemView As New ListViewItem(strSerialNumber, i)
                 For j = 1 To ds.Tables(0).Columns.Count - 1
                     ' Numeric columns go through CDbl, so a price stored as 12.50 shows as 12.5.
-                    If IsNumeric(Trim(ds.Tables(0).Rows.Item(i).Item(j) & "")) Then
+                    If ds.Tables(0).Columns(j).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(ds.Tables(0).Rows.Item(i).Item(j) & "")) Then
                         itemView.SubItems.Add(CDbl(ds.Tables(0).Rows.Item(i).Item(j) & ""))
                     Else
                         itemView.SubItems.Add(Trim(ds.Tables(0).Rows.Item(i).Item(j) & ""))

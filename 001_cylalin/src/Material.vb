@@ -23,9 +23,9 @@ Public Class Material
                 ' no image is shown.
                 item = New ListViewItem(Trim(CStr(dataset.Tables(0).Rows(i)(0) & "")), i)
                 For j = 1 To dataset.Tables(0).Columns.Count - 1
-                    ' Numeric-looking cells pass through CDbl, so a price stored as "12.50" shows
-                    ' as 12.5 and a note such as "007" shows as 7.
-                    If IsNumeric(Trim(CStr(dataset.Tables(0).Rows(i)(j) & ""))) = True Then
+                    ' Number cells pass through CDbl, so a price stored as 12.50 shows as 12.5;
+                    ' text such as a note "007" stays as written.
+                    If dataset.Tables(0).Columns(j).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(CStr(dataset.Tables(0).Rows(i)(j) & ""))) = True Then
                         item.SubItems.Add(CDbl(dataset.Tables(0).Rows(i)(j) & ""))
                     Else
                         item.SubItems.Add(Trim(CStr(dataset.Tables(0).Rows(i)(j) & "")))

@@ -17,7 +17,7 @@ Public Class MaterialSelectForSaleOrder
                 Dim Code As String = Trim(CStr(TempDataSet.Tables(0).Rows(j).Item(0)))
                 Dim Item As ListViewItem = New ListViewItem(Code, j)
                 For i = 1 To TempDataSet.Tables(0).Columns.Count - 1
-                    If IsNumeric(Trim((TempDataSet.Tables(0).Rows(j).Item(i)) & "")) Then
+                    If TempDataSet.Tables(0).Columns(i).DataType IsNot GetType(String) AndAlso IsNumeric(Trim((TempDataSet.Tables(0).Rows(j).Item(i)) & "")) Then
                         Item.SubItems.Add(CStr(CDbl((TempDataSet.Tables(0).Rows(j).Item(i)) & "")))
                     Else
                         Item.SubItems.Add(Trim((TempDataSet.Tables(0).Rows(j).Item(i)) & ""))

@@ -20,7 +20,7 @@ Public Class MemberCard
                 For j As Integer = 1 To myDataSet.Tables(0).Columns.Count - 1
                     ' Numeric values go through CDbl, so a discount stored as "0.80" shows as 0.8.
                     ' A null becomes "" and is added as text.
-                    If IsNumeric(Trim((myDataSet.Tables(0).Rows(i).Item(j) & ""))) Then
+                    If myDataSet.Tables(0).Columns(j).DataType IsNot GetType(String) AndAlso IsNumeric(Trim((myDataSet.Tables(0).Rows(i).Item(j) & ""))) Then
                         Listvi.SubItems.Add(CDbl(myDataSet.Tables(0).Rows(i).Item(j) & ""))
                     Else
                         Listvi.SubItems.Add(Trim((myDataSet.Tables(0).Rows(i).Item(j) & "")))

@@ -45,7 +45,7 @@ Public Class MemberFind
                 For j = 1 To myDataSet.Tables(0).Columns.Count - 1
                     ' & "" turns DBNull into "", which shows blank; numeric text goes through Val,
                     ' so "08.50" shows as 8.5.
-                    If IsNumeric(Trim(myDataSet.Tables(0).Rows(i).Item(j) & "")) Then
+                    If myDataSet.Tables(0).Columns(j).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(myDataSet.Tables(0).Rows(i).Item(j) & "")) Then
                         myListViewItem.SubItems.Add(Val(myDataSet.Tables(0).Rows(i).Item(j) & ""))
                     Else
                         myListViewItem.SubItems.Add(Trim(myDataSet.Tables(0).Rows(i).Item(j) & ""))

@@ -24,9 +24,9 @@ Public Class MemberType
                 For k = 1 To Ds.Tables(0).Columns.Count - 1
                     ' Appending "" turns a DBNull into an empty string, so an empty remark becomes
                     ' a blank cell.
-                    If IsNumeric(Trim(Ds.Tables(0).Rows(i).Item(k) & "")) Then
-                        ' Numeric text is shown as a Double, so "007" displays as 7 and "12.50" as
-                        ' 12.5.
+                    If Ds.Tables(0).Columns(k).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(Ds.Tables(0).Rows(i).Item(k) & "")) Then
+                        ' Numbers are shown as a Double, so 12.50 displays as 12.5; text such as
+                        ' "007" is left as written.
                         LvItem.SubItems.Add(CDbl(Ds.Tables(0).Rows(i).Item(k) & ""))
                     Else
                         LvItem.SubItems.Add(Trim(Ds.Tables(0).Rows(i).Item(k) & ""))

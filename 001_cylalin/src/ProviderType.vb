@@ -26,8 +26,8 @@ Public Class ProviderType
                 Dim DataItem As New ListViewItem(ItemString, I)
                 For J = 1 To ds.Tables(0).Columns.Count - 1 Step 1
                     '向每行增加子项
-                    If IsNumeric(Trim(ds.Tables(0).Rows(I).Item(J) & "")) Then
-                        ' Str keeps a leading space for the sign, so a note of 12 shows as " 12".
+                    If ds.Tables(0).Columns(J).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(ds.Tables(0).Rows(I).Item(J) & "")) Then
+                        ' Str keeps a leading space for the sign, so a number 12 shows as " 12"; text is left as written.
                         DataItem.SubItems.Add(Str(ds.Tables(0).Rows(I).Item(J) & ""))
                     Else
                         DataItem.SubItems.Add(Trim(ds.Tables(0).Rows(I).Item(J) & ""))

@@ -49,7 +49,7 @@ Public Class SaleFind
           For j As Integer = 1 To rsdata.Tables(0).Columns.Count - 1
               ' Numeric text goes through CDbl, so "12.50" shows as "12.5"; & "" turns a null
               ' field into an empty string.
-              If IsNumeric(Trim(rsdata.Tables(0).Rows(i).Item(j) & "")) Then
+              If rsdata.Tables(0).Columns(j).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(rsdata.Tables(0).Rows(i).Item(j) & "")) Then
                   CarItem.SubItems.Add(CDbl(rsdata.Tables(0).Rows(i).Item(j) & ""))
               Else
                   CarItem.SubItems.Add(Trim(rsdata.Tables(0).Rows(i).Item(j) & ""))

@@ -15,7 +15,7 @@ Public Class SaleListForBackSale
                 Dim item As New ListViewItem(strValue, i)
                 Dim j As Int32
                 For j = 1 To DataSet.Tables(0).Columns.Count - 1
-                    If IsNumeric(Trim(DataSet.Tables(0).Rows(i).Item(j) & "")) Then
+                    If DataSet.Tables(0).Columns(j).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(DataSet.Tables(0).Rows(i).Item(j) & "")) Then
                         ' Numeric-looking values pass through Val, so "12.50" is shown as "12.5".
                         item.SubItems.Add(Val(DataSet.Tables(0).Rows(i).Item(j) & ""))
                     Else
@@ -90,7 +90,7 @@ Public Class SaleListForBackSale
                 Dim item As New ListViewItem(strValue, i)
                 Dim j As Int32
                 For j = 1 To DataSet.Tables(0).Columns.Count - 1
-                    If IsNumeric(Trim(DataSet.Tables(0).Rows(i).Item(j) & "")) Then
+                    If DataSet.Tables(0).Columns(j).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(DataSet.Tables(0).Rows(i).Item(j) & "")) Then
                         item.SubItems.Add(Val(DataSet.Tables(0).Rows(i).Item(j) & ""))
                     Else
                         item.SubItems.Add(Trim(DataSet.Tables(0).Rows(i).Item(j) & ""))

@@ -24,7 +24,7 @@ Public Class SaleOrder
                 Dim ListViewItemMy As New ListViewItem(Trim(CStr(DataSetRecord.Tables(0).Rows(DataRows).Item(0))), DataRows)
                 For DataColumns As Integer = 1 To DataSetRecord.Tables(0).Columns.Count - 1
                     ' Numeric-looking values are passed through CDbl, so "12.50" is shown as 12.5.
-                    If IsNumeric(Trim((DataSetRecord.Tables(0).Rows(DataRows)(DataColumns) & ""))) Then
+                    If DataSetRecord.Tables(0).Columns(DataColumns).DataType IsNot GetType(String) AndAlso IsNumeric(Trim((DataSetRecord.Tables(0).Rows(DataRows)(DataColumns) & ""))) Then
                         ListViewItemMy.SubItems.Add(CStr(CDbl(DataSetRecord.Tables(0).Rows(DataRows)(DataColumns) & "")))
                     Else
                         ListViewItemMy.SubItems.Add(Trim(CStr(DataSetRecord.Tables(0).Rows(DataRows)(DataColumns) & "")))
@@ -276,7 +276,7 @@ Public Class SaleOrder
             For DataRows As Integer = 0 To DataSetRecord.Tables(0).Rows.Count - 1
                 Dim ListViewItemMy As New ListViewItem(Trim(CStr(DataSetRecord.Tables(0).Rows(DataRows).Item(0))), DataRows)
                 For DataColumns As Integer = 1 To DataSetRecord.Tables(0).Columns.Count - 1
-                    If IsNumeric(Trim((DataSetRecord.Tables(0).Rows(DataRows)(DataColumns) & ""))) Then
+                    If DataSetRecord.Tables(0).Columns(DataColumns).DataType IsNot GetType(String) AndAlso IsNumeric(Trim((DataSetRecord.Tables(0).Rows(DataRows)(DataColumns) & ""))) Then
                         ListViewItemMy.SubItems.Add(CStr(CDbl(DataSetRecord.Tables(0).Rows(DataRows)(DataColumns) & "")))
                     Else
                         ListViewItemMy.SubItems.Add(Trim(CStr(DataSetRecord.Tables(0).Rows(DataRows)(DataColumns) & "")))

@@ -46,7 +46,7 @@ Public Class SaleOrderFind
                 For M01 = 1 To Myds.Tables(0).Columns.Count - 1
                     ' Appending "" turns a null field into an empty string, and numeric text goes
                     ' through CDbl, so "0012" shows as 12.
-                    If IsNumeric(Trim(Myds.Tables(0).Rows(M00).Item(M01) & "")) Then
+                    If Myds.Tables(0).Columns(M01).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(Myds.Tables(0).Rows(M00).Item(M01) & "")) Then
                         cust2.SubItems.Add(CDbl(Myds.Tables(0).Rows(M00).Item(M01) & ""))
                     Else
                         cust2.SubItems.Add(Trim(Myds.Tables(0).Rows(M00).Item(M01) & ""))
