@@ -66,6 +66,7 @@ Public Class BackBuyEdit
         Do While DbHere.Read
             Me.CmbDutyMan.Items.Add(DbHere.Item("姓名"))
         Loop
+        DbHere.Close()
         Me.CmbDutyMan.Text = DutyMan
     End Sub
     Private Sub ListView1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseUp

@@ -78,6 +78,7 @@ Public Class BackBuyFind
             While cn.Read()
                 CmbDutyMan.Items.Add(cn.Item("姓名"))
             End While
+            cn.Close()
         Catch ex As Exception
         End Try
     End Sub

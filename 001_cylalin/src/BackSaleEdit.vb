@@ -84,6 +84,7 @@ Public Class BackSaleEdit
         While datareader.Read()
             CmbDutyMan.Items.Add(datareader("姓名"))
         End While
+        datareader.Close()
         CmbDutyMan.Text = DutyMan
 
     End Sub

@@ -78,6 +78,7 @@ Public Class BuyEdit
         Do While dr.Read()
             CmbDutyMan.Items.Add(dr("姓名"))
         Loop
+        dr.Close()
         CmbDutyMan.Text = DutyMan
     End Sub
     ' 浏览

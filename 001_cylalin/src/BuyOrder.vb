@@ -142,10 +142,14 @@ Public Class BuyOrder
             BuyOrderTargerForm.Explain.Text = RecordReader.Item("说明") & ""
             BuyOrderTargerForm.IsAddRecord = False
             BuyOrderTargerForm.KeyString = RecordReader.Item("单号") & ""
+        Else
+            RecordReader.Close()
+            Exit Sub
         End If
 
         ' 获取采购订单材料表。
         Dim SqlStringSelectRecord As String = "select 配件编号,配件名称,数量,单价,总额 from 采购订单材料 Where 单号='" & SqlText(RecordReader.Item("单号")) & "'"
+        RecordReader.Close()
         Try
             Dim AdapterMaterialRecord As New OleDbDataAdapter(SqlStringSelectRecord, Connection.Connect)
             Dim DataSetMaterialRecord As New DataSet
@@ -186,6 +190,7 @@ Public Class BuyOrder
             DateTimePicker1.Text = RecordReader.Item("开单日期")
             Explain.Text = RecordReader.Item("说明") & ""
         End If
+        RecordReader.Close()
     End Sub
     ' 加载listview右键扩展菜单。
     Private Sub ListView1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseUp
@@ -240,9 +245,11 @@ Public Class BuyOrder
                         Do While ReadMaterialRecord.Read()
                             OperatData.InsertRecords("Insert into 采购配件材料 (单号,配件编号,配件名称,数量,单价,总额)" & " values ( '" & SqlText(RecordReader.Item("单号")) & "','" & SqlText(ReadMaterialRecord.Item("配件编号")) & "','" & SqlText(ReadMaterialRecord.Item("配件名称")) & "'," & ReadMaterialRecord.Item("数量") & "," & ReadMaterialRecord.Item("单价") & "," & ReadMaterialRecord.Item("总额") & "" & ")")
                         Loop
+                        ReadMaterialRecord.Close()
                         OperatData.DeleteRecords("delete * from  采购订单材料 where 单号='" & SqlText(RecordReader.Item("单号")) & "'")
                     End If
                 End If
+                RecordReader.Close()
                 MainFrm.ToolMenuReFresh.PerformClick()
                 MsgBox("审核信息成功！并成功的转入采购库存！", MsgBoxStyle.Information, "提示")
                 MainFrm.ToolDel.Enabled = False

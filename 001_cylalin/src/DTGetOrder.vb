@@ -102,6 +102,7 @@ Public Class DTGetOrder
         Do While dr.Read
             CmbDutyMan.Items.Add(dr.Item("姓名"))
         Loop
+        dr.Close()
         CmbDutyMan.Text = DutyMan
 
         ' A new order's arrival date starts at 1900-01-01; an edited one keeps the date the caller

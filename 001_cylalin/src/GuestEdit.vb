@@ -77,6 +77,7 @@ Public Class GuestEdit
         Do While rs.Read
             CmbGuestType.Items.Add(rs.Item("名称"))
         Loop
+        rs.Close()
         ' A new customer's birthday starts at 1900-01-01, the picker's minimum date; an edited one
         ' keeps the birthday the caller read. (Mono's picker does not parse "1900-01-01" as Text.)
         If IsAddRecord Then DTBrithday.Value = New Date(1900, 1, 1)

@@ -175,7 +175,7 @@ Public Class MemberCard
                 Appearance.Text = data("状态") & ""
                 SurplusValue.Text = data("卡余额") & ""
                 Explain.Text = data("备注") & ""
-                CmbCardType.Items.Add(data("卡类型") & "")
+                If Not CmbCardType.Items.Contains(data("卡类型") & "") Then CmbCardType.Items.Add(data("卡类型") & "")
                 CmbCardType.Text = data("卡类型") & ""
             End If
             data.Close()

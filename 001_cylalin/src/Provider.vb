@@ -155,7 +155,7 @@ Public Class Provider
                 ProviderName.Text = Dr("供应商名称")
                 ' The combo is a DropDownList and only takes a Text that exists in Items, so the
                 ' value is added before it is assigned.
-                CmbProviderType.Items.Add((Dr("供应商类型")))
+                If Not CmbProviderType.Items.Contains(Dr("供应商类型")) Then CmbProviderType.Items.Add((Dr("供应商类型")))
                 CmbProviderType.Text = Dr("供应商类型")
                 ConnectMan.Text = Dr("联系人")
                 Phone.Text = Dr("电话")
@@ -169,6 +169,7 @@ Public Class Provider
                 Address.Text = Dr("地址")
                 Explain.Text = Dr("备注")
             End If
+            Dr.Close()
         End If
     End Sub
 
@@ -247,6 +248,7 @@ Public Class Provider
             f.IsAddRecord = False
             f.KeyString = Dr("供应商编号")
         End If
+        Dr.Close()
         f.ShowDialog(Me)
     End Sub
 

@@ -129,7 +129,7 @@ Public Class Sale
                 If Not CmbGuestID.Items.Contains(rs("客户编号") & "") Then CmbGuestID.Items.Add(rs("客户编号") & "")
                 CmbGuestID.Text = rs("客户编号") & ""
                 GuestName.Text = rs("客户名称") & ""
-                CmbDutyMan.Items.Add(rs("业务员") & "")
+                If Not CmbDutyMan.Items.Contains(rs("业务员") & "") Then CmbDutyMan.Items.Add(rs("业务员") & "")
                 CmbDutyMan.Text = rs("业务员") & ""
                 AllCount.Text = rs("总额") & ""
                 AlreadyGet.Text = rs("已收") & ""

@@ -88,6 +88,7 @@ Public Class SaleEdit
         Do While OleReader.Read
             Me.CmbDutyMan.Items.Add(OleReader("姓名"))
         Loop
+        OleReader.Close()
         Me.CmbDutyMan.Text = DutyMan
     End Sub
 

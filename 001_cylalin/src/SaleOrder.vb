@@ -125,7 +125,7 @@ Public Class SaleOrder
                 OrderID.Text = RecordReader("单号") & ""
                 ' CmbGuestID is a DropDownList, which only shows Text that matches an item, so the
                 ' stored customer ID is added as an item before it is selected.
-                CmbGuestID.Items.Add(RecordReader("客户编号") & "")
+                If Not CmbGuestID.Items.Contains(RecordReader("客户编号") & "") Then CmbGuestID.Items.Add(RecordReader("客户编号") & "")
                 CmbGuestID.Text = RecordReader("客户编号") & ""
                 GuestName.Text = RecordReader("客户名称") & ""
                 CmbDutyMan.Text = RecordReader("业务员") & ""
@@ -134,6 +134,7 @@ Public Class SaleOrder
                 DTHappen.Text = RecordReader("日期") & ""
                 DateTimePicker1.Text = RecordReader("开单日期") & ""
             End If
+            RecordReader.Close()
         End If
 
     End Sub
@@ -220,9 +221,11 @@ Public Class SaleOrder
                         While OpreationReader.Read
                             OperatData.InsertRecords("Insert into 销售记录材料 (单号,材料编号,材料名称,数量,折扣,单价,金额) values ( '" & SqlText(RecordReader("单号")) & "','" & SqlText(OpreationReader("材料编号")) & "','" & SqlText(OpreationReader("材料名称")) & "'," & OpreationReader("数量") & "," & OpreationReader("折扣") & "," & OpreationReader("单价") & "," & OpreationReader("金额") & ")")
                         End While
+                        OpreationReader.Close()
                         OperatData.DeleteRecords("delete * from  销售订单材料 where 单号='" & SqlText(RecordReader("单号")) & "'")
                     End If
                 End If
+                RecordReader.Close()
                 ' While this form is active, the main toolbar's refresh slot points at this form's
                 ' 刷新 item, so this restarts Timer1.
                 MainFrm.ToolMenuReFresh.PerformClick()
@@ -268,6 +271,7 @@ Public Class SaleOrder
         End If
 
         Dim SqlString2 As String = "select 材料编号,材料名称,数量,单价,金额 from 销售订单材料 Where 单号='" & SqlText(RecordReader("单号")) & "'"
+        RecordReader.Close()
         Try
             Dim AdapterRecord As New OleDbDataAdapter(SqlString2, Access.Connection.Connect)
             Dim DataSetRecord As New DataSet

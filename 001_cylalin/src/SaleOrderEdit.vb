@@ -75,6 +75,7 @@ Public Class SaleOrderEdit
         While Records.Read
             CmbDutyMan.Items.Add(Records("姓名"))
         End While
+        Records.Close()
         CmbDutyMan.Text = DutyMan
         If IsAddRecord Then DTHappen.Value = #1/1/1990#
     End Sub
