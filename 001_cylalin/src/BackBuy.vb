@@ -248,6 +248,7 @@ Public Class BackBuy
     Private Sub ListView1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseDoubleClick
         If ListView1.SelectedItems.Count > 0 Then
             ' Item 1 is 修改, so a double-click opens the selected return for editing.
+            ContextMenuStrip1.Items.Item(1).Enabled = True
             ContextMenuStrip1.Items.Item(1).PerformClick()
         End If
     End Sub

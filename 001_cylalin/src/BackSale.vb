@@ -177,6 +177,7 @@ Public Class BackSale
     Private Sub ListView1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseDoubleClick
         If ListView1.SelectedItems.Count > 0 Then
             ' Double-click opens the edit dialog through item 1, 修改.
+            ContextMenuStrip1.Items(1).Enabled = True
             ContextMenuStrip1.Items(1).PerformClick()
         End If
     End Sub

@@ -230,6 +230,7 @@ Public Class Buy
 
     Private Sub ListView1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseDoubleClick
         If ListView1.SelectedItems.Count > 0 Then
+            ContextMenuStrip1.Items(1).Enabled = True
             ContextMenuStrip1.Items(1).PerformClick()
         End If
     End Sub

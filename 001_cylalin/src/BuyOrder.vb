@@ -222,6 +222,7 @@ Public Class BuyOrder
     ' 双击listview。
     Private Sub ListView1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseDoubleClick
         If ListView1.SelectedItems.Count > 0 Then
+            ContextMenuStrip1.Items.Item(1).Enabled = True
             ContextMenuStrip1.Items.Item(1).PerformClick()
         End If
     End Sub

@@ -212,6 +212,7 @@ Public Class Employee
     Private Sub ListView1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseDoubleClick
         If (ListView1.SelectedItems.Count > 0) Then
             ' Items(1) is the edit item, so a double-click opens the selected record for editing.
+            Me.ContextMenuStrip1.Items(1).Enabled = True
             Me.ContextMenuStrip1.Items(1).PerformClick()
         End If
     End Sub

@@ -223,6 +223,7 @@ Public Class Material
 
     Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.DoubleClick
         If ListView1.SelectedItems.Count > 0 Then
+            ContextMenuStrip1.Items(1).Enabled = True
             ContextMenuStrip1.Items(1).PerformClick() '代表执行修改事件
         End If
     End Sub

@@ -240,6 +240,7 @@ Public Class MemberCard
     Private Sub ListView1_MouseDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseDoubleClick
         If ListView1.SelectedItems.Count > 0 Then
             ' Double-click runs item 1, the edit command.
+            ContextMenuStrip1.Items.Item(1).Enabled = True
             ContextMenuStrip1.Items.Item(1).PerformClick()
         End If
     End Sub

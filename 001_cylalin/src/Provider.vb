@@ -209,6 +209,7 @@ Public Class Provider
     Private Sub ListView1_MouseDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseDoubleClick
         If ListView1.SelectedItems.Count > 0 Then
             ' Item 1 is edit, so a double-click opens the edit dialog.
+            ContextMenuStrip1.Items(1).Enabled = True
             ContextMenuStrip1.Items(1).PerformClick()
         End If
     End Sub

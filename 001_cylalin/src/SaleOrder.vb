@@ -183,6 +183,7 @@ Public Class SaleOrder
     Private Sub ListView1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListView1.MouseDoubleClick
         If ListView1.SelectedItems.Count > 0 Then
             ' Item 1 is 修改, so a double-click opens the selected order for editing.
+            ContextMenuStrip1.Items(1).Enabled = True
             ContextMenuStrip1.Items(1).PerformClick()
         End If
     End Sub
