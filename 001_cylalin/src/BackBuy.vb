@@ -112,6 +112,7 @@ Public Class BackBuy
     End Sub
 
     Private Sub 删除DToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 删除DToolStripMenuItem.Click
+        If ListView1.FocusedItem Is Nothing Then Exit Sub
         Dim StrSql As String
         ' Approved returns cannot be deleted. Single quotes are doubled inside the literal, so
         ' O'Neil is sent as O''Neil.

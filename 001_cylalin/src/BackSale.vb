@@ -247,6 +247,7 @@ Public Class BackSale
     End Sub
 
     Private Sub 删除DToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 删除DToolStripMenuItem.Click
+        If ListView1.FocusedItem Is Nothing Then Exit Sub
         Dim projname As String = Trim(OperatData.GetUniqueValue("Select 状态 " & "From 销售退货记录 Where 单号='" & Replace(ListView1.FocusedItem.Text, "'", "''") & "'"))
         ' The 状态 check runs before the confirmation prompt, so approved records are never deleted
         ' from this menu.

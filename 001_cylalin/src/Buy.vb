@@ -112,6 +112,7 @@ Public Class Buy
     End Sub
     '删除采购记录
     Private Sub 删除DToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 删除DToolStripMenuItem.Click
+        If ListView1.FocusedItem Is Nothing Then Exit Sub
         ' Approval status is read fresh from the database rather than from the list's 状态 column,
         ' so a record approved elsewhere since the last refresh is still refused here.
         If Trim(OperatData.GetUniqueValue("Select 状态 From 采购记录 Where 单号='" + Replace(Trim(ListView1.FocusedItem.Text & ""), "'", "''") + "'")) = "已审" Then

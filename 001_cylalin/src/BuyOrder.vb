@@ -99,6 +99,7 @@ Public Class BuyOrder
     End Sub
     ' 删除采购订单。
     Private Sub 删除DToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 删除DToolStripMenuItem.Click
+        If ListView1.FocusedItem Is Nothing Then Exit Sub
         If Trim(OperatData.GetUniqueValue("Select 状态 From 采购订单 Where 单号='" & SqlText(Trim(ListView1.FocusedItem.Text & "")) & "'")) = "已审" Then
             MsgBox("该记录已审核，无法删除！", MsgBoxStyle.Information, "提示")
             Exit Sub

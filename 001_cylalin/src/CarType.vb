@@ -121,6 +121,7 @@ Public Class CarType
     End Sub
 
     Private Sub 删除DToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 删除DToolStripMenuItem.Click
+        If ListView1.FocusedItem Is Nothing Then Exit Sub
         Dim sqlString As String
         If MsgBox("确认要删除这条记录吗？", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "删除") = MsgBoxResult.Yes Then
             '从选择记录中获取关键字

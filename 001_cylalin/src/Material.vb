@@ -163,6 +163,7 @@ Public Class Material
     End Sub
 
     Private Sub 删除DToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 删除DToolStripMenuItem.Click
+        If ListView1.FocusedItem Is Nothing Then Exit Sub
         If MsgBox("确认要删除这条记录吗？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "删除") = MsgBoxResult.Yes Then
             Dim s As String = ""
             s = Trim(ListView1.FocusedItem.Text & "")

@@ -209,6 +209,7 @@ Public Class MemberCard
     End Sub
 
     Private Sub 删除DToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 删除DToolStripMenuItem.Click
+        If ListView1.FocusedItem Is Nothing Then Exit Sub
         If MsgBox("确认要删除这条记录吗？", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "删除") = vbYes Then
             Dim CardID As String
             CardID = Trim(ListView1.FocusedItem.Text & "")

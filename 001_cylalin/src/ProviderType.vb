@@ -130,6 +130,7 @@ End Sub
     End Sub
 
     Private Sub 删除DToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 删除DToolStripMenuItem.Click
+        If ListView1.FocusedItem Is Nothing Then Exit Sub
         If MsgBox("确认要删除这条记录吗？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "删除") = MsgBoxResult.Yes Then
             Dim KeyString As String = Trim(CStr(ListView1.FocusedItem.Text) & "")
             ' Single quotes are doubled for the SQL literal, so O'Neil is sent as 'O''Neil'. A

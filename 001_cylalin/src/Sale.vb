@@ -249,6 +249,7 @@ Public Class Sale
     End Sub
 
     Private Sub 删除DToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 删除DToolStripMenuItem.Click
+        If ListView1.FocusedItem Is Nothing Then Exit Sub
         Dim temp As String
         Dim result As Double
         ' The audit state is checked before the confirmation prompt, so an audited order never

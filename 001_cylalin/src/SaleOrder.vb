@@ -297,6 +297,7 @@ Public Class SaleOrder
     End Sub
 
     Private Sub 删除DToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 删除DToolStripMenuItem.Click
+        If ListView1.FocusedItem Is Nothing Then Exit Sub
         If Trim(OperatData.GetUniqueValue("Select 状态 From 销售订单 Where 单号='" & SqlText(ListView1.FocusedItem.Text) & "'")) = "已审" Then
             MsgBox("该记录已审核，无法删除！", 64 + 0, "提示")
         Else
