@@ -173,6 +173,7 @@ Public Class MasterDataTests
                                                Sub(Shown)
                                                    Dim Edit As MemberEdit = Shown
                                                    Assert.Equal(New Date(2020, 2, 29), Edit.DTIssueCard.Value.Date)
+                                                   Edit.DTIssueCard.Value = Date.Today
                                                    Edit.Discount.Text = "0.9"
                                                    Edit.Button2.PerformClick()
                                                End Sub))
@@ -187,6 +188,9 @@ Public Class MasterDataTests
                    Assert.Contains("修改会员信息成功！", Messages)
                    Assert.Equal({"钱二"}, Column(Screen.ListView1, 2))
                    Assert.Equal("0.9|金卡", Db.GetUniqueValue("select 折扣 || '|' || 卡类型 from 会员信息"))
+                   ' a card can be issued today, past the end of 2020
+                   Ui.Pick(Screen.ListView1, 0)
+                   Assert.Equal(Date.Today, Screen.DTIssueCard.Value.Date)
                End Sub)
     End Sub
 
@@ -336,7 +340,7 @@ Public Class MasterDataTests
                        Db.InsertRecords("insert into 配件材料 (编号,名称) values ('F-" & Name & "','" & Name & "刹车片')")
                        Db.InsertRecords("insert into 客户信息 (客户编号,客户名称) values ('G-" & Name & "','" & Name & "车行')")
                        Db.InsertRecords("insert into 会员信息 (卡号,客户名称) values ('M-" & Name & "','" & Name & "车行')")
-                       Db.InsertRecords("insert into 供应商信息 (供应商编号,供应商名称) values ('P-" & Name & "','" & Name & "汽配')")
+                       Db.InsertRecords("insert into 供应商信息 (供应商编号,供应商名称,电话) values ('P-" & Name & "','" & Name & "汽配','0571')")
                    Next
                    Dim Search = Function(Fill As Action(Of Form)) As Action(Of Form)
                                     Return Sub(Shown)
@@ -383,6 +387,8 @@ Public Class MasterDataTests
                                         Find.Button2.PerformClick()
                                     End Sub))
                    Assert.Equal({"P-东风"}, Column(Access.ProviderMessage.ListView1, 0))
+                   ' a phone number keeps its leading zero
+                   Assert.Equal({"0571"}, Column(Access.ProviderMessage.ListView1, 4))
                End Sub)
     End Sub
 End Class

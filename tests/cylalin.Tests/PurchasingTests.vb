@@ -128,6 +128,9 @@ Public Class PurchasingTests
                    Assert.Equal("2", Data.GetUniqueValue("select count(*) from 采购配件材料"))
                    ' audit: it leaves the list of unaudited purchases; 显示所有 shows it
                    Ui.Pump()
+                   ' the reload left no row focused, so the toolbar's 删除 does nothing
+                   Main.ToolDel.PerformClick()
+                   Assert.Equal("1", Data.GetUniqueValue("select count(*) from 采购记录"))
                    Ui.Pick(Access.BuyMessage.ListView1, 0)
                    Messages = Ui.Answer(Sub() Access.BuyMessage.审核CToolStripMenuItem.PerformClick(), AddressOf Ui.Yes)
                    Ui.Pump()
@@ -439,6 +442,30 @@ Public Class PurchasingTests
                    Ui.Pick(Access.BackBuyMessage.ListView1, 0)
                    Ui.Answer(Sub() Access.BackBuyMessage.删除DToolStripMenuItem.PerformClick(), AddressOf Ui.Yes)
                    Assert.Equal("0,0", Data.GetUniqueValue("select count(*) from 采购退货记录") & "," & Data.GetUniqueValue("select count(*) from 采购退货配件材料"))
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' 选择 is on while a row is selected and off once none is, also when the selection comes from
+    ''' the keyboard rather than a click.
+    ''' </summary>
+    <Fact>
+    Public Sub SelectButtonsFollowTheSelection()
+        Ui.Run(Sub()
+                   Seed().InsertRecords("insert into 客户信息 (客户编号,客户名称) values ('G1','甲')")
+                   Dim States As New List(Of String)
+                   For Each Dialog As Form In {New BuyOrderProviderSelect, New BuyOrderMaterialSelect, New BuyMaterialListForSelect, New GuestListForSelect}
+                       Dialog.Show()
+                       Ui.Pump()
+                       Dim List As ListView = Dialog.Controls.Find("ListView1", True)(0)
+                       Dim Button As Control = Dialog.Controls.Find("ButSelect", True)(0)
+                       List.Items(0).Selected = True
+                       States.Add(Button.Enabled)
+                       List.Items(0).Selected = False
+                       States.Add(Button.Enabled)
+                       Dialog.Close()
+                   Next
+                   Assert.Equal("True,False,True,False,True,False,True,False", String.Join(",", States))
                End Sub)
     End Sub
 End Class
