@@ -197,12 +197,11 @@ Public Class SaleOrder
         ' An approved order has already been moved to the sales records, so approving it again is
         ' refused.
         If Trim(OperatData.GetUniqueValue("Select 状态 From 销售订单 Where 单号='" & SqlText(ListView1.FocusedItem.Text) & "'")) = "已审" Then
-            MsgBox("该记录已审核！", 64 + 0, "提示")
+            MsgBox("该记录已审核！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
-        Dim UserCheck As MsgBoxResult = MsgBox("审核后的信息将无法修改，您是否审核该记录并确认无误！", 32 + 4, "提示")
-        ' 32 + 4 shows a question icon with Yes/No buttons; 6 is Yes and 7 is No.
-        If UserCheck = 6 Then
+        Dim UserCheck As MsgBoxResult = MsgBox("审核后的信息将无法修改，您是否审核该记录并确认无误！", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "提示")
+        If UserCheck = MsgBoxResult.Yes Then
             ' The status is set to 已审 before anything is copied. An update touching no rows means
             ' the order no longer exists, which is what the failure message reports.
             If OperatData.UpdateRecords("Update 销售订单 Set 状态='已审' Where 单号='" & SqlText(ListView1.FocusedItem.Text) & "'") > 0 Then
@@ -230,14 +229,14 @@ Public Class SaleOrder
                 ' While this form is active, the main toolbar's refresh slot points at this form's
                 ' 刷新 item, so this restarts Timer1.
                 MainFrm.ToolMenuReFresh.PerformClick()
-                MsgBox("审核信息成功！并成功转入销售库存！", 64 + 0, "提示")
+                MsgBox("审核信息成功！并成功转入销售库存！", MsgBoxStyle.Information, "提示")
                 MainFrm.ToolDel.Enabled = False
                 MainFrm.ToolEdit.Enabled = False
             Else
-                MsgBox("审核信息失败！可能是由于记录已经被删除引起的！", 64 + 0, "提示")
+                MsgBox("审核信息失败！可能是由于记录已经被删除引起的！", MsgBoxStyle.Information, "提示")
             End If
             Exit Sub
-        ElseIf UserCheck = 7 Then
+        ElseIf UserCheck = MsgBoxResult.No Then
             Exit Sub
         End If
 
@@ -299,9 +298,9 @@ Public Class SaleOrder
     Private Sub 删除DToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 删除DToolStripMenuItem.Click
         If ListView1.FocusedItem Is Nothing Then Exit Sub
         If Trim(OperatData.GetUniqueValue("Select 状态 From 销售订单 Where 单号='" & SqlText(ListView1.FocusedItem.Text) & "'")) = "已审" Then
-            MsgBox("该记录已审核，无法删除！", 64 + 0, "提示")
+            MsgBox("该记录已审核，无法删除！", MsgBoxStyle.Information, "提示")
         Else
-            Dim UserCheck As MsgBoxResult = MsgBox("确认要删除这条记录吗？", 32 + 4, "删除")
+            Dim UserCheck As MsgBoxResult = MsgBox("确认要删除这条记录吗？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "删除")
             If UserCheck = MsgBoxResult.Cancel Or UserCheck = MsgBoxResult.No Then
                 Exit Sub
             End If
@@ -315,7 +314,7 @@ Public Class SaleOrder
                     MainFrm.ToolEdit.Enabled = False
                     Timer1.Enabled = True
                 Else
-                    MsgBox("无法删除记录！", 64 + 0, "删除")
+                    MsgBox("无法删除记录！", MsgBoxStyle.Information, "删除")
                     Exit Sub
                 End If
             End If
