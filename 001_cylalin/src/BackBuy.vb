@@ -81,7 +81,7 @@ Public Class BackBuy
         ListView1.Columns(ListView1.Columns.Count - 1).Width = ListView1.Width - WW - 20
     End Sub
 
-    Private Sub Buy_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub BackBuy_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Does the same registration as Activated.
         My.Forms.MainFrm.ToolMenuAdd = 添加AToolStripMenuItem
         My.Forms.MainFrm.ToolMenuEdit = 修改EToolStripMenuItem

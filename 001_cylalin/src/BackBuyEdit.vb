@@ -58,7 +58,7 @@ Public Class BackBuyEdit
     End Sub
 
 
-    Private Sub SaleEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub BackBuyEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim DbHere As OleDb.OleDbDataReader
         DbHere = OperatData.GetRecords("select 姓名 from 员工档案 ")
         Dim DutyMan As String = Me.CmbDutyMan.Text

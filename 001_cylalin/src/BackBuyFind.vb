@@ -70,7 +70,7 @@ Public Class BackBuyFind
         End Try
     End Sub
 
-    Private Sub CarFind_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub BackBuyFind_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Dim cn As OleDb.OleDbDataReader
             cn = OperatData.GetRecords("select 姓名 from 员工档案 ")

@@ -98,7 +98,7 @@ Public Class BackSale
     End Sub
 
 
-    Private Sub Sale_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub BackSale_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '设置工具菜单
         MainFrm.ToolMenuAdd = 添加AToolStripMenuItem
         MainFrm.ToolMenuEdit = 修改EToolStripMenuItem

@@ -75,7 +75,7 @@ Public Class BackSaleEdit
         End If
     End Sub
 
-    Private Sub SaleEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub BackSaleEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim datareader As OleDbDataReader = OperatData.GetRecords("select 姓名 from 员工档案 ")
 

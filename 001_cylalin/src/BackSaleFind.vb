@@ -70,7 +70,7 @@ Public Class BackSaleFind
         End Try
     End Sub
 
-    Private Sub CarFind_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub BackSaleFind_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim cn As OleDb.OleDbDataReader = Nothing
         Try
             cn = OperatData.GetRecords("select 姓名 from 员工档案 ")

@@ -71,7 +71,7 @@ Public Class BuyEdit
         End If
     End Sub
 
-    Private Sub SaleEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub BuyEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim dr As OleDb.OleDbDataReader = OperatData.GetRecords("select 姓名 from 员工档案 ")
         Dim DutyMan As String = CmbDutyMan.Text
         CmbDutyMan.Items.Clear()

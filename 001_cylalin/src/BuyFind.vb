@@ -68,7 +68,7 @@ Public Class BuyFind
 
     End Sub
 
-    Private Sub CarFind_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub BuyFind_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Dim Reader As OleDb.OleDbDataReader = OperatData.GetRecords("select 姓名 from 员工档案 ")
             CmbBuyMan.Items.Clear()

@@ -115,7 +115,7 @@ Public Class BuyListForBackBuy
         End If
     End Sub
 
-    Private Sub HairdressingMaterialListForSelect_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub BuyListForBackBuy_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Moves the centered dialog 150 right and 50 up.
         Me.Left = Me.Left + 150
         Me.Top = Me.Top - 50

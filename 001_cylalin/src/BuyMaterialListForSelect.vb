@@ -78,7 +78,7 @@ Public Class BuyMaterialListForSelect
         Me.Close()
     End Sub
 
-    Private Sub HairdressingMaterialListForSelect_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub BuyMaterialListForSelect_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Left = Me.Left + 150
         Me.Top = Me.Top - 50
     End Sub

@@ -86,7 +86,7 @@ Public Class BuyMaterialProviderForSelect
         Me.Close()
     End Sub
 
-    Private Sub HairdressingMaterialListForSelect_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub BuyMaterialProviderForSelect_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Left = Me.Left + 150
         Me.Top = Me.Top - 50
     End Sub

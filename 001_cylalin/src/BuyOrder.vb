@@ -69,7 +69,7 @@ Public Class BuyOrder
         ListView1.Columns(ListView1.Columns.Count - 1).Width = ListView1.Width - ColViewWidth - 20
     End Sub
     ' 加载事件：更新工具栏按钮状态
-    Private Sub Buy_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub BuyOrder_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         MainFrm.ToolMenuAdd = 添加AToolStripMenuItem
         MainFrm.ToolMenuEdit = 修改EToolStripMenuItem
         MainFrm.ToolMenuDel = 删除DToolStripMenuItem

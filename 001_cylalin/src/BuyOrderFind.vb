@@ -44,7 +44,7 @@ Public Class BuyOrderFind
         End Try
     End Sub
 
-    Private Sub CarFind_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub BuyOrderFind_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Rstd As OleDb.OleDbDataReader = Nothing
         Try
             Rstd = OperatData.GetRecords("select 姓名 from 员工档案 ")

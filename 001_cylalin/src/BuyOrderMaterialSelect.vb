@@ -78,7 +78,7 @@ Public Class BuyOrderMaterialSelect
         Me.Close()
     End Sub
 
-    Private Sub HairdressingMaterialListForSelect_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub BuyOrderMaterialSelect_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Shifts the dialog away from the screen center set in the designer.
         Me.Left += 150
         Me.Top -= 50

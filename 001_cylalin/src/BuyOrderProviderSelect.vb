@@ -78,7 +78,7 @@ Public Class BuyOrderProviderSelect
         Me.Close()
     End Sub
 
-    Private Sub HairdressingMaterialListForSelect_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub BuyOrderProviderSelect_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Offsets the centred dialog 150 pixels right and 50 up.
         Me.Left = Me.Left + 150
         Me.Top = Me.Top - 50

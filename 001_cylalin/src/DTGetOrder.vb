@@ -91,7 +91,7 @@ Public Class DTGetOrder
     End Sub
 
     '窗体加载 . 填充员工姓名
-    Private Sub SaleEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub DTGetOrder_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim dr As System.Data.OleDb.OleDbDataReader
         dr = OperatData.GetRecords("select 姓名 from 员工档案 ")
 

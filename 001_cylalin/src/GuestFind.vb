@@ -65,7 +65,7 @@ Public Class GuestFind
         End Try
     End Sub
 
-    Private Sub CarFind_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub GuestFind_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '窗体登入时，填写客户类型的内容
         Try
             Dim cmd As OleDbDataReader           ' 填客户类型的内容

@@ -39,7 +39,7 @@ Public Class GuestSelectForSaleOrder
         End Try
     End Sub
 
-    Private Sub GuestListForSelect_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub GuestSelectForSaleOrder_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.Left = Me.Left + 150
         Me.Top = Me.Top - 50

@@ -92,7 +92,7 @@ Public Class InWaMaterial
     End Sub
 
 
-    Private Sub Material_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub InWaMaterial_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         With MainFrm
             .ToolMenuAdd = 添加AToolStripMenuItem
             .ToolMenuEdit = 修改EToolStripMenuItem

@@ -99,7 +99,7 @@ Public Class MaterialSelectForSaleOrder
         Me.Close()
     End Sub
 
-    Private Sub HairdressingMaterialListForSelect_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MaterialSelectForSaleOrder_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Left += 150
         Me.Top -= 50
     End Sub

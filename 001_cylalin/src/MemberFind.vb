@@ -59,7 +59,7 @@ Public Class MemberFind
         End Try
     End Sub
 
-    Private Sub CarFind_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MemberFind_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' If this query fails the list stays empty, but a type can still be typed in.
             Dim Reader As OleDbDataReader = OperatData.GetRecords("select 名称 from 会员类型 ")

@@ -7,7 +7,7 @@ Public Class PrintBackBuy
     ''' </summary>
     Public KeyString As String = "1=1"
     Dim OperatData As New Operation(Access.Connection.Connect)
-    Private Sub PrintMaterial_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub PrintBackBuy_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim stb As New RptBackBuy
 

@@ -5,7 +5,7 @@ Public Class PrintBackSale
     ''' </summary>
     Public KeyString As String = "1=1"
     Dim OperatData As Wuming.Operation = New Wuming.Operation(Access.Connection.Connect)
-    Private Sub PrintMaterial_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub PrintBackSale_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim rptBackSale As New RptBackSale
         rptBackSale.SetDataSource(OperatData.GetDataTable("select 单号,客户编号,客户名称,退货员 ,总额,已付,日期,状态,说明 from 销售退货记录 Where " & KeyString))
         CrystalReportViewer1.ReportSource = rptBackSale

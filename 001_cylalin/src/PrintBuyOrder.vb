@@ -17,7 +17,7 @@ Public Class PrintBuyOrder
         InitializeComponent()
     End Sub
 
-    Private Sub PrintMaterial_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub PrintBuyOrder_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim rpt As New RptBuyOrder
         rpt.SetDataSource( _

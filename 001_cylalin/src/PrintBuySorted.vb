@@ -2,7 +2,7 @@ Partial Public Class PrintBuySorted
 
     Dim OperatData As New Wuming.Operation(Access.Connection.Connect)
 
-    Private Sub PrintMaterial_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub PrintBuySorted_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim RptBuySort As New cylalin.RptBuySort
         ' One row per part, quantities and amounts summed across purchases, largest total amount
         ' first.

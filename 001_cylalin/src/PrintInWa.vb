@@ -13,7 +13,7 @@ Public Class PrintInWa
 
     End Sub
 
-    Private Sub PrintMaterial_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub PrintInWa_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim rpt As New RptInWa
         ' Loads every row of 库存输出 unfiltered; these column names must match the fields RptInWa was
         ' designed with.

@@ -13,7 +13,7 @@ Public Class PrintMember
 
     End Sub
 
-    Private Sub PrintMaterial_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub PrintMember_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim rpt As New RptMember
         ' Reads every card in 会员信息 unfiltered; column names must match the fields RptMember was
         ' designed with.

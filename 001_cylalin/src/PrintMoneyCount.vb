@@ -13,7 +13,7 @@ Public Class PrintMoneyCount
 
     End Sub
 
-    Private Sub PrintMaterial_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub PrintMoneyCount_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim rpt As New RptMoneyCount
         ' All 财务统计 rows are loaded unfiltered; column names must match the fields of
         ' RptMoneyCount.

@@ -13,7 +13,7 @@ Public Class PrintProvider
 
     End Sub
 
-    Private Sub PrintMaterial_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub PrintProvider_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim rpt As New RptProvider
         ' Reads every row of 供应商信息 unfiltered; the selected column names must match the fields of
         ' RptProvider.

@@ -14,7 +14,7 @@ Public Class PrintSale
 
     End Sub
 
-    Private Sub PrintMaterial_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub PrintSale_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim rpt As New RptSale
         ' Reads the rows of 销售记录 matching KeyString; columns must match the fields RptSale was
         ' designed with.

@@ -58,7 +58,7 @@ Public Class ProviderFind
     ''' <summary>
     ''' Load errors are swallowed, leaving the type list empty but still typeable.
     ''' </summary>
-    Private Sub CarFind_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ProviderFind_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Dim reader As OleDbDataReader
             reader = OperatData.GetRecords("select 名称 from 供应商类型 ")

@@ -65,7 +65,7 @@ Public Class SaleFind
     End Try
   End Sub
 
-  Private Sub CarFind_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+  Private Sub SaleFind_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
     Try
       Dim Record As OleDb.OleDbDataReader = OperatData.GetRecords("select 姓名 from 员工档案 ")
       CmbDutyMan.Items.Clear()

@@ -113,7 +113,7 @@ Public Class SaleListForBackSale
         End If
     End Sub
 
-    Private Sub HairdressingMaterialListForSelect_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub SaleListForBackSale_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' This shifts the dialog from its centered start position.
         Me.Left = Me.Left + 150
         Me.Top = Me.Top - 50

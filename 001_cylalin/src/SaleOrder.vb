@@ -98,7 +98,7 @@ Public Class SaleOrder
         ListView1.Columns.Item(ListView1.Columns.Count - 1).Width = ListView1.Width - ListViewWidth - 20
     End Sub
 
-    Private Sub Sale_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub SaleOrder_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         MainFrm.ToolMenuAdd = 添加AToolStripMenuItem
         MainFrm.ToolMenuEdit = 修改EToolStripMenuItem
         MainFrm.ToolMenuDel = 删除DToolStripMenuItem

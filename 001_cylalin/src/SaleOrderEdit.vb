@@ -67,7 +67,7 @@ Public Class SaleOrderEdit
         Next
 
     End Sub
-    Private Sub SaleEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub SaleOrderEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '加载所有的业务员
         Dim Records As OleDbDataReader = OperatData.GetRecords("select 姓名 from 员工档案 ")
         Dim DutyMan As String = CmbDutyMan.Text

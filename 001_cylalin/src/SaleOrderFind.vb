@@ -59,7 +59,7 @@ Public Class SaleOrderFind
             MsgBox("无法打开数据库！", MsgBoxStyle.Information, " 连接数据库")
         End Try
     End Sub
-    Private Sub CarFind_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub SaleOrderFind_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Try
             Dim Rec As OleDbDataReader

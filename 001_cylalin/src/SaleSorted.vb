@@ -78,7 +78,7 @@ Public Class SaleSorted
         MainFrm.ToolPrint.Enabled = False
     End Sub
 
-    Private Sub BuySorted_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub SaleSorted_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         '连接主窗体上ToolStrip控件
         MainFrm.ToolMenuAdd = 添加AToolStripMenuItem
         MainFrm.ToolMenuEdit = 修改EToolStripMenuItem

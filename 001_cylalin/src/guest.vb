@@ -45,7 +45,7 @@ Public Class guest
         MainFrm.ToolPrint.Enabled = False
     End Sub
 
-    Private Sub Car_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub guest_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         MainFrm.ToolMenuAdd = 添加AToolStripMenuItem
         MainFrm.ToolMenuEdit = 修改EToolStripMenuItem
         MainFrm.ToolMenuDel = 删除DToolStripMenuItem
