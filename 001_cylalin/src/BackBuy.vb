@@ -69,7 +69,7 @@ Public Class BackBuy
         My.Forms.MainFrm.ToolPrint.Enabled = True
     End Sub
 
-    Private Sub Buy_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub BackBuy_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         '调整列表框最后一列的宽度
         Dim WW As Integer = 0
         For i As Integer = 0 To ListView1.Columns.Count - 2

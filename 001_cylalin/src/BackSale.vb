@@ -70,7 +70,7 @@ Public Class BackSale
     ''' Clearing the references stops MainFrm from calling into this form's controls after it
     ''' closes.
     ''' </summary>
-    Private Sub Sale_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub BackSale_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         MainFrm.ToolMenuAdd = Nothing
         MainFrm.ToolMenuEdit = Nothing
         MainFrm.ToolMenuDel = Nothing
@@ -86,7 +86,7 @@ Public Class BackSale
         MainFrm.ToolFind.Enabled = False
         MainFrm.ToolPrint.Enabled = False
     End Sub
-    Private Sub Sale_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub BackSale_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Dim i, totalWidth As Integer : i = 0 : totalWidth = 0
         For i = 0 To ListView1.Columns.Count - 2
             totalWidth += ListView1.Columns(i).Width

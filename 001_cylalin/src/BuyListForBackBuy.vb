@@ -108,7 +108,7 @@ Public Class BuyListForBackBuy
         Me.Close()
     End Sub
 
-    Private Sub SaleListForBackSale_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub BuyListForBackBuy_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         If Access.BackBuyTargetForm.OrderID.Text = "[浏览....]" Then
             Access.BackBuyTargetForm.OrderID.Items.Clear()
             Access.BackBuyTargetForm.OrderID.Items.Add("[浏览....]")

@@ -60,7 +60,7 @@ Public Class BuyOrder
         MainFrm.ToolPrint.Enabled = True
     End Sub
     ' 窗体大小改变时自动调整listview中最后一列的宽度。
-    Private Sub Buy_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub BuyOrder_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Dim ColWidth As Integer = 0
         Dim ColViewWidth As Integer = 0
         For j As Integer = 0 To ListView1.Columns.Count - 2

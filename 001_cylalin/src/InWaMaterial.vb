@@ -71,7 +71,7 @@ Public Class InWaMaterial
     ''' <summary>
     ''' Drops the references so the main form no longer acts on the closed window.
     ''' </summary>
-    Private Sub Material_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub InWaMaterial_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         With MainFrm
             .ToolMenuAdd = Nothing
             .ToolMenuEdit = Nothing
@@ -145,7 +145,7 @@ Public Class InWaMaterial
         Next
         Timer1.Enabled = False
     End Sub
-    Private Sub Material_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub InWaMaterial_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Dim i, totalW As Integer
         totalW = 0
         For i = 0 To ListView1.Columns.Count - 2

@@ -67,7 +67,7 @@ Public Class SaleOrder
         MainFrm.ToolPrint.Enabled = True
     End Sub
 
-    Private Sub Sale_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub SaleOrder_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' The slots are cleared on close so the main toolbar cannot fire menu items of a closed
         ' form.
         MainFrm.ToolMenuAdd = Nothing
@@ -87,7 +87,7 @@ Public Class SaleOrder
         MainFrm.ToolPrint.Enabled = False
     End Sub
 
-    Private Sub Sale_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub SaleOrder_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Dim ColumnHeaderCount As Integer = 0
         Dim ListViewWidth As Integer = 0
         For ColumnHeaderCount = 0 To ListView1.Columns.Count - 2
