@@ -248,10 +248,10 @@ Public Class BackSale
 
     Private Sub 删除DToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 删除DToolStripMenuItem.Click
         If ListView1.FocusedItem Is Nothing Then Exit Sub
-        Dim projname As String = Trim(OperatData.GetUniqueValue("Select 状态 " & "From 销售退货记录 Where 单号='" & Replace(ListView1.FocusedItem.Text, "'", "''") & "'"))
+        Dim State As String = Trim(OperatData.GetUniqueValue("Select 状态 " & "From 销售退货记录 Where 单号='" & Replace(ListView1.FocusedItem.Text, "'", "''") & "'"))
         ' The 状态 check runs before the confirmation prompt, so approved records are never deleted
         ' from this menu.
-        If projname = "已审" Then
+        If State = "已审" Then
             MsgBox("该记录已审核，无法删除！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
@@ -276,8 +276,8 @@ Public Class BackSale
     End Sub
 
     Private Sub 审核CToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 审核CToolStripMenuItem.Click
-        Dim projnames As String = Trim(OperatData.GetUniqueValue("Select 状态 " & "From 销售退货记录 Where 单号='" & Replace(ListView1.FocusedItem.Text, "'", "''") & "'"))
-        If projnames = "已审" Then
+        Dim State As String = Trim(OperatData.GetUniqueValue("Select 状态 " & "From 销售退货记录 Where 单号='" & Replace(ListView1.FocusedItem.Text, "'", "''") & "'"))
+        If State = "已审" Then
             MsgBox("该记录已审核！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If

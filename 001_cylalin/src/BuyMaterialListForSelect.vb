@@ -54,12 +54,12 @@ Public Class BuyMaterialListForSelect
     End Sub
 
     Private Sub ButSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButSelect.Click
-        Dim FoodName As String
+        Dim MaterialCode As String
         Dim index As Integer = 0
         Dim item As ListViewItem
         For index = 0 To ListView1.SelectedItems.Count - 1
-            FoodName = ListView1.SelectedItems(index).SubItems(0).Text
-            item = New ListViewItem(FoodName, ListView1.FocusedItem.Index)
+            MaterialCode = ListView1.SelectedItems(index).SubItems(0).Text
+            item = New ListViewItem(MaterialCode, ListView1.FocusedItem.Index)
             item.SubItems.Add(Trim(ListView1.SelectedItems(index).SubItems(1).Text & ""))
             item.SubItems.Add(Trim(Str(Val(MaterialNum.Text & ""))))
             item.SubItems.Add(Trim(ListView1.SelectedItems(index).SubItems(3).Text & ""))

@@ -23,8 +23,8 @@ Public Class BuyMaterialProviderForSelect
             ' The list is cleared first so repeated calls do not duplicate rows.
             Me.ListView1.Items.Clear()
             For I = 0 To Dset.Tables(0).Rows.Count - 1
-                Dim IsMachine = Trim(Dset.Tables(0).Rows(I)(0))
-                Dim ListTemp As ListViewItem = New ListViewItem(IsMachine, I)
+                Dim ProviderCode = Trim(Dset.Tables(0).Rows(I)(0))
+                Dim ListTemp As ListViewItem = New ListViewItem(ProviderCode, I)
                 For J = 1 To Dset.Tables(0).Columns.Count - 1
                     ' Number columns are shown as Double; text such as "007" keeps its zeros, and
                     ' column 0, the number, is only trimmed.

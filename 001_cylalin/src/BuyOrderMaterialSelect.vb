@@ -51,7 +51,7 @@ Public Class BuyOrderMaterialSelect
     End Sub
 
     Private Sub ButSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButSelect.Click
-        Dim TaleAllMoney As Double
+        Dim TotalMoney As Double
         Dim i As Integer = 0, LiItem As ListViewItem, MaterialCodeA As String
         With ListView1
             For i = 0 To .SelectedItems.Count - 1
@@ -66,15 +66,15 @@ Public Class BuyOrderMaterialSelect
                 Access.BuyOrderTargerForm.ListView1.Items.AddRange(New ListViewItem() {LiItem})
             Next i
         End With
-        TaleAllMoney = 0
+        TotalMoney = 0
         With Access.BuyOrderTargerForm.ListView1
             ' Sums every line already on the order, not only the ones just added, so the total
             ' replaces the old one.
             For i = 0 To .Items.Count - 1
-                TaleAllMoney = TaleAllMoney + Val(.Items(i).SubItems(4).Text)
+                TotalMoney = TotalMoney + Val(.Items(i).SubItems(4).Text)
             Next i
         End With
-        Access.BuyOrderTargerForm.AllCount.Text = TaleAllMoney
+        Access.BuyOrderTargerForm.AllCount.Text = TotalMoney
         Me.Close()
     End Sub
 

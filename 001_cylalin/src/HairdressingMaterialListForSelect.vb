@@ -74,7 +74,7 @@ Public Class HairdressingMaterialListForSelect
     Private Sub ButSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButSelect.Click
         Dim i As Integer = 0
         For i = 0 To ListView1.SelectedItems.Count - 1
-            Dim StrLikeView As String
+            Dim MaterialCode As String
             ' Single quotes are doubled so the part number can sit inside the SQL string literals
             ' below.
             Dim strCode As String = Replace(ListView1.SelectedItems(i).SubItems(0).Text, "'", "''")
@@ -92,8 +92,8 @@ Public Class HairdressingMaterialListForSelect
                 MsgBox("编号" & ListView1.SelectedItems(i).SubItems(0).Text & "的配件库存量不足！", MsgBoxStyle.Information, "提示")
                 Exit Sub
             End If
-            StrLikeView = ListView1.SelectedItems(i).SubItems(0).Text
-            Dim ItemLV As New ListViewItem(StrLikeView, ListView1.FocusedItem.Index)
+            MaterialCode = ListView1.SelectedItems(i).SubItems(0).Text
+            Dim ItemLV As New ListViewItem(MaterialCode, ListView1.FocusedItem.Index)
             ItemLV.SubItems.Add(Trim(ListView1.SelectedItems(i).SubItems(1).Text & ""))
             ItemLV.SubItems.Add(Trim(Str(Val(MaterialNum.Text & ""))))
             ItemLV.SubItems.Add(Trim(ListView1.SelectedItems(i).SubItems(4).Text & ""))

@@ -41,7 +41,7 @@ Public Class MaterialFind
         Dim Strsql As String
         Strsql = "select 编号,名称,品牌,型号 ,进价,售价,备注 from 配件材料 Where " & SQLStr
         Dim i, j As Integer
-        Dim 供货商 As String
+        Dim MaterialCode As String
         Try
             DataAdapter1 = New OleDbDataAdapter(Strsql, Access.Connection.Connect)
             For Each Param As String In SQLParams
@@ -56,8 +56,8 @@ Public Class MaterialFind
             ' shown.
             Access.MaterialInfo.ListView1.Items.Clear()
             For i = 0 To MyDataSet.Tables(0).Rows.Count - 1
-                供货商 = Trim(CStr(MyDataSet.Tables(0).Rows(i).Item(0)))
-                Item = New ListViewItem(供货商, i)
+                MaterialCode = Trim(CStr(MyDataSet.Tables(0).Rows(i).Item(0)))
+                Item = New ListViewItem(MaterialCode, i)
                 For j = 1 To MyDataSet.Tables(0).Columns.Count - 1
                     ' & "" turns DBNull into an empty string; numbers in non-text columns pass
                     ' through CDbl, so "12.50" shows as "12.5".

@@ -35,21 +35,21 @@ Public Class SaleOrderFind
             Mydata = New OleDbDataAdapter(SQLStr, Myconn)
             Dim Myds As DataSet = New DataSet
             Mydata.Fill(Myds)
-            Dim M00 As Integer
+            Dim RowIndex As Integer
             Access.SaleOrderMessage.ListView1.Items.Clear()
-            For M00 = 0 To Myds.Tables(0).Rows.Count - 1
-                Dim Companyname As String = Trim(Myds.Tables(0).Rows(M00).Item(0))
+            For RowIndex = 0 To Myds.Tables(0).Rows.Count - 1
+                Dim OrderNumber As String = Trim(Myds.Tables(0).Rows(RowIndex).Item(0))
                 ' Column 0 becomes the item text and the other columns follow as subitems in
                 ' Select order.
-                Dim cust2 As New ListViewItem(Companyname, M00)
-                Dim M01 As Integer
-                For M01 = 1 To Myds.Tables(0).Columns.Count - 1
+                Dim cust2 As New ListViewItem(OrderNumber, RowIndex)
+                Dim ColumnIndex As Integer
+                For ColumnIndex = 1 To Myds.Tables(0).Columns.Count - 1
                     ' Appending "" turns a null field into an empty string, and numeric text goes
                     ' through CDbl, so "0012" shows as 12.
-                    If Myds.Tables(0).Columns(M01).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(Myds.Tables(0).Rows(M00).Item(M01) & "")) Then
-                        cust2.SubItems.Add(CDbl(Myds.Tables(0).Rows(M00).Item(M01) & ""))
+                    If Myds.Tables(0).Columns(ColumnIndex).DataType IsNot GetType(String) AndAlso IsNumeric(Trim(Myds.Tables(0).Rows(RowIndex).Item(ColumnIndex) & "")) Then
+                        cust2.SubItems.Add(CDbl(Myds.Tables(0).Rows(RowIndex).Item(ColumnIndex) & ""))
                     Else
-                        cust2.SubItems.Add(Trim(Myds.Tables(0).Rows(M00).Item(M01) & ""))
+                        cust2.SubItems.Add(Trim(Myds.Tables(0).Rows(RowIndex).Item(ColumnIndex) & ""))
                     End If
                 Next
                 Access.SaleOrderMessage.ListView1.Items.AddRange(New ListViewItem() {cust2})

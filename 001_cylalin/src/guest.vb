@@ -190,11 +190,11 @@ Public Class guest
 
     Private Sub 删除DToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 删除DToolStripMenuItem.Click
         If ListView1.FocusedItem Is Nothing Then Exit Sub
-        Dim CodeCar As String
+        Dim GuestCode As String
         If MsgBox("确认要删除这条记录吗？", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "删除") = MsgBoxResult.Yes Then
-            CodeCar = Trim(ListView1.FocusedItem.Text & "")
+            GuestCode = Trim(ListView1.FocusedItem.Text & "")
             ' The list is reloaded only when at least one row was deleted.
-            If (OperatData.DeleteRecords("delete * from 客户信息 where 客户编号='" & Replace(CodeCar, "'", "''") & "'") > 0) Then
+            If (OperatData.DeleteRecords("delete * from 客户信息 where 客户编号='" & Replace(GuestCode, "'", "''") & "'") > 0) Then
                 MainFrm.ToolDel.Enabled = False
                 MainFrm.ToolEdit.Enabled = False
                 Timer1.Enabled = True
