@@ -53,7 +53,7 @@ Namespace Global
         Public BuyTargetForm As BuyEdit = New BuyEdit
         Public SaleTargetForm As SaleEdit = New SaleEdit
         Public SaleOrderTargetForm As SaleOrderEdit = New SaleOrderEdit
-        Public BuyOrderTargerForm As DTGetOrder = New DTGetOrder
+        Public BuyOrderTargetForm As DTGetOrder = New DTGetOrder
         Public BackBuyTargetForm As BackBuyEdit = New BackBuyEdit
         Public BackSaleTargetForm As BackSaleEdit = New BackSaleEdit
     End Module

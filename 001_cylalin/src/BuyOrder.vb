@@ -88,10 +88,10 @@ Public Class BuyOrder
     End Sub
     ' 添加采购订单。
     Private Sub 添加AToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 添加AToolStripMenuItem.Click
-        BuyOrderTargerForm.Dispose()
-        BuyOrderTargerForm = New DTGetOrder
-        BuyOrderTargerForm.OrderID.Text = "B-" + GetTempID()
-        BuyOrderTargerForm.ShowDialog(Me)
+        BuyOrderTargetForm.Dispose()
+        BuyOrderTargetForm = New DTGetOrder
+        BuyOrderTargetForm.OrderID.Text = "B-" + GetTempID()
+        BuyOrderTargetForm.ShowDialog(Me)
     End Sub
     ' 刷新
     Private Sub 刷新RToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 刷新RToolStripMenuItem.Click
@@ -124,25 +124,25 @@ Public Class BuyOrder
 
     ' 修改单据
     Private Sub 修改EToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 修改EToolStripMenuItem.Click
-        BuyOrderTargerForm.Dispose()
-        BuyOrderTargerForm = New DTGetOrder
+        BuyOrderTargetForm.Dispose()
+        BuyOrderTargetForm = New DTGetOrder
         ' 获取采购订单表
         Dim SqlStringSelect As String = "select 单号,供应商编号,供应商名称,导购员 ,总额,已付,开单日期,日期,说明 from 采购订单 Where 单号='" & SqlText(Trim(ListView1.FocusedItem.Text & "")) & "'"
         Dim RecordReader As OleDbDataReader = OperatData.GetRecords(SqlStringSelect)
         If RecordReader.Read() Then
-            BuyOrderTargerForm.OrderID.Text = RecordReader.Item("单号") & ""
-            BuyOrderTargerForm.CmbProviderID.Items.Add(RecordReader.Item("供应商编号") & "")
-            BuyOrderTargerForm.CmbProviderID.Text = RecordReader.Item("供应商编号") & ""
-            BuyOrderTargerForm.ProviderName.Text = RecordReader.Item("供应商名称") & ""
-            BuyOrderTargerForm.CmbDutyMan.Items.Add(RecordReader.Item("导购员") & "")
-            BuyOrderTargerForm.CmbDutyMan.Text = RecordReader.Item("导购员") & ""
-            BuyOrderTargerForm.AllCount.Text = RecordReader.Item("总额") & ""
-            BuyOrderTargerForm.AlreadyGet.Text = RecordReader.Item("已付") & ""
-            BuyOrderTargerForm.DTHappen.Text = RecordReader.Item("日期") & ""
-            BuyOrderTargerForm.DateTimePicker1.Text = RecordReader.Item("开单日期")
-            BuyOrderTargerForm.Explain.Text = RecordReader.Item("说明") & ""
-            BuyOrderTargerForm.IsAddRecord = False
-            BuyOrderTargerForm.KeyString = RecordReader.Item("单号") & ""
+            BuyOrderTargetForm.OrderID.Text = RecordReader.Item("单号") & ""
+            BuyOrderTargetForm.CmbProviderID.Items.Add(RecordReader.Item("供应商编号") & "")
+            BuyOrderTargetForm.CmbProviderID.Text = RecordReader.Item("供应商编号") & ""
+            BuyOrderTargetForm.ProviderName.Text = RecordReader.Item("供应商名称") & ""
+            BuyOrderTargetForm.CmbDutyMan.Items.Add(RecordReader.Item("导购员") & "")
+            BuyOrderTargetForm.CmbDutyMan.Text = RecordReader.Item("导购员") & ""
+            BuyOrderTargetForm.AllCount.Text = RecordReader.Item("总额") & ""
+            BuyOrderTargetForm.AlreadyGet.Text = RecordReader.Item("已付") & ""
+            BuyOrderTargetForm.DTHappen.Text = RecordReader.Item("日期") & ""
+            BuyOrderTargetForm.DateTimePicker1.Text = RecordReader.Item("开单日期")
+            BuyOrderTargetForm.Explain.Text = RecordReader.Item("说明") & ""
+            BuyOrderTargetForm.IsAddRecord = False
+            BuyOrderTargetForm.KeyString = RecordReader.Item("单号") & ""
         Else
             RecordReader.Close()
             Exit Sub
@@ -155,7 +155,7 @@ Public Class BuyOrder
             Dim AdapterMaterialRecord As New OleDbDataAdapter(SqlStringSelectRecord, Connection.Connect)
             Dim DataSetMaterialRecord As New DataSet
             AdapterMaterialRecord.Fill(DataSetMaterialRecord)
-            BuyOrderTargerForm.ListView1.Items.Clear()
+            BuyOrderTargetForm.ListView1.Items.Clear()
 
             For Row As Integer = 0 To DataSetMaterialRecord.Tables(0).Rows.Count - 1
                 Dim TempOrderID = Trim(DataSetMaterialRecord.Tables(0).Rows(Row).Item(0))
@@ -167,12 +167,12 @@ Public Class BuyOrder
                         ListViewItemTemp.SubItems.Add(Trim(DataSetMaterialRecord.Tables(0).Rows(Row).Item(Column) & ""))
                     End If
                 Next
-                BuyOrderTargerForm.ListView1.Items.AddRange(New ListViewItem() {ListViewItemTemp})
+                BuyOrderTargetForm.ListView1.Items.AddRange(New ListViewItem() {ListViewItemTemp})
             Next
         Catch ex As Exception
             MsgBox("无法打开数据库！", MsgBoxStyle.Information, " 连接数据库")
         End Try
-        BuyOrderTargerForm.ShowDialog(Me)
+        BuyOrderTargetForm.ShowDialog(Me)
     End Sub
     ' 显示选中订单的详细信息。
     Private Sub ListView1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.Click

@@ -63,18 +63,18 @@ Public Class BuyOrderMaterialSelect
                 ' Line amount is quantity times purchase price, e.g. 3 × 12.5 = 37.5; a quantity
                 ' with no leading number counts as 0.
                 LiItem.SubItems.Add(Trim(Str(Val(MaterialNum.Text & "") * Val(.SelectedItems(i).SubItems(3).Text & ""))))
-                Access.BuyOrderTargerForm.ListView1.Items.AddRange(New ListViewItem() {LiItem})
+                Access.BuyOrderTargetForm.ListView1.Items.AddRange(New ListViewItem() {LiItem})
             Next i
         End With
         TotalMoney = 0
-        With Access.BuyOrderTargerForm.ListView1
+        With Access.BuyOrderTargetForm.ListView1
             ' Sums every line already on the order, not only the ones just added, so the total
             ' replaces the old one.
             For i = 0 To .Items.Count - 1
                 TotalMoney = TotalMoney + Val(.Items(i).SubItems(4).Text)
             Next i
         End With
-        Access.BuyOrderTargerForm.AllCount.Text = TotalMoney
+        Access.BuyOrderTargetForm.AllCount.Text = TotalMoney
         Me.Close()
     End Sub
 

@@ -68,12 +68,12 @@ Public Class BuyOrderProviderSelect
 
     Private Sub ButSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButSelect.Click
         ' The combo is rebuilt to hold the two fixed entries plus only the chosen supplier number.
-        BuyOrderTargerForm.CmbProviderID.Items.Clear()
-        BuyOrderTargerForm.CmbProviderID.Items.Add("[浏览....]")
-        BuyOrderTargerForm.CmbProviderID.Items.Add("[临时供应商]")
-        BuyOrderTargerForm.CmbProviderID.Items.Add(ListView1.FocusedItem.SubItems(0).Text)
-        BuyOrderTargerForm.CmbProviderID.Text = ListView1.FocusedItem.SubItems(0).Text
-        BuyOrderTargerForm.ProviderName.Text = ListView1.FocusedItem.SubItems(1).Text
+        BuyOrderTargetForm.CmbProviderID.Items.Clear()
+        BuyOrderTargetForm.CmbProviderID.Items.Add("[浏览....]")
+        BuyOrderTargetForm.CmbProviderID.Items.Add("[临时供应商]")
+        BuyOrderTargetForm.CmbProviderID.Items.Add(ListView1.FocusedItem.SubItems(0).Text)
+        BuyOrderTargetForm.CmbProviderID.Text = ListView1.FocusedItem.SubItems(0).Text
+        BuyOrderTargetForm.ProviderName.Text = ListView1.FocusedItem.SubItems(1).Text
 
         Me.Close()
     End Sub

@@ -61,14 +61,14 @@ Public Class MemberEdit
     End Sub
 
     Private Sub MemberEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim reocrd As System.Data.OleDb.OleDbDataReader
-        reocrd = OperatData.GetRecords("select 名称 from 会员类型 ")
+        Dim Record As System.Data.OleDb.OleDbDataReader
+        Record = OperatData.GetRecords("select 名称 from 会员类型 ")
         Dim CardType As String = CmbCardType.Text
         CmbCardType.Items.Clear()
-        While reocrd.Read
-            CmbCardType.Items.Add(reocrd.Item("名称"))
+        While Record.Read
+            CmbCardType.Items.Add(Record.Item("名称"))
         End While
-        reocrd.Close()
+        Record.Close()
         CmbCardType.Text = CardType
     End Sub
 End Class

@@ -216,12 +216,12 @@ Public Class SaleOrder
                     If OperatData.InsertRecords("insert into 销售记录 (单号,客户编号,客户名称,业务员,总额,已收,日期,状态,说明)  values ( '" & SqlText(RecordReader("单号")) & "','" & SqlText(RecordReader("客户编号")) & "','" & SqlText(RecordReader("客户名称")) & "','" & SqlText(RecordReader("业务员")) & "'," & RecordReader("总额") & "," & RecordReader("已收") & ",'" & SqlText(RecordReader("日期")) & "','" & "已审" & "','" & SqlText(RecordReader("说明")) & "')") Then
                         OperatData.DeleteRecords("delete * from  销售订单 where 单号='" & SqlText(RecordReader("单号")) & "'")
                         OperatData.DeleteRecords("delete * from  销售记录材料 where 单号='" & SqlText(RecordReader("单号")) & "'")
-                        Dim SqlOpreat As String = "select 材料编号,材料名称,数量,折扣,单价,金额 from 销售订单材料 Where 单号='" & SqlText(RecordReader("单号")) & "'"
-                        Dim OpreationReader As OleDbDataReader = OperatData.GetRecords(SqlOpreat)
-                        While OpreationReader.Read
-                            OperatData.InsertRecords("Insert into 销售记录材料 (单号,材料编号,材料名称,数量,折扣,单价,金额) values ( '" & SqlText(RecordReader("单号")) & "','" & SqlText(OpreationReader("材料编号")) & "','" & SqlText(OpreationReader("材料名称")) & "'," & OpreationReader("数量") & "," & OpreationReader("折扣") & "," & OpreationReader("单价") & "," & OpreationReader("金额") & ")")
+                        Dim SqlOperation As String = "select 材料编号,材料名称,数量,折扣,单价,金额 from 销售订单材料 Where 单号='" & SqlText(RecordReader("单号")) & "'"
+                        Dim OperationReader As OleDbDataReader = OperatData.GetRecords(SqlOperation)
+                        While OperationReader.Read
+                            OperatData.InsertRecords("Insert into 销售记录材料 (单号,材料编号,材料名称,数量,折扣,单价,金额) values ( '" & SqlText(RecordReader("单号")) & "','" & SqlText(OperationReader("材料编号")) & "','" & SqlText(OperationReader("材料名称")) & "'," & OperationReader("数量") & "," & OperationReader("折扣") & "," & OperationReader("单价") & "," & OperationReader("金额") & ")")
                         End While
-                        OpreationReader.Close()
+                        OperationReader.Close()
                         OperatData.DeleteRecords("delete * from  销售订单材料 where 单号='" & SqlText(RecordReader("单号")) & "'")
                     End If
                 End If
