@@ -18,7 +18,7 @@ Public Class BuyMaterialListForSelect
                 For j = 1 To ds.Tables(0).Columns.Count - 1
                     ' Appending "" turns a DBNull field into empty text, so every column gets a
                     ' subitem.
-                    If IsNumeric(Trim(ds.Tables(0).Rows(i).Item(j) & "")) Then item.SubItems.Add(Trim(ds.Tables(0).Rows(i).Item(j) & "")) Else item.SubItems.Add(CStr(Trim(ds.Tables(0).Rows(i).Item(j) & "")))
+                    item.SubItems.Add(Trim(ds.Tables(0).Rows(i).Item(j) & ""))
                 Next
                 ListView1.Items.AddRange(New ListViewItem() {item})
             Next

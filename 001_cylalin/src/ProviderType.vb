@@ -132,7 +132,7 @@ End Sub
     Private Sub 删除DToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 删除DToolStripMenuItem.Click
         If ListView1.FocusedItem Is Nothing Then Exit Sub
         If MsgBox("确认要删除这条记录吗？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "删除") = MsgBoxResult.Yes Then
-            Dim KeyString As String = Trim(CStr(ListView1.FocusedItem.Text) & "")
+            Dim KeyString As String = Trim(ListView1.FocusedItem.Text & "")
             ' Single quotes are doubled for the SQL literal, so O'Neil is sent as 'O''Neil'. A
             ' count of 0 means no row matched and counts as a failure.
             If OperatData.DeleteRecords("delete * from 供应商类型 where 名称='" & KeyString.Replace("'", "''") & "'") > 0 Then
@@ -151,16 +151,16 @@ End Sub
         Dim form As New ProviderTypeEdit, CmdString As String
 
         ' The key is the trimmed text of the focused row, and it matches 名称.
-        CmdString = "select 名称,说明 from 供应商类型 Where 名称='" & Trim(CStr(ListView1.FocusedItem.Text) & "").Replace("'", "''") & "'"
+        CmdString = "select 名称,说明 from 供应商类型 Where 名称='" & Trim(ListView1.FocusedItem.Text & "").Replace("'", "''") & "'"
         Dim DataReader As OleDb.OleDbDataReader = OperatData.GetRecords(CmdString)
 
         If DataReader.Read Then
-            form.TypeName.Text = CStr(DataReader("名称") & "")
-            form.Explain.Text = CStr(DataReader("说明") & "")
+            form.TypeName.Text = DataReader("名称") & ""
+            form.Explain.Text = DataReader("说明") & ""
             form.IsAddRecord = False
             ' KeyString keeps the name as read from the database, before the user changes
             ' TypeName.
-            form.KeyString = CStr(DataReader("名称") & "")
+            form.KeyString = DataReader("名称") & ""
         End If
         DataReader.Close()
 
@@ -178,14 +178,14 @@ End Sub
     Private Sub ToolEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolEdit.Click
         Dim form As New ProviderTypeEdit, CmdString As String
 
-        CmdString = "select 名称,说明 from 供应商类型 Where 名称='" & Trim(CStr(ListView1.FocusedItem.Text) & "").Replace("'", "''") & "'"
+        CmdString = "select 名称,说明 from 供应商类型 Where 名称='" & Trim(ListView1.FocusedItem.Text & "").Replace("'", "''") & "'"
         Dim DataReader As OleDb.OleDbDataReader = OperatData.GetRecords(CmdString)
 
         If DataReader.Read Then
-            form.TypeName.Text = CStr(DataReader("名称") & "")
-            form.Explain.Text = CStr(DataReader("说明") & "")
+            form.TypeName.Text = DataReader("名称") & ""
+            form.Explain.Text = DataReader("说明") & ""
             form.IsAddRecord = False
-            form.KeyString = CStr(DataReader("名称") & "")
+            form.KeyString = DataReader("名称") & ""
         End If
         DataReader.Close()
 
@@ -199,7 +199,7 @@ End Sub
 
     Private Sub ToolDel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolDel.Click
         If MsgBox("确认要删除这条记录吗？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "删除") = MsgBoxResult.Yes Then
-            Dim KeyString As String = Trim(CStr(ListView1.FocusedItem.Text) & "")
+            Dim KeyString As String = Trim(ListView1.FocusedItem.Text & "")
             If OperatData.DeleteRecords("delete * from 供应商类型 where 名称='" & KeyString.Replace("'", "''") & "'") > 0 Then
                 MainFrm.ToolDel.Enabled = False
                 MainFrm.ToolEdit.Enabled = False
