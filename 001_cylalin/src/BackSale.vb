@@ -197,9 +197,7 @@ Public Class BackSale
         BackSaleTargetForm = New BackSaleEdit
         Dim sqlstring As String = "select 单号,客户编号,客户名称,退货员 ,总额,已付,日期,说明 from 销售退货记录 Where 单号='" & Trim(Replace(ListView1.FocusedItem.Text, "'", "''") & "'") & ""
         Dim reader As OleDb.OleDbDataReader = OperatData.GetRecords(sqlstring)
-        Dim strOrderID As String = ""
         If reader.Read Then
-            strOrderID = reader.Item("单号") & ""
             ' The 单号 is added to the OrderID list so that setting its Text has a matching entry.
             BackSaleTargetForm.OrderID.Items.Add(reader.Item("单号") & "")
             BackSaleTargetForm.OrderID.Text = reader.Item("单号") & ""
@@ -218,7 +216,7 @@ Public Class BackSale
         End If
         reader.Close()
         ' Material lines are matched to the header by the same 单号.
-        Dim sqlstring2 As String = "select 材料编号,材料名称,数量,单价,金额 from 销售退货记录材料 Where 单号='" & Replace(strOrderID, "'", "''") & "'"
+        Dim sqlstring2 As String = "select 材料编号,材料名称,数量,单价,金额 from 销售退货记录材料 Where 单号='" & Replace(BackSaleTargetForm.OrderID.Text, "'", "''") & "'"
         Try
             Dim da As New OleDb.OleDbDataAdapter(sqlstring2, Access.Connection.Connect)
             Dim ds As New DataSet
