@@ -31,7 +31,6 @@ Public Class BackSaleEdit
             OrderID.Focus()
             Exit Sub
         Else
-            SaveMaterial()
             If IsAddRecord = True Then
                 ' Appending "" turns a missing value into an empty string, so a number with no
                 ' existing return does not match.
@@ -40,6 +39,7 @@ Public Class BackSaleEdit
                     OrderID.Focus()
                     Exit Sub
                 End If
+                SaveMaterial()
                 If OperatData.InsertRecords("insert into 销售退货记录 (单号,客户编号,客户名称,退货员,总额,已付,日期,状态,说明)  " _
                                                            & "values ( '" & SqlText(Trim(OrderID.Text)) & "','" & SqlText(Trim(CmbGuestID.Text)) & "','" _
                                                            & SqlText(Trim(GuestName.Text)) & "','" & SqlText(Trim(CmbDutyMan.Text)) & "'," _
@@ -58,6 +58,7 @@ Public Class BackSaleEdit
                 OrderID.Focus()
                 Exit Sub
             Else
+                SaveMaterial()
                 ' If no row matched, nothing is shown and the dialog stays open.
                 If OperatData.UpdateRecords("Update  销售退货记录 " & "Set 单号='" & SqlText(Trim(OrderID.Text)) & "'," _
                                                                   & "客户编号='" & SqlText(Trim(CmbGuestID.Text)) & "',客户名称='" _
@@ -120,10 +121,12 @@ Public Class BackSaleEdit
             GuestName.Text = OperatData.GetUniqueValue("select 客户名称 from 销售记录 Where 单号='" & SqlText(Trim(OrderID.Text)) & "'")
             AllCount.Text = Val(OperatData.GetUniqueValue("select 总额 from 销售记录 Where 单号='" & SqlText(Trim(OrderID.Text)) & "'"))
             ' Only a discount strictly between 0 and 10 is shown, e.g. 8 becomes "8折". Otherwise
-            ' the label keeps its previous text.
+            ' the label is cleared.
             Dim discount As Double = Val(OperatData.GetUniqueValue("Select 折扣 from 销售记录材料 Where 单号='" & SqlText(Trim(OrderID.Text)) & "'"))
             If discount > 0 And discount < 10 Then
                 LabDiscount.Text = discount & "折"
+            Else
+                LabDiscount.Text = ""
             End If
         End If
     End Sub

@@ -292,7 +292,7 @@ Public Class BuyOrder
     End Sub
 
     Private Sub 显示全部AToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 显示全部AToolStripMenuItem.Click
-        Dim SqlString As String = "select 单号,供应商编号,供应商名称,导购员 ,总额,已付,日期,状态,说明 from 采购订单 Where '1=1' "
+        Dim SqlString As String = "select 单号,供应商编号,供应商名称,导购员 ,总额,已付,日期,状态,说明 from 采购订单 Where 1=1 "
         Try
             Dim DataAdapter As New OleDbDataAdapter(SqlString, Connection.Connect)
             Dim DataSet As New DataSet

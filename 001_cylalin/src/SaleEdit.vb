@@ -75,10 +75,6 @@ Public Class SaleEdit
                 MainFrm.ToolEdit.Enabled = False
             End If
         End If
-        Dim I As Integer
-        For I = 0 To ListView1.Items.Count - 1
-            MsgBox(ListView1.Items(I).Text)
-        Next '**** 循环结束 
     End Sub
     Private Sub SaleEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim OleReader As OleDb.OleDbDataReader '得到业务员
@@ -134,7 +130,7 @@ Public Class SaleEdit
 
         If CmbGuestID.Text <> "[浏览....]" And CmbGuestID.Text <> "[临时客户]" Then
             Dim Discount As Single = Val(OperatData.GetUniqueValue("select 折扣 from 会员信息 Where 客户编号='" & SqlStr(Trim(Me.CmbGuestID.Text)) & "'") & "")
-            If Discount > 0 And Discount < 10 Then LabDiscount.Text = Discount & "折"
+            If Discount > 0 And Discount < 10 Then LabDiscount.Text = Discount & "折" Else LabDiscount.Text = ""
         Else
             LabDiscount.Text = ""
         End If

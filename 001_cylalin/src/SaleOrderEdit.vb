@@ -11,7 +11,6 @@ Public Class SaleOrderEdit
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ' The approval state is read under KeyString. An order marked 已审 closes the dialog before
         ' any validation or save.
-        Dim i As Integer
         '询问该单号是否已近存在，否则不能保存记录
         '验证单号是否为空
         If Trim(OperatData.GetUniqueValue("Select 状态 From 销售订单 Where 单号='" & SqlText(KeyString) & "'")) = "已审" Then
@@ -62,10 +61,6 @@ Public Class SaleOrderEdit
             End If
 
         End If
-        For i = 0 To ListView1.Items.Count - 1
-            MsgBox(ListView1.Items(i).Text)
-        Next
-
     End Sub
     Private Sub SaleOrderEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '加载所有的业务员
@@ -124,9 +119,11 @@ Public Class SaleOrderEdit
         Dim GuestNameSelectFrm As GuestSelectForSaleOrder
         If CmbGuestID.Text <> "[浏览....]" And CmbGuestID.Text <> "[临时客户]" Then
             Discount = Val(OperatData.GetUniqueValue("select 折扣 from 会员信息 Where 客户编号='" & SqlText(Trim(CmbGuestID.Text)) & "'") & "")
-            ' Only discounts strictly between 0 and 10 are written to the label.
+            ' Only discounts strictly between 0 and 10 are written to the label; any other clears it.
             If Discount > 0 And Discount < 10 Then
                 LabDiscount.Text = Discount & "折"
+            Else
+                LabDiscount.Text = ""
             End If
         Else
             LabDiscount.Text = ""

@@ -60,7 +60,7 @@ Public Class SalesTests
                                                                End Sub, Ui.Choose(0), Ui.Choose(0, "3"))
                    Ui.Pump()
                    Assert.StartsWith("S-", Number)
-                   Assert.Equal({"配件销售添加／修改", "销售客户选择", "销售  配件选择", "添加销售记录成功！"}, Messages.Take(4))
+                   Assert.Equal({"配件销售添加／修改", "销售客户选择", "销售  配件选择", "添加销售记录成功！"}, Messages)
                    Assert.Equal(Number & ",G1,李四,张三,61.5,0," & Today.ToShortDateString & ",未审,", Texts(Screen.ListView1.Items(0)))
                    Assert.Equal("P1,刹车片,3,20.5,61.5", String.Join(",", Db.GetDataTable("select 材料编号,材料名称,数量,单价,金额 from 销售记录材料 where 单号='" & Number & "'").Rows(0).ItemArray))
                    Ui.Pick(Screen.ListView1, 0)
@@ -103,7 +103,7 @@ Public Class SalesTests
                                                                    Edit.Button2.PerformClick()
                                                                End Sub, Ui.Choose(0), Ui.Choose(0, "2"))
                    Ui.Pump()
-                   Assert.Equal({"销售订单  添加／修改", "订单  客户选择", "销售订单  配件选择", "添加销售订单成功！"}, Messages.Take(4))
+                   Assert.Equal({"销售订单  添加／修改", "订单  客户选择", "销售订单  配件选择", "添加销售订单成功！"}, Messages)
                    Dim Number As String = Screen.ListView1.Items(0).Text
                    Assert.Equal("G1,李四,张三,40,0", String.Join(",", Db.GetDataTable("select 客户编号,客户名称,业务员,总额,已收 from 销售订单").Rows(0).ItemArray))
                    Assert.Equal(Number & ",P1,2,40", String.Join(",", Db.GetDataTable("select 单号,材料编号,数量,金额 from 销售订单材料").Rows(0).ItemArray))
@@ -184,6 +184,26 @@ Public Class SalesTests
                                             Shown.Close()
                                         End Sub)
                    Assert.Equal("此单已经退货，请重新选择！", Messages(2))
+                   ' A sale with a discount, then one without: the label follows the second. Saving it after
+                   ' another user has returned it writes none of its lines.
+                   Record("销售记录", "销售记录材料", "S-3", "已审", 1)
+                   Record("销售记录", "销售记录材料", "S-4", "已审", 1)
+                   Db.UpdateRecords("update 销售记录材料 set 折扣=8 where 单号='S-3'")
+                   Dim Discounts As New List(Of String)
+                   Messages = Ui.Answer(Sub() Screen.添加AToolStripMenuItem.PerformClick(),
+                                        Sub(Shown)
+                                            Dim Edit As BackSaleEdit = Shown
+                                            Edit.OrderID.Text = "[浏览....]"
+                                            Discounts.Add(Edit.LabDiscount.Text)
+                                            Edit.OrderID.Text = "[浏览....]"
+                                            Discounts.Add(Edit.LabDiscount.Text)
+                                            Db.InsertRecords("insert into 销售退货记录 (单号) values ('S-4')")
+                                            Edit.Button2.PerformClick()
+                                            Edit.Close()
+                                        End Sub, Ui.Choose(2), Ui.Choose(3))
+                   Assert.Equal({"8折", ""}, Discounts)
+                   Assert.Equal("此单已经退货，请重新选择！", Messages(3))
+                   Assert.Equal("0", Count("销售退货记录材料 where 单号='S-4'"))
                    Screen.ListView1.Items.Clear()
                    Ui.Answer(Sub() Screen.查找FToolStripMenuItem.PerformClick(),
                              Sub(Shown)
@@ -312,7 +332,7 @@ Public Class SalesTests
                                             CType(Shown, SaleEdit).Explain.Text = "改"
                                             CType(Shown, SaleEdit).Button2.PerformClick()
                                         End Sub)
-                   Assert.Equal({"配件销售添加／修改", "修改销售信息成功！", "P1"}, Messages)
+                   Assert.Equal({"配件销售添加／修改", "修改销售信息成功！"}, Messages)
                    Assert.Equal("改", Db.GetUniqueValue("select 说明 from 销售记录 where 单号='S-2'"))
                    Ui.Pump()
                    Ui.Pick(Screen.ListView1, 0)
